@@ -1,0 +1,178 @@
+Imports System.Net.Sockets
+Imports System.Data.Common
+Imports Microsoft.Win32
+Imports System.ServiceProcess
+Imports System.Management
+Imports System.Text.RegularExpressions
+Imports System.Data.OleDb
+Partial Public Class Config
+    Inherits System.Windows.Forms.Form
+
+#Region "ButtonsOnTabss"
+    Private Sub CheckBox30_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BalanceCheck.Click
+        On Error Resume Next
+        If Sys.Затычка("", False) Then
+            BalanceCheck.Checked = False
+            Exit Sub
+        End If
+        If BalanceCheck.Checked = False Then Exit Sub
+        If LinesNum = 1 Then
+            MsgBox("Для работы балансировки нужно иметь хотя бы 2 канала!" + vbCrLf + "PS: Вы можете создать новый канал на вкладке 'Сеть'", vbExclamation)
+            BalanceCheck.Checked = False
+            Exit Sub
+        End If
+
+
+        BalanceFRM.GroupsList.Items.Clear()
+        BalanceFRM.GroupsList.Groups.Clear()
+        For i As Integer = 0 To (GroupsList.CheckedItems.Count - 1)
+
+            Dim lvitm As New ListViewItem(GroupsList.CheckedItems(i).Text)
+            Dim lvsubitm As New ListViewItem.ListViewSubItem(lvitm, GroupsList.CheckedItems(i).SubItems(1).Text)
+
+            lvitm.ImageIndex = 0
+            lvitm.SubItems.Add(lvsubitm)
+
+            lvsubitm = New ListViewItem.ListViewSubItem(lvitm, GroupsList.CheckedItems(i).SubItems(2).Text)
+            lvitm.SubItems.Add(lvsubitm)
+
+
+            For j = 0 To BalancedGroups.Length - 1
+                If BalancedGroups(j).Length > 0 Then
+                    Dim temp() As String = Split(BalancedGroups(j), "\\")
+                    If temp(0) = lvitm.Text Then lvitm.Checked = True
+                    If lvitm.Text = temp(0) Then
+                        If temp.Length = 0 Then
+                            If IsNothing(BalanceFRM.GroupsList.Groups("Основная группа")) Then
+                                BalanceFRM.GroupsList.Groups.Add(New ListViewGroup("Основная группа", "Основная группа"))
+                                lvitm.Group = BalanceFRM.GroupsList.Groups("Основная группа")
+                                Exit For
+                            End If
+                        ElseIf temp.Length > 1 Then
+                            If temp(1).Length = 0 Then
+                                If IsNothing(BalanceFRM.GroupsList.Groups("Основная группа")) Then
+                                    BalanceFRM.GroupsList.Groups.Add(New ListViewGroup("Основная группа", "Основная группа"))
+                                    lvitm.Group = BalanceFRM.GroupsList.Groups("Основная группа")
+                                    Exit For
+                                End If
+                            ElseIf IsNothing(BalanceFRM.GroupsList.Groups(temp(1))) = False Then
+                                lvitm.Group = BalanceFRM.GroupsList.Groups(temp(1))
+                                Exit For
+                            Else
+                                BalanceFRM.GroupsList.Groups.Add(New ListViewGroup(temp(1), temp(1)))
+                                lvitm.Group = BalanceFRM.GroupsList.Groups(temp(1))
+                                Exit For
+                            End If
+                        Else
+                            If IsNothing(BalanceFRM.GroupsList.Groups("Основная группа")) Then
+                                BalanceFRM.GroupsList.Groups.Add(New ListViewGroup("Основная группа", "Основная группа"))
+                                lvitm.Group = BalanceFRM.GroupsList.Groups("Основная группа")
+                                Exit For
+                            Else
+                                lvitm.Group = BalanceFRM.GroupsList.Groups("Основная группа")
+                            End If
+                        End If
+                    End If
+                End If
+            Next
+            BalanceFRM.GroupsList.Items.Add(lvitm)
+
+        Next
+        If BalanceFRM.ShowDialog = DialogResult.Cancel Then BalanceCheck.Checked = False
+
+    End Sub
+
+    Private Sub BalanceCheck_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BalanceCheck.MouseUp
+        On Error Resume Next
+        If e.Button = Windows.Forms.MouseButtons.Right Then
+            BalanceCheck.Checked = True
+            CheckBox30_Click(Me, Nothing)
+        End If
+    End Sub
+
+    Private Sub CheckBox14_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox14.CheckedChanged
+
+    End Sub
+
+    Private Sub Button15_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button15.Click
+        CardImage.ShowDialog()
+    End Sub
+    Private Sub SrvText_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles SrvText.TextChanged
+        Sys.CheckIP(sender)
+    End Sub
+
+    Private Sub RefreshTimeText_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RefreshTimeText.TextChanged
+        Sys.CheckInt(sender)
+    End Sub
+
+    Private Sub TextBox2_TextChanged_1(ByVal sender As Object, ByVal e As EventArgs)
+        Sys.CheckInt(sender)
+    End Sub
+
+    Private Sub SpdTol_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles SpdTol.TextChanged
+        Sys.CheckInt(sender)
+    End Sub
+
+    Private Sub DeltaText_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles DeltaText.TextChanged
+        Sys.CheckInt(sender)
+    End Sub
+
+    Private Sub MonitorLineRequest_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub SleepGaneText_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles SleepGaneText.TextChanged
+        Sys.CheckInt(sender)
+    End Sub
+
+    Private Sub LogsSizeText_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
+        Sys.CheckInt(sender)
+    End Sub
+
+    Private Sub PasswordsChars_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+#End Region
+
+    Private Sub Label34_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub Config_MaximumSizeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.MaximumSizeChanged
+
+    End Sub
+
+    Private Sub Button16_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button16.Click
+        Dim d As New OpenFileDialog
+        d.InitialDirectory = BasePath
+        d.Multiselect = False
+        d.Filter = "Файл баз данных (*.mdb)|*.mdb"
+        d.CheckFileExists = False
+        d.FileName = "Cards.mdb"
+        If d.ShowDialog = Windows.Forms.DialogResult.OK Then
+            BasePath = d.FileName
+            DBPath.Text = BasePath
+        End If
+    End Sub
+
+    Private Sub PassText_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles PassText.TextChanged
+
+    End Sub
+
+    Private Sub АбонПлатаToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles АбонПлатаToolStripMenuItem.Click
+        On Error Resume Next
+        Dim LastCost As String = 0
+        Dim INDX As Integer = Sys.FindGroupINDinMoney(GroupsList.SelectedItems(0).Text)
+        If INDX < 0 Then
+            GroupsCash.Add(New GroupsMoney(GroupsList.SelectedItems(0).Text, "0"))
+            INDX = Sys.FindGroupINDinMoney(GroupsList.SelectedItems(0).Text)
+        Else
+            LastCost = GroupsCash(INDX).Cost
+        End If
+        Dim inp As String = InputBox("Введите абонентскую плату", "", LastCost)
+        If IsNumeric(inp) Then
+            GroupsCash(INDX).Cost = inp
+        End If
+    End Sub
+End Class

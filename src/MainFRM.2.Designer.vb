@@ -1,0 +1,4 @@
+Partial Class MainFRM
+    Inherits System.Windows.Forms.Form
+
+End Class
