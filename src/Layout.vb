@@ -1130,7 +1130,7 @@ kkk:
         For Each u In UsrName
             Try
 
-                Dim NewUserList As New Text.StringBuilder("")
+                Dim NewUserList As New System.Text.StringBuilder("")
                 Dim List As XmlWriter = XmlWriter.Create(NewUserList)
 
                 Dim GetUSrInd As Integer = -1
@@ -1213,7 +1213,7 @@ dff:
                 ConstMod.Srv.APIDeleteUser(GUID)
 
             Else
-                Dim NewUserList As New Text.StringBuilder("")
+                Dim NewUserList As New System.Text.StringBuilder("")
                 Dim List As XmlWriter = XmlWriter.Create(NewUserList)
 
                 List.WriteStartDocument()
@@ -1294,7 +1294,7 @@ dff:
 
                     ConstMod.Srv.APISetUserState(UsrName(u), CashInt, ConstMod.Users(GetUserIndex).State, Descr, Descr)
                 Else
-                    Dim NewUserList As New Text.StringBuilder("")
+                    Dim NewUserList As New System.Text.StringBuilder("")
                     Dim List As XmlWriter = XmlWriter.Create(NewUserList)
 
                     List.WriteStartDocument()
@@ -1385,7 +1385,7 @@ dff:
 
                         Continue For
                     End If
-                    Dim NewUserList As New Text.StringBuilder("")
+                    Dim NewUserList As New System.Text.StringBuilder("")
                     Dim List As XmlWriter = XmlWriter.Create(NewUserList)
 
                     List.WriteStartDocument()
@@ -1603,7 +1603,7 @@ dff:
                     ConstMod.Srv.APISetAttr(3, ConstMod.Users(Ind).ClientName, Indx, NewInfo, True)
                 Else
 
-                    Dim NewUserList As New Text.StringBuilder("")
+                    Dim NewUserList As New System.Text.StringBuilder("")
                     Dim List As XmlWriter = XmlWriter.Create(NewUserList)
 
                     List.WriteStartDocument()
