@@ -298,4 +298,57 @@ Partial Public Class MainFRM
         On Error Resume Next
         AboutSpeedDirector.ShowDialog()
     End Sub
+    Dim MTThread As Thread
+
+    ''' <summary>
+    ''' The refresh cycle: BG_Worker.RefreshCycle runs on GetUsers_Refre_Thread, a pass that is still
+    ''' running is not started twice; the window shows the counters.
+    ''' </summary>
+    Private Sub RefTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefTimer.Tick
+        On Error Resume Next
+        RefTimer.Interval = RefreshTime
+        If IsNothing(GetUsers_Refre_Thread) OrElse Not GetUsers_Refre_Thread.IsAlive Then
+            GetUsers_Refre_Thread = New Thread(AddressOf BG_Worker.RefreshCycle)
+            GetUsers_Refre_Thread.IsBackground = True
+            GetUsers_Refre_Thread.Start()
+        End If
+        If Not IamaService And ConnectState = 2 Then Counters()
+        If UseMikroTik And IsNothing(MTThread) Then
+            MTThread = New Thread(AddressOf New MT_Controller().Go)
+            MTThread.IsBackground = True
+            MTThread.Start()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Slow housekeeping, once a minute: the trial, the nag window of an unlicensed copy, the new
+    ''' version, the hosts check, the write errors, the MikroTik tray icon, the reconnect after a lost
+    ''' link, the daily settings backup and the window title.
+    ''' </summary>
+    Private Sub SlowTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SlowTimer.Tick
+        On Error Resume Next
+        CheckDEMO()
+        If Затык And Not IamaService And (Now - PrivetTime).TotalSeconds > NextPrivet Then
+            PrivetTime = Now
+            HumorBox.Show()
+        End If
+        If CheckUpdates And Not IamaService Then DevEngine.CheckNewVersion()
+        DevEngine.MakeTRUE()
+        CleanWriteErrors()
+        MTNotifyIcon.Visible = UseMikroTik And Not IamaService
+        If MTNotifyIcon.Visible Then
+            If MT_Connected Then MTNotifyIcon.Icon = My.Resources.MT_Connected Else MTNotifyIcon.Icon = My.Resources.MT_Disconnected
+            If MT_Tips And MT_Connected <> PrevMT_State Then
+                If MT_Connected Then MTNotifyIcon.ShowBalloonTip(5000, MTNotifyIcon.BalloonTipTitle, "Соединение с MikroTik установлено", ToolTipIcon.Info) Else MTNotifyIcon.ShowBalloonTip(5000, MTNotifyIcon.BalloonTipTitle, "Нет соединения с MikroTik. " & MT_ErrText, ToolTipIcon.Warning)
+            End If
+            PrevMT_State = MT_Connected
+        End If
+        ReConnectTimer.Enabled = ReConnectStatus And ConnectState <> 2
+        If UseCFGbackup And Not IamaService And LastConfigSaveTime.Date <> Today Then SaveCFG()
+        If Not Text.EndsWith(TitleSuffix) Then Text &= TitleSuffix
+    End Sub
+
+    Private Sub CallF(ByVal sender As Object, ByVal e As EventArgs)
+        FindUsrMenu()
+    End Sub
 End Class

@@ -156,4 +156,15 @@ Public Class SplashForm
             ViewMode = False
         End If
     End Sub
+    Private Sub SplashForm_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+        On Error Resume Next
+        IamStartedAt = Now
+        For Each adr As System.Net.IPAddress In System.Net.Dns.GetHostAddresses(System.Net.Dns.GetHostName)
+            If adr.AddressFamily = System.Net.Sockets.AddressFamily.InterNetwork Then MyIP = adr.ToString : Exit For
+        Next
+        ' F1 opens the help while the window has the focus.
+        Dim F1Thread As New System.Threading.Thread(AddressOf BG_Worker.HelpDaemon)
+        F1Thread.IsBackground = True
+        F1Thread.Start()
+    End Sub
 End Class

@@ -271,4 +271,35 @@ Partial Public Class TIthread
         End Try
     End Sub
 
+    ''' <summary>
+    ''' One pass of the refresh cycle (MainFRM.RefTimer, on GetUsers_Refre_Thread): every 30th pass
+    ''' re-reads the client list, the others the speeds; the lister takes the service's results,
+    ''' otherwise each line's limits are worked out (not in view mode) and the day's data saved; the
+    ''' service lays out its results for the lister.
+    ''' </summary>
+    Public Sub RefreshCycle()
+        On Error Resume Next
+        If ConnectState = 2 Then
+            RefreshCount += 1
+            If RefreshCount >= 30 Then
+                RefreshCount = 0
+                GetUsers2()
+                OnOFFUT.OnOffUsers()
+            ElseIf Not IamaSVSlister Then
+                RefreshDate()
+            End If
+            If IamaSVSlister Then
+                ReadSVCData()
+            Else
+                NumToRefreshUsersLitits += 1
+                If Not ViewMode Then
+                    For Line As Integer = 0 To LinesNum - 1
+                        CalculateLimits(Line)
+                    Next
+                End If
+                SaveWorkData()
+            End If
+        End If
+        If IamaService Then LayoutSVCdata()
+    End Sub
 End Class

@@ -121,4 +121,25 @@ Partial Public Class USRLog
 
     End Sub
 
+    Dim Resolvers As New Dictionary(Of ListViewItem, System.Threading.Thread)
+
+    ''' <summary>
+    ''' Fills the host column: one HostResolver thread per row, whose name carries the host after
+    ''' "++" once it is resolved; stops when the window closes or the option is off.
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        On Error Resume Next
+        If BraakRefresh Or Not AutoGetHostsNames Then Timer1.Enabled = False : Exit Sub
+        Timer1.Interval = 500
+        For Each row As ListViewItem In UsrStat.Items
+            If Not Resolvers.ContainsKey(row) Then
+                Dim t As New System.Threading.Thread(AddressOf New HostResolver(row.Text).DoResolve)
+                t.IsBackground = True
+                Resolvers.Add(row, t)
+                t.Start()
+            ElseIf row.SubItems(1).Text = "" And Not IsNothing(Resolvers(row).Name) Then
+                row.SubItems(1).Text = Mid(Resolvers(row).Name, InStr(Resolvers(row).Name, "++") + 2)
+            End If
+        Next
+    End Sub
 End Class
