@@ -193,7 +193,7 @@ Public Class AutorizeSettings
             Dim ui As Integer = FindUserIndex(Me.Tag)
             If ui > -1 Then
                 If Users(ui).ClientGroup <> Me.GroupsBox.Text Then
-                    Dim GroupGUID As String = GroupsGUID(Me.GroupsBox.FindString(Users(ui).ClientGroup) - 1)
+                    Dim GroupGUID As String = GroupsGUID(Me.GroupsBox.FindString(Me.GroupsBox.Text))
 
                     Srv.APISetAttr(3, Users(ui).ClientName, 7, GroupGUID, True)
                 End If

@@ -299,4 +299,174 @@ NextNode:
         Users(j).Password = USR_Node.Attributes.GetNamedItem("Password").Value
         Users(j).Mac = USR_Node.Attributes.GetNamedItem("UserMAC").Value
     End Sub
+
+    ' The server's own Rx/Tx limits of each client (by GUID) as found before this program first
+    ' wrote its limits; SetTILimits gives them back.
+    Private ServerLimits As New Dictionary(Of String, Integer())
+
+    ''' <summary>
+    ''' Thread entry of Layout.ConnectToSrv: creates the server object for SrvIp, logs on with
+    ''' APILogin/APIPass (a login other than the box's hint means TI v2), reads the clients and only
+    ''' then reports ConnectState 2. A failure leaves ConnectError and ErrWhenConnect set and state 0.
+    ''' </summary>
+    Public Sub ConnectToSrv2()
+        Try
+            ConnectState = 1
+            Dim Login As String = ""
+            If Not IsNothing(APILogin) Then Login = APILogin.Trim
+            If Login = "Только для ТИ v.2.0.0" Then Login = ""
+            Srv = CreateObject("TrafficInspector.API", SrvIp)
+            TI2 = Login.Length > 0
+            Srv.Logon(Login, APIPass)
+            If Not GetUsers() Then Throw New Exception("Не удалось получить список клиентов.")
+            ConnectState = 2
+        Catch ex As Exception
+            ConnectState = 0
+            ErrWhenConnect = True
+            ConnectError = "Нет соединения с сервером " & SrvIp & ":" & vbNewLine & ex.Message
+            WriteToLog(ConnectError)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' On disconnect and exit: writes back the limits the server had before this program changed
+    ''' them, and has the server save them.
+    ''' </summary>
+    Public Sub SetTILimits()
+        On Error Resume Next
+        If ConnectState <> 2 Then Exit Sub
+        For Each L As KeyValuePair(Of String, Integer()) In ServerLimits
+            If TI2 Then
+                Srv.UpdateList(3, LimitsXML(L.Key, L.Value(0), L.Value(1)))
+            Else
+                Srv.APISetAttr(3, L.Key, New Integer() {31, 32}, New Object() {L.Value(0), L.Value(1)}, True)
+            End If
+        Next
+        ServerLimits.Clear()
+        For i As Integer = 0 To Users.Length - 1
+            Users(i).PrevSetRx = -1
+            Users(i).PrevSetTx = -1
+        Next
+        Srv.APISaveUserConfig()
+    End Sub
+
+    ''' <summary>Writes client i's SetRx/SetTx to the server as attributes 31/32 (TI1 API).</summary>
+    Public Sub SetLimits(ByVal i As Integer, Optional ByVal Force As Boolean = False, Optional ByVal ByLine As Boolean = False)
+        WriteLimits(i, Force, ByLine, False)
+    End Sub
+
+    ''' <summary>Writes client i's SetRx/SetTx to the server as BandwidthIn/BandwidthOut (TI2 list).</summary>
+    Public Sub SetLimitsTI2(ByVal i As Integer, Optional ByVal Force As Boolean = False, Optional ByVal ByLine As Boolean = False)
+        WriteLimits(i, Force, ByLine, True)
+    End Sub
+
+    ''' <summary>
+    ''' Unless forced, a write is skipped when both limits are within SpeedTolerance % of what was
+    ''' last written (PrevSetRx/Tx; -1 forces it) or the client's last write was refused (CantWrite,
+    ''' cleared once a minute). ByLine: a client on a line other than the first gets at most that
+    ''' line's width, and no "unlimited" (0). Only clients up to USR_LIM get limits. A refused write
+    ''' sets CantWrite and BadUser, which the warning button reads.
+    ''' </summary>
+    Private Sub WriteLimits(ByVal i As Integer, ByVal Force As Boolean, ByVal ByLine As Boolean, ByVal AsList As Boolean)
+        If ConnectState <> 2 Or IsNothing(Users) Then Exit Sub
+        If i < 0 Or i > USR_LIM Or i >= Users.Length Then Exit Sub
+        Dim Rx As Integer = Users(i).SetRx
+        Dim Tx As Integer = Users(i).SetTx
+        Dim L As Integer = Users(i).LineInd
+        If ByLine And L >= 0 Then
+            If LineRx(L) > 0 And (Rx = 0 Or Rx > LineRx(L)) Then Rx = LineRx(L)
+            If LineTx(L) > 0 And (Tx = 0 Or Tx > LineTx(L)) Then Tx = LineTx(L)
+        End If
+        If Not Force Then
+            If Users(i).CantWrite Then Exit Sub
+            If CloseTo(Rx, Users(i).PrevSetRx) And CloseTo(Tx, Users(i).PrevSetTx) Then Exit Sub
+        End If
+        Try
+            Dim GUID As String = Users(i).GUID
+            If Not ServerLimits.ContainsKey(GUID) Then
+                Dim Own(1) As Integer
+                If AsList Then
+                    Dim Doc As New System.Xml.XmlDocument
+                    Doc.LoadXml(Srv.GetList(3, GUID, Nothing, 5))
+                    Dim Item As System.Xml.XmlElement = Doc.SelectSingleNode("/UserList/UserItem")
+                    Own(0) = CInt(Item.GetAttribute("BandwidthIn"))
+                    Own(1) = CInt(Item.GetAttribute("BandwidthOut"))
+                Else
+                    Dim Attrs As Object = Srv.APIGetAttr(3, Users(i).ClientName, New Integer() {31, 32})
+                    Own(0) = CInt(Attrs(0))
+                    Own(1) = CInt(Attrs(1))
+                End If
+                ServerLimits(GUID) = Own
+            End If
+            If AsList Then
+                Srv.UpdateList(3, LimitsXML(GUID, Rx, Tx))
+            Else
+                Srv.APISetAttr(3, Users(i).ClientName, New Integer() {31, 32}, New Object() {Rx, Tx}, True)
+            End If
+            Users(i).PrevSetRx = Rx
+            Users(i).PrevSetTx = Tx
+            Users(i).CantWrite = False
+        Catch ex As Exception
+            Users(i).CantWrite = True
+            BadUser = Users(i).ClientName
+            ErrToLog(ex, "Невозможно установить ограничения клиенту """ & Users(i).ClientName & """: ")
+        End Try
+    End Sub
+
+    Private Function CloseTo(ByVal NewValue As Integer, ByVal Written As Integer) As Boolean
+        If NewValue = Written Then Return True
+        If NewValue <= 0 Or Written <= 0 Then Return False
+        Return Math.Abs(NewValue - Written) * 100 <= Written * SpeedTolerance
+    End Function
+
+    Private Function LimitsXML(ByVal GUID As String, ByVal Rx As Integer, ByVal Tx As Integer) As String
+        Dim Sb As New System.Text.StringBuilder("")
+        Dim W As System.Xml.XmlWriter = System.Xml.XmlWriter.Create(Sb)
+        W.WriteStartElement("UserList")
+        W.WriteStartElement("UserItem")
+        W.WriteAttributeString("GUID", GUID)
+        W.WriteAttributeString("BandwidthIn", CStr(Rx))
+        W.WriteAttributeString("BandwidthOut", CStr(Tx))
+        W.WriteEndElement()
+        W.WriteEndElement()
+        W.Flush()
+        Return Sb.ToString
+    End Function
+
+    ''' <summary>
+    ''' The line's free capacity, which CalculateLimits adds to its VIP clients: the line's width
+    ''' less what its connected other clients carry now (CurRx/CurTx in bytes/s, 128 to a unit).
+    ''' </summary>
+    Friend Function CheckBonus(ByVal LineIndex As Integer) As UserLine
+        Dim Free As UserLine
+        Free.RxLine = LineRx(LineIndex)
+        Free.TxLine = LineTx(LineIndex)
+        If Not IsNothing(Users) Then
+            For Each c As ClientInfo In Users
+                If c.isConnected And c.LineInd = LineIndex And Not c.CurVIP Then
+                    Free.RxLine -= CInt(c.CurRx \ 128)
+                    Free.TxLine -= CInt(c.CurTx \ 128)
+                End If
+            Next
+        End If
+        If Free.RxLine < 0 Then Free.RxLine = 0
+        If Free.TxLine < 0 Then Free.TxLine = 0
+        Return Free
+    End Function
+
+    ''' <summary>
+    ''' Keeps the line's free share in LineBonusRx/Tx (%, shown on the line's button). In adaptive
+    ''' mode 2 a line with no free share left widens by 5 per pass, while GetUsers2 narrows it by 5
+    ''' every 30th pass, so its width follows what the line really carries.
+    ''' </summary>
+    Public Sub MonitorLine(ByVal Rx As Integer, ByVal Tx As Integer, ByVal LineIndex As Integer)
+        LineBonusRx(LineIndex) = 0
+        LineBonusTx(LineIndex) = 0
+        If LineRx(LineIndex) > 0 Then LineBonusRx(LineIndex) = Math.Max(0, Math.Min(100, CInt(CLng(Rx) * 100 \ LineRx(LineIndex))))
+        If LineTx(LineIndex) > 0 Then LineBonusTx(LineIndex) = Math.Max(0, Math.Min(100, CInt(CLng(Tx) * 100 \ LineTx(LineIndex))))
+        If UseAdaptiveLineBandwidth(LineIndex) = 2 Then
+            If LineBonusRx(LineIndex) = 0 Then LineRx(LineIndex) += 5
+            If LineBonusTx(LineIndex) = 0 Then LineTx(LineIndex) += 5
+        End If
+    End Sub
 End Class
