@@ -314,6 +314,7 @@ Otyo:
                 GM.Add(New GroupsMoney(G, "0"))
             End If
         Next
+        GroupsCash = GM
 
         ' The list is sorted only after its items have been read by index above.
         GroupsList.Sort()

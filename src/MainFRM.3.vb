@@ -217,11 +217,7 @@ Partial Public Class MainFRM
 
     Private Sub UsrList_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles UsrList.DoubleClick
         On Error Resume Next
-        Dim NamesList(UsrList.SelectedItems.Count - 1) As String
-        For i = 0 To UsrList.SelectedItems.Count - 1
-
-            NamesList(i) = UsrList.SelectedItems(i).Text
-        Next
+        Dim NamesList() As String = GetSelectedUsers(UsrList)
         SetUsrLimits(NamesList)
     End Sub
 
