@@ -34,10 +34,10 @@ Module Sys
         "BasePath MonitorGroups MGroupsToLines GroupsWeight BalancedGroups BalancePausa BalanceStart BalancePower " & _
         "ComfortSurfing ComfortSurfProz ComfortSurfPriorProz ComfortSurfTime AlertOfComfortSurf LocalK CharsToLogin CharsToPass " & _
         "UseCFGbackup ArchiveBackup UseMikroTik MikroTikLogin MikroTikSrvIP MikroTikPass UseMikroTikSync MTSyncAlg " & _
-        "MikroTikControlSpeed GroupToMTusers MTPort MT_Tips NotShowColumns ColumnsIndex Sys.ColumnsWidth " & _
+        "MikroTikControlSpeed GroupToMTusers MTPort MTDebug MT_Tips NotShowColumns ColumnsIndex Sys.ColumnsWidth " & _
         "CompactView HideUserCounters ViewListStyle SortCol SortDirectional SortCol1 SortCol2 SortCol3 " & _
-        "SortDirectional1 SortDirectional2 SortDirectional3 PeriodInd PeriodInd2 AutoGetHostsNames " & _
-        "DefAgentSrvIP DefAgentTIsDIP DisableAgentUSRConf StepPriorDevide StepPriorMin StepPriorTime StepPriorTraffic " & _
+        "SortDirectional1 SortDirectional2 SortDirectional3 PeriodInd PeriodInd2 AutoGetHostsNames CardsData CardFltInd " & _
+        "DefAgentSrvIP DefAgentTIsDIP DisableAgentUSRConf StepPriorDevide StepPriorMin StepPriorTime StepPriorTraffic SpdCorrK " & _
         "Exclam1 Exclam3 ShowInfoForm InfoStateShow NewVersionNumber PrevShownNewVersion Tips.ShowTipsOfTheDay " & _
         "Sys.notShowLicense ML MT MW MH Sys.ListFontName Sys.ListFontSize Sys.ListFontStyle Sys.ListBackColor", " ")
 
@@ -66,6 +66,7 @@ Module Sys
     Public Function ReadCFG(Optional ByVal SetFormPosition As Boolean = False) As Boolean
         Dim FileName As String = ConfPath & "\SpdDirect.xml"
         Dim Root As XElement
+        Dim OldReport As String = CashReportText
         SyncLock CfgLock
             Try
                 If Not File.Exists(FileName) Then
@@ -83,7 +84,6 @@ Module Sys
                 Return False
             End Try
 
-            Dim OldReport As String = CashReportText
             Dim Settings As XElement = Root.Element("Settings")
             If Not IsNothing(Settings) Then
                 For Each Name As String In CfgNames
@@ -103,7 +103,8 @@ Module Sys
 
             Dim Clients As New List(Of ClientInfo)
             For Each X As XElement In Root.Elements("Clients").Elements("Client")
-                Dim O As Object = New ClientInfo
+                ' ValueType, not Object: Visual Basic copies a boxed structure held in an Object.
+                Dim O As ValueType = New ClientInfo
                 For Each E As XElement In X.Elements
                     If Array.IndexOf(ClientFields, E.Name.LocalName) < 0 Then Continue For
                     Dim F As FieldInfo = GetType(ClientInfo).GetField(E.Name.LocalName)
@@ -112,7 +113,7 @@ Module Sys
                     Catch
                     End Try
                 Next
-                Dim C As ClientInfo = O
+                Dim C As ClientInfo = CType(O, ClientInfo)
                 If C.Priority = 0 Then C.Priority = 1
                 Clients.Add(C)
             Next
@@ -284,7 +285,7 @@ Module Sys
     Private Sub ApplyToForms(ByVal SetFormPosition As Boolean)
         On Error Resume Next
         Dim F As MainFRM = My.Forms.m_MainFRM
-        If SetFormPosition And Not IamaService Then
+        If SetFormPosition And Not IamaService And MW > 0 Then
             If ML < 0 And Math.Abs(ML) > MW Then FormPlacement.X = 10 Else FormPlacement.X = ML
             If MT < 0 And Math.Abs(MT) > MH Then FormPlacement.Y = 10 Else FormPlacement.Y = MT
             FormPlacement.W = Math.Max(MW, 320)
