@@ -343,6 +343,7 @@ Fnd:
         ShowTipsOfTheDay = TipsOnStart.Checked
 
         LocalK = TrackBar1.Value
+        ViewMode = CheckBox21.Checked
 
         ' Spaces are removed and each remaining character becomes one entry: "a b c" gives 3
         ' entries. Empty text gives arrays of length zero.

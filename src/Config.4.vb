@@ -340,7 +340,7 @@ Partial Public Class Config
 
     End Sub
 
-    Private Sub TextBox2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox2.TextChanged
         On Error Resume Next
         If IsNumeric(TextBox2.Text) Then Label13.Text = "мин. = " & CInt(TextBox2.Text) \ 60 & " часа(ов)"
     End Sub

@@ -103,19 +103,19 @@ Partial Public Class Config
     End Sub
 
 
-    Private Sub ReportCashCheck_CheckedChanged1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReportCashCheck_CheckedChanged1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportCashCheck.CheckedChanged
         CashReportBox.Enabled = ReportCashCheck.Checked
     End Sub
 
     Private Sub ReportCashCheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub CheckBox12_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox12_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox12.CheckedChanged
         Panel3.Enabled = CheckBox12.Checked
 
     End Sub
 
-    Private Sub CheckBox12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox12.Click
         If CheckBox12.Checked = True Then
             If SrvText.Text <> "127.0.0.1" And SrvText.Text.ToUpper <> "LOCALHOST" Then
                 MsgBox("Для корректного замера скорости рекомендуется запускать программу с сервера!", MsgBoxStyle.Information)
@@ -126,7 +126,7 @@ Partial Public Class Config
     Private Sub CheckBox17_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub CheckBox17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox17.Click
         If CheckBox17.Checked Then
             If Затычка("", False) Then CheckBox17.Checked = False : Exit Sub
             LimitsFromGroup = True
@@ -151,7 +151,7 @@ Partial Public Class Config
         MainFRM.UsrList.BackColor = ColorDialog1.Color
     End Sub
 
-    Private Sub ComboBox1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox1.GotFocus
         Me.AcceptButton = Nothing
     End Sub
 
@@ -159,7 +159,7 @@ Partial Public Class Config
 
     End Sub
 
-    Private Sub ComboBox1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub ComboBox1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ComboBox1.KeyDown
         On Error Resume Next
         If e.KeyCode = Keys.Enter And ComboBox1.Text <> "" Then
             If ComboBox1.Items.Count >= 20 Then
@@ -196,11 +196,11 @@ Partial Public Class Config
         End If
     End Sub
 
-    Private Sub ComboBox1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox1.LostFocus
         Me.AcceptButton = Button1
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
         On Error Resume Next
         CurLine = ComboBox1.SelectedIndex
         RxText.Text = LineRx(CurLine)
@@ -223,7 +223,7 @@ Partial Public Class Config
         Next
         UsersOnChanel.Text = cnt
     End Sub
-    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         On Error Resume Next
         If ComboBox1.Text = "" Then Exit Sub
 
@@ -249,7 +249,7 @@ Partial Public Class Config
             End If
         Next
     End Sub
-    Private Sub ВыбратьКаналToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ВыбратьКаналToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ВыбратьКаналToolStripMenuItem.Click
         On Error Resume Next
         If GroupsList.SelectedItems.Count = 0 Then Exit Sub
         ToL.GrpList.Items.Clear()
@@ -269,7 +269,7 @@ Partial Public Class Config
         End If
     End Sub
 
-    Private Sub ContextMenuStrip1_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub ContextMenuStrip1_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
         If GroupsList.SelectedItems.Count = 0 Then
             ContextMenuStrip1.Enabled = False
         Else
@@ -287,7 +287,7 @@ Partial Public Class Config
 
     End Sub
 
-    Private Sub BalanceAndPausa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BalanceAndPausa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BalanceAndPausa.Click
         If BalanceAndPausa.Checked = True Then
             If Затычка("", False) Then BalanceAndPausa.Checked = False : Exit Sub
         End If
@@ -301,7 +301,7 @@ Partial Public Class Config
         End If
     End Sub
 
-    Private Sub CheckBox20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox20.Click
         On Error Resume Next
         If CheckBox20.Checked Then
             If Затычка("", False) Then CheckBox20.Checked = False : Exit Sub
@@ -335,7 +335,7 @@ Partial Public Class Config
 
     End Sub
 
-    Private Sub CheckBox20_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub CheckBox20_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CheckBox20.MouseUp
         On Error Resume Next
         If e.Button = Windows.Forms.MouseButtons.Right Then
             CheckBox20.Checked = True
@@ -343,7 +343,7 @@ Partial Public Class Config
         End If
     End Sub
 
-    Private Sub CheckBox20_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox20_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox20.CheckedChanged
         If CheckBox20.Checked Then
             CheckBox20.BackColor = Color.OrangeRed
         Else
@@ -355,7 +355,7 @@ Partial Public Class Config
 
     End Sub
 
-    Private Sub TipsOnStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TipsOnStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TipsOnStart.Click
         On Error Resume Next
         ShowTipsOfTheDay = TipsOnStart.Checked
         If frmTip.Visible Then frmTip.chkLoadTipsAtStartup.Checked = ShowTipsOfTheDay

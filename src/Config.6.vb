@@ -105,7 +105,7 @@ Partial Public Class Config
         Sys.CheckInt(sender)
     End Sub
 
-    Private Sub TextBox2_TextChanged_1(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub TextBox2_TextChanged_1(ByVal sender As Object, ByVal e As EventArgs) Handles TextBox2.TextChanged
         Sys.CheckInt(sender)
     End Sub
 
@@ -125,7 +125,7 @@ Partial Public Class Config
         Sys.CheckInt(sender)
     End Sub
 
-    Private Sub LogsSizeText_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub LogsSizeText_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles LogsSizeText.TextChanged
         Sys.CheckInt(sender)
     End Sub
 
@@ -175,4 +175,87 @@ Partial Public Class Config
             GroupsCash(INDX).Cost = inp
         End If
     End Sub
+
+#Region "Handlers joined to the form's controls"
+    Private Sub SrvLogin_LostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles SrvLogin.LostFocus
+        ' An empty login shows the hint again: no login means the first server version.
+        If SrvLogin.Text = "" Then SrvLogin.Text = "Только для ТИ v.2.0.0" : SrvLogin.ForeColor = Color.DimGray
+    End Sub
+
+    ''' <summary>
+    ''' Keeps the dependent controls' state current: the archive option follows the backup, the
+    ''' MikroTik settings follow their check boxes, the balancing box is coloured like the others.
+    ''' </summary>
+    Private Sub DependentControls(ByVal sender As Object, ByVal e As EventArgs) Handles QuickTimer.Tick, BackUP.CheckedChanged, BackUP.Click, Aback.CheckedChanged, MTEnableCheck.CheckedChanged, MTUseSyncClients.CheckedChanged, BalanceCheck.CheckedChanged, InetCheckBox.Click, WebCards.CheckedChanged, WebCards.Click
+        Aback.Enabled = BackUP.Checked
+        MTArea.Enabled = MTEnableCheck.Checked
+        SyncArea.Enabled = MTUseSyncClients.Checked
+        If BalanceCheck.Checked Then BalanceCheck.BackColor = Color.OrangeRed Else BalanceCheck.BackColor = SystemColors.ControlDark
+    End Sub
+
+    ''' <summary>A change of the router's settings makes OK reconnect to it.</summary>
+    Private Sub MTSettings_Changed(ByVal sender As Object, ByVal e As EventArgs) Handles MTSrvText.TextChanged, MTSrvPort.TextChanged, MTSrvLogin.TextChanged, MTSrvPass.TextChanged, MTEnableCheck.Click, MTControlSpeedCheck.Click, MTControlSpeedCheck.CheckedChanged, SyncAlg.Click, SyncAlg.SelectedIndexChanged, MTUseSyncClients.CheckedChanged
+        If MTSrvText.Text <> MikroTikSrvIP Or MTSrvPort.Text <> CStr(MTPort) Or MTSrvLogin.Text <> MikroTikLogin Or MTSrvPass.Text <> MikroTikPass _
+        Or MTEnableCheck.Checked <> UseMikroTik Or MTUseSyncClients.Checked <> UseMikroTikSync Or MTControlSpeedCheck.Checked <> MikroTikControlSpeed Or SyncAlg.SelectedIndex <> MTSyncAlg Then NeedMTReconnect = True
+    End Sub
+
+    Private Sub MTFields_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles MTSrvText.KeyDown, MTSrvPort.KeyDown, MTSrvLogin.KeyDown, MTSrvPass.KeyDown
+        If e.KeyCode = Keys.Enter Then SelectNextControl(sender, True, True, True, True) : e.SuppressKeyPress = True
+    End Sub
+
+    Private Sub Label39_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label39.Click
+        MTSrvPass.Select()
+    End Sub
+
+    Private Sub Label42_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label42.Click
+        On Error Resume Next
+        Clipboard.SetText("/ip service enable api")
+        MsgBox("Команда скопирована в буфер обмена", MsgBoxStyle.Information)
+    End Sub
+
+    ''' <summary>The MikroTik module's activation: the existing ActFRM3 checks the code.</summary>
+    Private Sub ActMT_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ActMT.Click, GetNewMTLicense.Click
+        ActFRM3.ShowDialog()
+    End Sub
+
+    Private Sub TrackBar1_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TrackBar1.ValueChanged
+        LocText.Text = TrackBar1.Value
+    End Sub
+
+    Private Sub УстановитьВесToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles УстановитьВесToolStripMenuItem.Click
+        On Error Resume Next
+        Dim inp As String = InputBox("Введите вес группы", "", GroupsList.SelectedItems(0).SubItems(3).Text)
+        If Not IsNumeric(inp) Then Exit Sub
+        For i = 0 To GroupsList.SelectedItems.Count - 1
+            GroupsList.SelectedItems(i).SubItems(3).Text = inp
+        Next
+    End Sub
+
+    Private Sub Button12_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button12.Click
+        On Error Resume Next
+        Dim Desktop As String = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
+        CreateShortcut(Desktop, "TI speed Director", "")
+        CreateShortcut(Desktop, "TI speed - НАБЛЮДЕНИЕ", " /ViewMode")
+        If CheckBox14.Checked Then CreateShortcut(Desktop, "TI speed - СЕРВИС", " /SVCLister")
+        MsgBox("Ярлыки помещены на Рабочий стол", MsgBoxStyle.Information)
+    End Sub
+
+    Private Sub Button13_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button13.Click
+        AgentDesigner.ShowDialog()
+    End Sub
+
+    ''' <summary>Start with Windows: the Run value of the mode the program runs in, which Config_Activated reads.</summary>
+    Private Sub CheckBox1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox1.Click
+        On Error Resume Next
+        Dim Mode As String = "NormalMode", Switch As String = ""
+        If ViewMode Then Mode = "ViewMode" : Switch = " /ViewMode"
+        If IamaSVSlister Then Mode = "ServiceListerMode" : Switch = " /SVCLister"
+        Dim key As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run")
+        If CheckBox1.Checked Then
+            key.SetValue("TI speed Director (in " & Mode & ")", Application.ExecutablePath & Switch)
+        Else
+            key.DeleteValue("TI speed Director (in " & Mode & ")", False)
+        End If
+    End Sub
+#End Region
 End Class
