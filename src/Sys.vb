@@ -39,7 +39,7 @@ Module Sys
         "SortDirectional1 SortDirectional2 SortDirectional3 PeriodInd PeriodInd2 AutoGetHostsNames CardsData CardFltInd " & _
         "DefAgentSrvIP DefAgentTIsDIP DisableAgentUSRConf StepPriorDevide StepPriorMin StepPriorTime StepPriorTraffic SpdCorrK " & _
         "Exclam1 Exclam3 ShowInfoForm InfoStateShow NewVersionNumber PrevShownNewVersion Tips.ShowTipsOfTheDay " & _
-        "Sys.notShowLicense ML MT MW MH Sys.ListFontName Sys.ListFontSize Sys.ListFontStyle Sys.ListBackColor", " ")
+        "ViewMode Sys.notShowLicense ML MT MW MH Sys.ListFontName Sys.ListFontSize Sys.ListFontStyle Sys.ListBackColor", " ")
 
     ' The per-client record that LoadUsersData/LoadUserData copy to Users and SetUSRData copies back.
     Private ReadOnly ClientFields() As String = Split( _
@@ -67,6 +67,7 @@ Module Sys
         Dim FileName As String = ConfPath & "\SpdDirect.xml"
         Dim Root As XElement
         Dim OldReport As String = CashReportText
+        Dim OldViewMode As Boolean = ViewMode
         SyncLock CfgLock
             Try
                 If Not File.Exists(FileName) Then
@@ -120,6 +121,8 @@ Module Sys
             LoadClientsData = Clients.ToArray
         End SyncLock
 
+        ' A service distributes the speed whatever the view mode saved by the settings window.
+        If IamaService Then ViewMode = OldViewMode
         ' The rules of the older reader.
         If RefreshTime < 500 Then RefreshTime = 500
         If RefreshTime > 9999 Then RefreshTime = 9999
