@@ -1558,7 +1558,7 @@ dff:
         Dim Ts As ThreadStart
         Dim Th As Thread
 
-        Dim NtStat As New NetStat(ConstMod.Users(Ind), Nothing)
+        Dim NtStat As New NetStat(Ind, ConstMod.TCP_Worker)
         Ts = New ThreadStart(AddressOf NtStat.GetNetStat)
         Th = New Thread(Ts)
         Th.Start()
