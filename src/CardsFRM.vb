@@ -60,7 +60,7 @@ Public Class CardsFRM
             Next N
 
             For N As Integer = 1 To CInt(CreateCards.PassLen.Text)
-                password.Append(CharsToLogin(RandomIndex(CharsToLogin.Length)))
+                password.Append(CharsToPass(RandomIndex(CharsToPass.Length)))
             Next N
 
             ' Column order: login, password, denomination, remaining balance (starts equal to the

@@ -7,7 +7,7 @@ Module SQL
     ''' Returns a column-major array, result(column, row). It is Nothing on failure or zero rows; a
     ''' successful non-SELECT returns a 1x1 array holding "".
     ''' </summary>
-    Public Function ReadSQL(ByVal SQLtext As String) As String(,)
+    Public Function ReadSQL(ByVal SQLtext As String, ByVal ParamArray Values() As Object) As String(,)
         Dim result(,) As String
         Try
             'экземпляр указывают новый файл
@@ -27,6 +27,7 @@ Module SQL
                 Dim ADAP As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter( _
                     Nothing, Connect)
                 ADAP.SelectCommand.CommandText = SQLtext
+                For Each V As Object In Values : ADAP.SelectCommand.Parameters.AddWithValue("?", V) : Next
                 Dim DSet As DataSet = New DataSet  ' датасэт сейчас пустой
                 ADAP.Fill(DSet, "*")
                 Dim row As Data.DataRow
@@ -49,6 +50,7 @@ Module SQL
             Else
                 Dim objCommand As OleDbCommand
                 objCommand = New OleDbCommand(SQLtext)
+                For Each V As Object In Values : objCommand.Parameters.AddWithValue("?", V) : Next
                 objCommand.Connection = New OleDbConnection(connectStr)
                 objCommand.Connection.Open()
                 objCommand.ExecuteNonQuery()
