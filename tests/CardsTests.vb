@@ -1,0 +1,86 @@
+' The prepaid cards through CardsFRM and SQL.vb, on an SQLite file made from the Cards resource.
+Public Class CardsTests
+    Private ReadOnly Frm As CardsFRM = Global.IxsaVik.My.MyProject.Forms.CardsFRM
+
+    Public Sub New()
+        BasePath = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb")
+        CharsToLogin = New String() {"1", "2"}
+        CharsToPass = New String() {"x", "y"}
+    End Sub
+
+    ' Answers the next modal window (dialog or message box) once it is up.
+    Private Shared Sub Answer(ByVal act As Action(Of Form))
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Modal)
+                               If f IsNot Nothing Then t.Stop() : act(f)
+                           End Sub
+        t.Start()
+    End Sub
+
+    Private Shared Sub AddCard(ByVal login As String, ByVal activated As String)
+        SQL.ReadSQL("INSERT INTO Cards VALUES (?, 'p', '10', '10', ?, '', '', 'Рублей', '')", login, activated)
+    End Sub
+
+    <Fact>
+    Public Sub CreatedCardsHaveConfiguredLengthsAndCharacters()
+        CardsData(0) = "3" : CardsData(1) = "50" : CardsData(2) = "0" : CardsData(3) = "6" : CardsData(4) = "4" : CardsData(5) = ""
+        Answer(Sub(f) CType(f, CreateCards).Button1.PerformClick())
+        Frm.NewCard.PerformClick()
+        Dim rows(,) As String = SQL.ReadSQL("SELECT CardLogin, CardPassword, CardPar2, ActivateDate FROM Cards")
+        Assert.Equal(3, rows.GetLength(1))
+        For r As Integer = 0 To 2
+            Assert.Matches("^[12]{6}$", rows(0, r))
+            Assert.Matches("^[xy]{4}$", rows(1, r))
+            Assert.Equal("50", rows(2, r))
+            Assert.Equal("", rows(3, r))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub UnusedAndUsedFiltersSplitByActivateDate()
+        AddCard("A1", "") : AddCard("A2", "") : AddCard("B1", "01.01.2024")
+        Frm.НеиспользованныеToolStripMenuItem_Click(Nothing, Nothing)
+        Assert.Equal(2, Frm.CardsList.VirtualListSize)
+        Frm.ИспользованныеToolStripMenuItem_Click(Nothing, Nothing)
+        Assert.Equal(1, Frm.CardsList.VirtualListSize)
+        Assert.Equal("B1", Frm.CardsList.Items(0).Text)
+        Frm.ВсеКартыToolStripMenuItem_Click(Nothing, Nothing)
+        Assert.Equal(3, Frm.CardsList.VirtualListSize)
+    End Sub
+
+    <Fact>
+    Public Sub EditChangesValueCurrencyAndGroup()
+        MonitorGroups = New String() {"VIP"}
+        AddCard("E1", "")
+        Frm.ToolStripButton2.PerformClick()
+        Frm.CardsList.SelectedIndices.Add(0)
+        Answer(Sub(f)
+                   Dim d As CardsEdit = CType(f, CardsEdit)
+                   d.Par.Text = "77" : d.CashNameCombo.SelectedIndex = 1 : d.LinkedTo.Text = "VIP"
+                   d.DialogResult = DialogResult.OK
+               End Sub)
+        Frm.ИзменитьToolStripMenuItem.PerformClick()
+        Dim rows(,) As String = SQL.ReadSQL("SELECT CardPar2, MoneyType, LinkedTo FROM Cards")
+        Assert.Equal({"77", "Дней", "VIP"}, {rows(0, 0), rows(1, 0), rows(2, 0)})
+    End Sub
+
+    <Fact>
+    Public Sub DeleteRemovesSelectedRows()
+        AddCard("D1", "") : AddCard("D2", "") : AddCard("D3", "")
+        Frm.ToolStripButton2.PerformClick()
+        Frm.CardsList.SelectedIndices.Add(0)
+        Frm.CardsList.SelectedIndices.Add(2)
+        Answer(Sub(f) f.DialogResult = DialogResult.Yes)
+        Frm.ToolStripButton1.PerformClick()
+        Dim rows(,) As String = SQL.ReadSQL("SELECT CardLogin FROM Cards")
+        Assert.Equal(1, rows.GetLength(1))
+        Assert.Equal("D2", rows(0, 0))
+    End Sub
+
+    <Fact>
+    Public Sub RefusedStatementGivesNothingAndStatus()
+        Assert.Null(SQL.ReadSQL("UPDATE NoSuchTable SET x = 1"))
+        Assert.StartsWith("Ошибка: ", Frm.Status.Text)
+    End Sub
+End Class
