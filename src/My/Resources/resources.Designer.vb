@@ -472,6 +472,16 @@ Namespace My.Resources
         End Property
         
         '''<summary>
+        '''  Looks up a localized resource of type System.Byte[].
+        '''</summary>
+        Friend ReadOnly Property TIsDsvc() As Byte()
+            Get
+                Dim obj As Object = ResourceManager.GetObject("TIsDsvc", resourceCulture)
+                Return CType(obj,Byte())
+            End Get
+        End Property
+        
+        '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
         Friend ReadOnly Property undo() As System.Drawing.Bitmap
