@@ -7,11 +7,11 @@ Imports System.Threading
 '''   и ставит ширину канала LineRx (LineTx в прежней пропорции к LineRx);
 ''' - MonitorSpeed: каждые MonitorSpeedPeriod минут скачивает MonitorSpeedRequest;
 ''' - InetCheck: раз в минуту проверяет, что Интернет отвечает, и пишет в лог смену состояния.
-''' Каждый замер пишется строкой "дата||канал||Кбит/сек." в ConfPath &amp; SpeedLog
-''' (первая вкладка LogsForm).
+''' Каждый замер пишется строкой "дата || канал || N Кбит/сек." в ConfPath &amp; SpeedLog
+''' (= LogsForm.SpdLogName, первая вкладка LogsForm).
 ''' </summary>
 Public Class ThreadSpeed
-    Public Const SpeedLog As String = "\Speed.log"
+    Public Const SpeedLog As String = "\SpdLine.log"
     Private LastMeasure As Date = Date.MinValue
     Private LastMonitor As Date = Date.MinValue
     Private LastInetCheck As Date = Date.MinValue
@@ -78,7 +78,7 @@ Public Class ThreadSpeed
             Measure = CInt(Total * 8 / 1000 / Math.Max(Sw.Elapsed.TotalSeconds, 0.001))
 
             FileOpen(91, ConfPath & SpeedLog, OpenMode.Append, OpenAccess.Write, OpenShare.Shared)
-            PrintLine(91, Date.Now & "||" & LinesName(CurLine) & "||" & Measure)
+            PrintLine(91, Date.Now & " || " & LinesName(CurLine) & " || " & Measure & " Кбит/сек.")
             FileClose(91)
         Catch ex As Exception
             FileClose(91)
