@@ -496,6 +496,7 @@ Step3:
         writer.WriteStartAttribute("BillState")
         writer.WriteValue(UState)
         writer.WriteEndAttribute()
+        writer.WriteEndDocument()
         writer.Flush()
         Srv.UpdateList(3, UserList.ToString)
     End Sub
