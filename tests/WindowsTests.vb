@@ -1,0 +1,75 @@
+Imports System.Drawing
+
+' The windows of issue 5, driven through their own code (run under xvfb).
+Public Class WindowsTests
+
+    Private Shared Function NewConfPath() As String
+        Dim P As String = Path.Combine(Path.GetTempPath(), "ixsavik-win-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(P)
+        ConstMod.ConfPath = P
+        Return P
+    End Function
+
+    <Fact>
+    Public Sub LogsFormShowsTheLinesOfEachLogFile()
+        Dim P As String = NewConfPath()
+        ConstMod.LogSuffix = "\SpdDirect.log"
+        File.WriteAllLines(Path.Combine(P, "SpdLine.log"), {"10:00 12000/3000"})
+        File.WriteAllLines(Path.Combine(P, "Debug.log"), {"lim1", "lim2"})
+        File.WriteAllLines(Path.Combine(P, "SpdDirect.log"), {"prog"})
+        File.WriteAllLines(Path.Combine(P, "SpdDirectSVC.log"), {"svc1", "", "svc2"})
+        Dim F As New LogsForm
+        F.Show()
+        Assert.Equal({"10:00 12000/3000"}, F.SpdList.Items.Cast(Of String).ToArray)
+        Assert.Equal({"lim1", "lim2"}, F.Log1.Lines)
+        Assert.Equal({"prog"}, F.Log2.Lines)
+        Assert.Equal({"svc1", "", "svc2"}, F.Log3.Lines)
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub InformerFoldStateIsWhatInfoStateShowKeeps()
+        Dim F As New InfoForm
+        F.Show()
+        Dim WasOpen As Boolean = F.GroupBox2.Height > 50
+        F.GroupBox2_DoubleClick(F, Nothing)
+        Assert.Equal(Not WasOpen, ConstMod.InfoStateShow(1))
+        Assert.Equal(ConstMod.InfoStateShow(1), F.GroupBox2.Height > 50)
+        F.GroupBox2_DoubleClick(F, Nothing)
+        Assert.Equal(WasOpen, ConstMod.InfoStateShow(1))
+        Assert.Equal(WasOpen, F.GroupBox2.Height > 50)
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub WizardValuesReachTheSavedSettings()
+        NewConfPath()
+        Dim W As New Wiz
+        W.Show()
+        W.SrvText.Text = "127.0.0.1"
+        W.SrvLogin.Text = "apiuser"
+        W.PassText.Text = "secret"
+        W.Button1.PerformClick()
+        Assert.Equal(DialogResult.OK, W.DialogResult)
+        ConstMod.SrvIp = "" : ConstMod.APILogin = "" : ConstMod.APIPass = ""
+        Assert.True(Sys.ReadCFG())
+        Assert.Equal("127.0.0.1", ConstMod.SrvIp)
+        Assert.Equal("apiuser", ConstMod.APILogin)
+        Assert.Equal("secret", ConstMod.APIPass)
+    End Sub
+
+    <Fact>
+    Public Sub CheckImageLoadsAnExistingPictureAndLeavesTheBoxEmptyForAMissingFile()
+        Dim P As String = NewConfPath()
+        Dim Pic As String = Path.Combine(P, "CardImg.dat")
+        Using B As New Bitmap(7, 5)
+            B.Save(Pic, Imaging.ImageFormat.Png)
+        End Using
+        Dim Box As New PictureBox
+        AgentDesigner.CheckImage(Pic, Box, False)
+        Assert.Equal(New Size(7, 5), Box.Image.Size)
+        Box.Image = Nothing
+        AgentDesigner.CheckImage(Path.Combine(P, "none.dat"), Box, False)
+        Assert.Null(Box.Image)
+    End Sub
+End Class
