@@ -1,11 +1,19 @@
 ' The prepaid cards through CardsFRM and SQL.vb, on an SQLite file made from the Cards resource.
 Public Class CardsTests
+    Implements IDisposable
     Private ReadOnly Frm As CardsFRM = Global.IxsaVik.My.MyProject.Forms.CardsFRM
 
+    ' The list selects only once the window is up, as from the toolbar's "Карточки".
     Public Sub New()
         BasePath = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb")
         CharsToLogin = New String() {"1", "2"}
         CharsToPass = New String() {"x", "y"}
+        Frm.Show()
+        Application.DoEvents()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Frm.Close()
     End Sub
 
     ' Answers the next modal window (dialog or message box) once it is up.
