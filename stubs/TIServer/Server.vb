@@ -11,17 +11,18 @@
 '     <AdvAttrDefList><AdvAttrDef ID="100" DisplayName="Ф.И.О." /></AdvAttrDefList>
 '     <UserList>
 '       <UserItem GUID="{U1}" DisplayName="Ivanov" Group="{G1}" BillState="2" Balance="150.00" AllCash="200.00"
-'                 Date1="2026-01-01T00:00:00" Date2="" LastTrafficActive="2026-01-01T10:00:00" UserIPAddr="10.0.0.2">
+'                 Date1="2026-01-01T00:00:00" Date2="" LastTrafficActive="2026-01-01T10:00:00" UserIPAddr="127.0.0.11">
 '         <StatTariff BillTraffic="12.50" RxBytes="0" TxBytes="0" RxCacheBytes="0" />
 '         <AdvAttrList><UserAttrItem DisplayName="Ф.И.О.">Иванов И. И.</UserAttrItem></AdvAttrList>
-'         <NetStatList><NetStat PeerIP="8.8.8.8" PeerPort="53" RxBytes="10" TxBytes="5" LastActive="..." RxCost="0" TxCost="0" /></NetStatList>
+'         <NetStatList><NetStat PeerIP="127.0.0.53" PeerPort="53" RxBytes="10" TxBytes="5" LastActive="..." RxCost="0" TxCost="0" /></NetStatList>
 '       </UserItem>
 '     </UserList>
-'     <WhoIs IP="8.8.8.8" Kind="0">text</WhoIs>
+'     <WhoIs IP="127.0.0.53" Kind="0">text</WhoIs>
 '   </TIServer>
-' A client's missing attributes take the values in Defaults. BillState: 0 stopped, 1 paused,
-' 2 working. Money is kept and written as n.nn with a decimal point; Balance is AllCash (the
-' credited total) less what was spent. Date2 "" means no end; LastTrafficActive "" means never.
+' A missing GUID is made at load; a client's other missing attributes take the values in
+' Defaults. BillState: 0 stopped, 1 paused, 2 working. Money is kept and written as n.nn with a
+' decimal point; Balance is AllCash (the credited total) less what was spent. Date2 "" means no
+' end; LastTrafficActive "" means never.
 ' BandwidthDef other than 0 ("default speed") makes the server refuse the client's own limits
 ' (BandwidthIn/BandwidthOut, TI1 ids 31/32).
 Imports System.Globalization
@@ -72,6 +73,9 @@ Public Class ApiServer
         For Each L As String In {"UserGroupList", "UserList"}
             If D.DocumentElement.Item(L) Is Nothing Then D.DocumentElement.AppendChild(D.CreateElement(L))
         Next
+        For Each G As XmlElement In D.DocumentElement.SelectNodes("UserGroupList/UserGroupItem")
+            If G.GetAttribute("GUID") = "" Then G.SetAttribute("GUID", NewGUID())
+        Next
         For Each U As XmlElement In D.DocumentElement.SelectNodes("UserList/UserItem")
             Complete(U)
         Next
@@ -80,6 +84,7 @@ Public Class ApiServer
 
     ''' <summary>Fills a client's missing attributes and writes its money as n.nn.</summary>
     Private Shared Sub Complete(ByVal U As XmlElement)
+        If U.GetAttribute("GUID") = "" Then U.SetAttribute("GUID", NewGUID())
         If Not U.HasAttribute("AllCash") Then U.SetAttribute("AllCash", U.GetAttribute("Balance"))
         For i As Integer = 0 To Defaults.GetLength(0) - 1
             If Not U.HasAttribute(Defaults(i, 0)) Then U.SetAttribute(Defaults(i, 0), Defaults(i, 1))
@@ -429,6 +434,10 @@ Public Class ApiServer
 #End Region
 
 #Region "Store"
+    Private Shared Function NewGUID() As String
+        Return "{" & Guid.NewGuid.ToString.ToUpper & "}"
+    End Function
+
     Private Function Groups() As XmlNodeList
         Return Doc.DocumentElement.SelectNodes("UserGroupList/UserGroupItem")
     End Function
@@ -454,7 +463,6 @@ Public Class ApiServer
 
     Private Function NewClient(ByVal Name As String) As XmlElement
         Dim U As XmlElement = Doc.CreateElement("UserItem")
-        U.SetAttribute("GUID", "{" & Guid.NewGuid.ToString.ToUpper & "}")
         Rename(U, Name)
         Complete(U)
         Doc.DocumentElement.Item("UserList").AppendChild(U)

@@ -1,0 +1,151 @@
+Imports System.Globalization
+Imports System.Xml.Linq
+
+' The program's work with the Traffic Inspector server, in TI1 and TI2 mode, against the server's
+' stand-in (stubs/TIServer) on a data file each test writes.
+Public Class TIServerTests
+    Private Const G1 As String = "{6A0F0001-0000-4000-8000-000000000001}"
+    Private Const G2 As String = "{6A0F0001-0000-4000-8000-000000000002}"
+    Private Data As String
+
+    ' Seeds the server (groups Офис and Гости; Ivanov active with 150.00 of 200.00 and his own
+    ' limits 64/32, Petrov with nothing left, Guest on the server's default speed) and connects.
+    Private Sub Connect(ByVal V2 As Boolean, Optional ByVal Pass As String = "secret")
+        ConfPath = Path.Combine(Path.GetTempPath(), "ixsavik-ti-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(ConfPath)
+        Data = Path.Combine(ConfPath, "TIServer.xml")
+        Dim Seed = <TIServer Login="admin" Password="secret">
+                       <UserGroupList>
+                           <UserGroupItem GUID=<%= G1 %> DisplayName="Офис"/>
+                           <UserGroupItem GUID=<%= G2 %> DisplayName="Гости"/>
+                       </UserGroupList>
+                       <UserList>
+                           <UserItem DisplayName="Ivanov" Group=<%= G1 %> BillState="2" Balance="150.00" AllCash="200.00"
+                               LastTrafficActive=<%= Date.Now.ToString("s") %> UserIPAddr="127.0.0.11" BandwidthIn="64" BandwidthOut="32">
+                               <AdvAttrList><UserAttrItem DisplayName="Ф.И.О.">Иванов И. И.</UserAttrItem></AdvAttrList>
+                           </UserItem>
+                           <UserItem DisplayName="Petrov" Group=<%= G1 %> BillState="2" Balance="0.00"/>
+                           <UserItem DisplayName="Guest" Group=<%= G2 %> BillState="2" BandwidthDef="1"/>
+                       </UserList>
+                   </TIServer>
+        Seed.Save(Data)
+        Environment.SetEnvironmentVariable("TISERVER_DATA", Data)
+        SrvIp = "127.0.0.1" : APIPass = Pass
+        APILogin = If(V2, "admin", "Только для ТИ v.2.0.0")
+        Users = Nothing : MonitorGroups = {""} : GroupsWeight = {{"Офис"}, {"1"}}
+        LinesName(0) = "Main" : LineRx(0) = 1000 : LineTx(0) = 1000
+        MGroupsToLines = {{"Офис", "Гости"}, {"Main", "Main"}}
+        GoodDecimalSeparator = CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator : BadDecimalSeparator = ""
+        ConnectError = "" : ErrWhenConnect = False
+        If BG_Worker Is Nothing Then BG_Worker = New TIthread
+        BG_Worker.ConnectToSrv2()
+    End Sub
+
+    Private Shared Function State(ByVal Name As String) As Object()
+        Return Srv.APIGetUserState(Name)
+    End Function
+
+    Private Shared Function Limits(ByVal Name As String) As Integer()
+        Return CType(Srv.APIGetAttr(3, Name, New Integer() {31, 32}), Object()).Select(Function(v) CInt(v)).ToArray
+    End Function
+
+    ' Answers the next modal window once it is up.
+    Private Shared Sub Answer(ByVal Act As Action(Of Form))
+        Dim T As New Timer With {.Interval = 50}
+        AddHandler T.Tick, Sub()
+                               Dim F As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Modal)
+                               If F IsNot Nothing Then T.Stop() : Act(F)
+                           End Sub
+        T.Start()
+    End Sub
+
+    <Theory, InlineData(False), InlineData(True)>
+    Public Sub ConnectReadsTheServersClientsAndGroups(ByVal V2 As Boolean)
+        Connect(V2)
+        Assert.Equal(2, ConnectState)
+        Assert.Equal(V2, TI2)
+        Assert.Equal({"Офис", "Гости"}, AllGroups)
+        Assert.Equal(3, Users.Length)
+        Dim U = Users(TICore.FindUserIndex("Ivanov"))
+        Assert.Equal("Офис", U.ClientGroup)
+        Assert.Equal(150.0, U.Cash)
+        Assert.Equal("127.0.0.11", U.IP)
+        Assert.True(U.isConnected)
+        Assert.Equal("Иванов И. И.", U.FIO)
+    End Sub
+
+    <Fact>
+    Public Sub WrongPasswordIsRefused()
+        Connect(True, "wrong")
+        Assert.Equal(0, ConnectState)
+        Assert.True(ErrWhenConnect)
+        Assert.Contains("пароль", ConnectError)
+    End Sub
+
+    ' Guest's limits are refused (default speed), which the warning button shows; disconnecting
+    ' gives Ivanov his own limits back.
+    <Theory, InlineData(False), InlineData(True)>
+    Public Sub CalculatedLimitsReachTheServerAndAreGivenBack(ByVal V2 As Boolean)
+        Connect(V2)
+        IamaSVSlister = False : SaveSpeed = False : ComfortSurfing = False : RezervForSleeped = False : NumToRefreshUsersLitits = 0
+        For i As Integer = 0 To Users.Length - 1
+            Users(i).TopRx = 400 : Users(i).TopTx = 200
+        Next
+        Users(TICore.FindUserIndex("Ivanov")).CurRx = 500 * 128
+        BG_Worker.CalculateLimits(0)
+        Assert.Equal({400, 200}, Limits("Ivanov"))
+        Assert.Equal({400, 200}, Limits("Petrov"))
+        Assert.True(Users(TICore.FindUserIndex("Guest")).CantWrite)
+        Assert.Equal("Guest", BadUser)
+        Assert.Equal(50, LineBonusRx(0))
+        BG_Worker.SetTILimits()
+        Assert.Equal({64, 32}, Limits("Ivanov"))
+    End Sub
+
+    ' The pause is read back as the program's refresh does before the top-up.
+    <Theory, InlineData(False), InlineData(True)>
+    Public Sub PauseAndTopUpReachTheServer(ByVal V2 As Boolean)
+        Connect(V2)
+        BG_Worker.StopAndSaveMoney(TICore.FindUserIndex("Petrov"))
+        BG_Worker.GetUsers()
+        Assert.Equal(1, Users(TICore.FindUserIndex("Petrov")).State)
+        Layout.AddCash({"Petrov"}, "50", True)
+        Assert.Equal(1, CInt(State("Petrov")(4)))
+        Assert.Equal(50.0, CDbl(State("Petrov")(19)))
+    End Sub
+
+    <Theory, InlineData(False), InlineData(True)>
+    Public Sub EditedClientMovesToTheChosenGroup(ByVal V2 As Boolean)
+        Connect(V2)
+        Dim F As New AutorizeSettings With {.Text = "Изменение клиента", .Tag = "Ivanov"}
+        F.Show()
+        F.GetInfo()
+        F.GroupsBox.Text = "Гости"
+        F.Button1.PerformClick()
+        Assert.Equal("Гости", State("Ivanov")(2))
+        Assert.Equal("Гости", Users(TICore.FindUserIndex("Ivanov")).ClientGroup)
+    End Sub
+
+    <Theory, InlineData(False), InlineData(True)>
+    Public Sub NewClientIsCreatedAndSaved(ByVal V2 As Boolean)
+        Connect(V2)
+        Dim F As New AutorizeSettings With {.Text = "Создание клиента"}
+        F.Show()
+        F.NameText.Text = "Sidorov" : F.LoginText.Text = "sid" : F.PassText.Text = "p1" : F.IP1Text.Text = "127.0.0.14"
+        Answer(Sub(M) M.Close())
+        F.Button1.PerformClick()
+        Assert.Equal({"Офис", "2"}, {State("Sidorov")(2), CStr(State("Sidorov")(4))})
+        Assert.Equal({"sid", "p1", "127.0.0.14"}, CType(Srv.APIGetAttr(3, "Sidorov", New Integer() {5, 6, 2}), Object()))
+        Assert.Contains("Sidorov", File.ReadAllText(Data))
+        Assert.True(TICore.FindUserIndex("Sidorov") >= 0)
+    End Sub
+
+    <Theory, InlineData(False), InlineData(True)>
+    Public Sub DeletedClientLeavesTheServer(ByVal V2 As Boolean)
+        Connect(V2)
+        Layout.DeleteUsers({"Petrov"}, True)
+        Assert.ThrowsAny(Of Exception)(Function() State("Petrov"))
+        Assert.DoesNotContain("Petrov", File.ReadAllText(Data))
+        Assert.Equal(-1, TICore.FindUserIndex("Petrov"))
+    End Sub
+End Class
