@@ -65,11 +65,11 @@ Public Class WindowsTests
         Using B As New Bitmap(7, 5)
             B.Save(Pic, Imaging.ImageFormat.Png)
         End Using
-        Dim Box As New PictureBox
-        AgentDesigner.CheckImage(Pic, Box, False)
+        Dim Box As New PictureBox, D As New AgentDesigner
+        D.CheckImage(Pic, Box, False)
         Assert.Equal(New Size(7, 5), Box.Image.Size)
         Box.Image = Nothing
-        AgentDesigner.CheckImage(Path.Combine(P, "none.dat"), Box, False)
+        D.CheckImage(Path.Combine(P, "none.dat"), Box, False)
         Assert.Null(Box.Image)
     End Sub
 End Class
