@@ -7,10 +7,26 @@ Public Class ResourcesTests
     <Fact>
     Public Sub EveryFormOpensWithoutResourceError()
         Dim failed As New List(Of String)
+        Dim dir = Path.Combine(Path.GetTempPath(), "ixsavik-res-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(dir)
+        ConstMod.ConfPath = dir : ConstMod.BasePath = dir & "\Cards.mdb"
+        ' Without windir MainFRM takes itself for the service (its check errs and resumes into the GoTo).
+        Environment.SetEnvironmentVariable("windir", dir)
+        ' The licence agreement was accepted on an earlier start (declining it ends the process).
+        Sys.notShowLicense = True
+        ' Message boxes and dialogs that forms open while loading are closed as they come up.
+        Dim closer As New Timer With {.Interval = 300}
+        AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(m) m.Modal).ToList().ForEach(Sub(m) m.Close())
+        closer.Start()
         For Each t In GetType(MainFRM).Assembly.GetTypes()
             If Not GetType(Form).IsAssignableFrom(t) OrElse t.IsAbstract OrElse t.GetConstructor(Type.EmptyTypes) Is Nothing Then Continue For
             Dim f As Form = Nothing
             Try
+                ' A form whose designer reads resources must find its set (SplashForm's New would swallow the error).
+                Dim ic = t.GetMethod("InitializeComponent", BindingFlags.NonPublic Or BindingFlags.Instance)
+                If ic IsNot Nothing AndAlso ic.GetMethodBody().LocalVariables.Any(Function(v) v.LocalType Is GetType(ComponentModel.ComponentResourceManager)) Then
+                    Call New ComponentModel.ComponentResourceManager(t).GetResourceSet(Globalization.CultureInfo.InvariantCulture, True, True)
+                End If
                 f = CType(Activator.CreateInstance(t), Form)
                 f.Show()
                 f.Close()
@@ -23,6 +39,9 @@ Public Class ResourcesTests
             End Try
             If f IsNot Nothing Then f.Dispose()
         Next
+        closer.Dispose()
+        Environment.SetEnvironmentVariable("windir", Nothing)
+        Sys.notShowLicense = False
         Assert.Empty(failed)
     End Sub
 
