@@ -12,8 +12,9 @@ Public Class ResourcesTests
         ConstMod.ConfPath = dir : ConstMod.BasePath = dir & "\Cards.mdb"
         ' Without windir MainFRM takes itself for the service (its check errs and resumes into the GoTo).
         Environment.SetEnvironmentVariable("windir", dir)
-        ' The licence agreement was accepted on an earlier start (declining it ends the process).
-        Sys.notShowLicense = True
+        ' The desktop program, whose licence agreement was accepted on an earlier start (declining
+        ' it ends the process, as does an unlicensed service).
+        ConstMod.IamaService = False : Sys.notShowLicense = True
         ' Message boxes and dialogs that forms open while loading are closed as they come up.
         Dim closer As New Timer With {.Interval = 300}
         AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(m) m.Modal).ToList().ForEach(Sub(m) m.Close())
@@ -40,6 +41,8 @@ Public Class ResourcesTests
             If f IsNot Nothing Then f.Dispose()
         Next
         closer.Dispose()
+        ' Forms that the others opened (default instances such as MainFRM) go too.
+        Application.OpenForms.Cast(Of Form)().ToList().ForEach(Sub(o) o.Dispose())
         Environment.SetEnvironmentVariable("windir", Nothing)
         Sys.notShowLicense = False
         Assert.Empty(failed)
