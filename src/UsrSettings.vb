@@ -67,14 +67,15 @@ Public Class UsrSettings
 
     ''' <summary>
     ''' Ticking opens ChangeTarif for the new group and its date; Cancel there unticks the box.
-    ''' Unticking drops the pending change when the caller saves.
+    ''' Unticking drops the pending change when the caller saves. The group is taken by its Text,
+    ''' the name ChangeTarif also keeps in Tag, since its sorted list can put a Tag on another row.
     ''' </summary>
     Private Sub CheckBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.Click
         On Error Resume Next
         If CheckBox1.Checked = False Then Exit Sub
         ChangeTarif.Tag = Me.Tag
         If ChangeTarif.ShowDialog = Windows.Forms.DialogResult.OK Then
-            ChangeTarifInfo(0) = ChangeTarif.GrpList.SelectedItems(0).Tag
+            ChangeTarifInfo(0) = ChangeTarif.GrpList.SelectedItems(0).Text
             ChangeTarifInfo(1) = ChangeTarif.MonthCalendar1.SelectionStart
             ChangeTarifInfo(2) = ChangeTarif.CheckBox1.Checked
         Else

@@ -1,0 +1,183 @@
+Imports System.Globalization
+
+' The client dialogs (UsrSettings, UsrStat, ToG, CardsEdit) driven through the actions that open
+' them, with the values a user would enter set while each dialog is up, against the TI server
+' stand-in (stubs/TIServer) on a data file each test writes.
+Public Class ClientDialogsTests
+
+    ' Groups Офис and Гости; Ivanov and Petrov work in Офис, Ivanov with 150.00 on his account.
+    Private Shared Sub Connect(ByVal V2 As Boolean)
+        ConfPath = Path.Combine(Path.GetTempPath(), "ixsavik-dlg-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(ConfPath)
+        Dim Data As String = Path.Combine(ConfPath, "TIServer.xml")
+        Dim Seed = <TIServer Login="admin" Password="secret">
+                       <UserGroupList>
+                           <UserGroupItem GUID="{G1}" DisplayName="Офис"/>
+                           <UserGroupItem GUID="{G2}" DisplayName="Гости"/>
+                       </UserGroupList>
+                       <AdvAttrDefList>
+                           <AdvAttrDef ID="100" DisplayName="Ф.И.О."/>
+                           <AdvAttrDef ID="101" DisplayName="Организация"/>
+                       </AdvAttrDefList>
+                       <UserList>
+                           <UserItem DisplayName="Ivanov" Group="{G1}" BillState="2" Balance="150.00" Date1="2026-01-01T00:00:00">
+                               <AdvAttrList><UserAttrItem DisplayName="Ф.И.О.">Иванов И. И.</UserAttrItem></AdvAttrList>
+                           </UserItem>
+                           <UserItem DisplayName="Petrov" Group="{G1}" BillState="2" Date1="2026-01-01T00:00:00"/>
+                       </UserList>
+                   </TIServer>
+        Seed.Save(Data)
+        Environment.SetEnvironmentVariable("TISERVER_DATA", Data)
+        SrvIp = "127.0.0.1" : APIPass = "secret"
+        APILogin = If(V2, "admin", "Только для ТИ v.2.0.0")
+        Users = Nothing : MonitorGroups = {""}
+        GoodDecimalSeparator = CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator : BadDecimalSeparator = ""
+        If BG_Worker Is Nothing Then BG_Worker = New TIthread
+        BG_Worker.ConnectToSrv2()
+        Assert.Equal(2, ConnectState)
+    End Sub
+
+    Private Shared Function Attr(ByVal Name As String, ByVal Id As Integer) As Object
+        Return Srv.APIGetAttr(3, Name, New Integer() {Id})(0)
+    End Function
+
+    Private Shared Function Client(ByVal Name As String) As ConstMod.ClientInfo
+        Return Users(TICore.FindUserIndex(Name))
+    End Function
+
+    ' Acts on the modal windows in turn as each comes up: a step takes the topmost one that is not
+    ' the window the step before acted on (a dialog, then its message box, then the dialog again).
+    ' Steps run posted, so a window a step opens gets the next step.
+    Private Shared Sub Answer(ByVal ParamArray Steps() As Action(Of Form))
+        Dim Queue As New Queue(Of Action(Of Form))(Steps)
+        Dim Last As Form = Nothing
+        Dim T As New Timer With {.Interval = 50}
+        AddHandler T.Tick, Sub()
+                               Dim F As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Modal AndAlso x.Visible)
+                               If F Is Nothing OrElse F Is Last Then Exit Sub
+                               Last = F
+                               If Queue.Count = 1 Then T.Stop()
+                               F.BeginInvoke(Queue.Dequeue(), F)
+                           End Sub
+        T.Start()
+    End Sub
+
+    ' A click as the mouse gives it (CheckBox has no PerformClick).
+    Private Shared Sub Click(ByVal C As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub SettingsOkSetsStateDatesAndGroupChangeOfOneClient()
+        Connect(True)
+        Answer(Sub(f)
+                   Dim d As UsrSettings = CType(f, UsrSettings)
+                   d.RadioButton2.Checked = True
+                   d.Date2.Text = CStr(#12/31/2030#)
+                   Click(d.CheckBox1)
+                   d.Button1.PerformClick()
+               End Sub,
+               Sub(f)
+                   Dim d As ChangeTarif = CType(f, ChangeTarif)
+                   d.GrpList.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Гости").Selected = True
+                   d.Button1.PerformClick()
+               End Sub)
+        Call New UsersCFG({"Ivanov"}).SetUsrStates2()
+        Assert.Equal(1, Srv.APIGetUserState("Ivanov")(4))
+        Assert.Equal(#12/31/2030#, Attr("Ivanov", 12))
+        Assert.Equal(1, Client("Ivanov").State)
+        Assert.Equal("Гости", Client("Ivanov").NewGroupID)
+    End Sub
+
+    <Fact>
+    Public Sub SettingsOkSetsStateAndStartOfSeveralClients()
+        Connect(False)
+        Answer(Sub(f)
+                   Dim d As UsrSettings = CType(f, UsrSettings)
+                   d.RadioButton3.Checked = True
+                   d.Date1.Text = CStr(#1/1/2030#)
+                   d.Button1.PerformClick()
+               End Sub,
+               Sub(f) f.DialogResult = DialogResult.Yes)
+        Call New UsersCFG({"Ivanov", "Petrov"}).SetUsrStates2()
+        For Each Name As String In {"Ivanov", "Petrov"}
+            Assert.Equal(0, Srv.APIGetUserState(Name)(4))
+            Assert.Equal(#1/1/2030#, Attr(Name, 11))
+            Assert.Equal(0, Client(Name).State)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub RefusedDateLeavesClientUnchanged()
+        Connect(True)
+        Answer(Sub(f)
+                   Dim d As UsrSettings = CType(f, UsrSettings)
+                   d.RadioButton3.Checked = True
+                   d.Date2.Text = "31.31.2030"
+                   d.Button1.PerformClick()
+               End Sub,
+               Sub(f) f.DialogResult = DialogResult.OK,
+               Sub(f) CType(f, UsrSettings).Button2.PerformClick())
+        Call New UsersCFG({"Ivanov"}).SetUsrStates2()
+        Assert.Equal(2, Srv.APIGetUserState("Ivanov")(4))
+        Assert.Equal(2, Client("Ivanov").State)
+    End Sub
+
+    ' The list showed 170 before the move; the server's balance after it is 150. Ticking "Не
+    ' пересчитывать баланс" credits the difference back, leaving it clear keeps the server's.
+    <Theory, InlineData(True, 170.0), InlineData(False, 150.0)>
+    Public Sub GroupMoveKeepsOrRecalculatesTheBalance(ByVal NoRecalc As Boolean, ByVal Balance As Double)
+        Connect(NoRecalc)
+        Users(TICore.FindUserIndex("Ivanov")).Cash = 170
+        Answer(Sub(f)
+                   Dim d As ToG = CType(f, ToG)
+                   d.GrpList.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Гости").Selected = True
+                   d.CheckBox1.Checked = NoRecalc
+                   d.Button1.PerformClick()
+               End Sub)
+        Layout.SetUsrGroup({"Ivanov"})
+        Assert.Equal("{G2}", Attr("Ivanov", 7))
+        Assert.Equal(Balance, Attr("Ivanov", 48))
+        Assert.Equal(NoRecalc, NoRecalculateCash)
+    End Sub
+
+    <Fact>
+    Public Sub StatSavesEditedAttributesAndNote()
+        Connect(False)
+        Answer(Sub(f)
+                   Dim d As UsrStat = CType(f, UsrStat)
+                   d.ORG.Text = "ООО Ромашка"
+                   d.PrimText.Text = "Звонить после 18"
+                   d.Button1.PerformClick()
+               End Sub)
+        Call New UsersCFG({"Ivanov"}).ShowUsrStat()
+        Dim Adv As String = Srv.getadvattr(Client("Ivanov").GUID)
+        Assert.Contains(">ООО Ромашка<", Adv)
+        Assert.Contains(">Иванов И. И.<", Adv)
+        Assert.Equal("Звонить после 18", Attr("Ivanov", 1))
+    End Sub
+
+    <Fact>
+    Public Sub CardEditTakesOnlyANumberAsBalance()
+        BasePath = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb")
+        MonitorGroups = {"VIP"}
+        SQL.ReadSQL("INSERT INTO Cards VALUES ('C1', 'p', '10', '10', '', '', '', 'Рублей', '')")
+        Dim Frm As CardsFRM = Global.IxsaVik.My.MyProject.Forms.CardsFRM
+        Frm.Show()
+        Frm.CardsList.SelectedIndices.Add(0)
+        Answer(Sub(f)
+                   CType(f, CardsEdit).Par.Text = "десять"
+                   CType(f, CardsEdit).Button1.PerformClick()
+               End Sub,
+               Sub(f) f.DialogResult = DialogResult.OK,
+               Sub(f)
+                   Dim d As CardsEdit = CType(f, CardsEdit)
+                   d.Par.Text = "7" : d.CashNameCombo.SelectedIndex = 1 : d.LinkedTo.Text = "VIP"
+                   d.Button1.PerformClick()
+               End Sub)
+        Frm.ИзменитьToolStripMenuItem.PerformClick()
+        Frm.Hide()
+        Dim Rows(,) As String = SQL.ReadSQL("SELECT CardPar2, MoneyType, LinkedTo FROM Cards")
+        Assert.Equal({"7", "Дней", "VIP"}, {Rows(0, 0), Rows(1, 0), Rows(2, 0)})
+    End Sub
+End Class
