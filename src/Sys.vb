@@ -304,7 +304,8 @@ Module Sys
         If SortDirectional > 0 Then F.UsrList.Sorting = SortDirectional
         NotChange = True
         For I As Integer = 0 To F.UsrList.Columns.Count - 1
-            F.UsrList.Columns(I).DisplayIndex = ColumnsIndex(I)
+            ' Only a saved order (each place once) is applied; all zeros would reverse the columns.
+            If ColumnsIndex.Take(F.UsrList.Columns.Count).Distinct.Count = F.UsrList.Columns.Count Then F.UsrList.Columns(I).DisplayIndex = ColumnsIndex(I)
             If NotShowColumns(I) Then
                 F.UsrList.Columns(I).Width = 0
             Else
