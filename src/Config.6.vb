@@ -257,5 +257,23 @@ Partial Public Class Config
             key.DeleteValue("TI speed Director (in " & Mode & ")", False)
         End If
     End Sub
+    Private Sub Button14_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button14.Click
+        Dim d As New OpenFileDialog
+        d.InitialDirectory = ConfPath & "\Backup"
+        d.Filter = "Бэкап конфигурации (SpdDirect_*.xml)|SpdDirect_*.xml"
+        If d.ShowDialog = Windows.Forms.DialogResult.OK Then RestoreBackup(d.FileName)
+    End Sub
+
+    ''' <summary>Puts a daily copy back as the settings file, reads it and shows it.</summary>
+    Public Sub RestoreBackup(ByVal FileName As String)
+        Try
+            IO.File.Copy(FileName, ConfPath & "\SpdDirect.xml", True)
+            ReadCFG()
+            PerformLayout()
+            MsgBox("Конфигурация восстановлена", MsgBoxStyle.Information)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        End Try
+    End Sub
 #End Region
 End Class

@@ -191,7 +191,17 @@ Module Sys
                 If UseCFGbackup And File.Exists(FileName) Then
                     Directory.CreateDirectory(ConfPath & "\Backup")
                     Dim Bak As String = ConfPath & "\Backup\SpdDirect_" & Today.ToString("yyyy-MM-dd", Inv) & ".xml"
-                    If Not File.Exists(Bak) Then File.Copy(FileName, Bak)
+                    If Not File.Exists(Bak) Then
+                        File.Copy(FileName, Bak)
+                        ' ArchiveBackup also packs the copy with WinRAR where it is installed.
+                        If ArchiveBackup Then
+                            Try
+                                Shell("""" & Environ("ProgramFiles") & "\WinRAR\WinRAR.exe"" a -ep """ & Bak & ".rar"" """ & Bak & """", AppWinStyle.Hide)
+                            Catch ex As Exception
+                                CfgLog("WinRAR: " & ex.Message)
+                            End Try
+                        End If
+                    End If
                 End If
                 Dim WS As New Xml.XmlWriterSettings With {.Indent = True, .NewLineHandling = Xml.NewLineHandling.Entitize}
                 Using S As FileStream = File.Create(FileName), W As Xml.XmlWriter = Xml.XmlWriter.Create(S, WS)
