@@ -203,6 +203,7 @@ Partial Public Class Config
 
         ActMT.Visible = Not MTKey
         MTSrvPort.Text = MTPort
+        NeedMTReconnect = False ' the fields now hold the saved settings; filling them in one by one is no edit
 
         Label47.Text = MT_USR_LIM
         Label48.Left = Label47.Left + Label47.Width

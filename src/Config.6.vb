@@ -186,7 +186,7 @@ Partial Public Class Config
     ''' Keeps the dependent controls' state current: the archive option follows the backup, the
     ''' MikroTik settings follow their check boxes, the balancing box is coloured like the others.
     ''' </summary>
-    Private Sub DependentControls(ByVal sender As Object, ByVal e As EventArgs) Handles QuickTimer.Tick, BackUP.CheckedChanged, BackUP.Click, Aback.CheckedChanged, MTEnableCheck.CheckedChanged, MTUseSyncClients.CheckedChanged, BalanceCheck.CheckedChanged, InetCheckBox.Click, WebCards.CheckedChanged, WebCards.Click
+    Private Sub DependentControls(ByVal sender As Object, ByVal e As EventArgs) Handles QuickTimer.Tick, BackUP.CheckedChanged, BackUP.Click, Aback.CheckedChanged, Aback.Click, MTEnableCheck.CheckedChanged, MTUseSyncClients.CheckedChanged, BalanceCheck.CheckedChanged, InetCheckBox.Click, WebCards.CheckedChanged, WebCards.Click
         Aback.Enabled = BackUP.Checked
         MTArea.Enabled = MTEnableCheck.Checked
         SyncArea.Enabled = MTUseSyncClients.Checked

@@ -48,7 +48,7 @@ Public Class ClientDialogsTests
     ' Acts on the modal windows in turn as each comes up: a step takes the topmost one that is not
     ' the window the step before acted on (a dialog, then its message box, then the dialog again).
     ' Steps run posted, so a window a step opens gets the next step.
-    Private Shared Sub Answer(ByVal ParamArray Steps() As Action(Of Form))
+    Friend Shared Sub Answer(ByVal ParamArray Steps() As Action(Of Form))
         Dim Queue As New Queue(Of Action(Of Form))(Steps)
         Dim Last As Form = Nothing
         Dim T As New Timer With {.Interval = 50}
@@ -63,7 +63,7 @@ Public Class ClientDialogsTests
     End Sub
 
     ' A click as the mouse gives it (CheckBox has no PerformClick).
-    Private Shared Sub Click(ByVal C As Control)
+    Friend Shared Sub Click(ByVal C As Control)
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C, {EventArgs.Empty})
     End Sub
 

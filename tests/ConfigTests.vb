@@ -1,0 +1,85 @@
+' The settings window (issue 13) opened as the main window's menu opens it, in a temporary
+' ConfPath with one group and one channel; message boxes are answered with ClientDialogsTests.Answer.
+Public Class ConfigTests
+
+    Public Sub New()
+        ConfPath = Path.Combine(Path.GetTempPath(), "ixsavik-cfg-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(ConfPath)
+        Environment.SetEnvironmentVariable("windir", ConfPath)
+        IamaService = False : SrvIp = "" : SleepGane = 10 : UseCFGbackup = False : UseMikroTik = False
+        AllGroups = {"Офис"} : MonitorGroups = {"Офис"} : Users = {} : GroupsWeight = New String(,) {{"Офис"}, {"1"}}
+        LinesName = New String(19) {} : LinesName(0) = "Основной" : LinesNum = 1 : CurLine = 0
+    End Sub
+
+    Private Shared Function Open() As Config
+        Dim F As Config = Global.IxsaVik.My.MyProject.Forms.Config
+        F.Show()
+        Return F
+    End Function
+
+    ' Opening and OK leave the router link alone; an edited router field makes OK reconnect.
+    <Fact>
+    Public Sub MikroTikFieldEditMakesOkReconnect()
+        MT_Connected = True
+        Open().Button1.PerformClick()
+        Assert.True(MT_Connected)
+        Dim F As Config = Open()
+        F.MTSrvText.Text = "127.0.0.1"
+        F.Button1.PerformClick()
+        Assert.False(MT_Connected)
+        Assert.Equal("127.0.0.1", MikroTikSrvIP)
+    End Sub
+
+    ' BackUP enables Aback; OK's save keeps the day's copy of the previous file, which
+    ' RestoreBackup (Button14) puts back, reads and shows.
+    <Fact>
+    Public Sub DailyBackupIsKeptAndRestored()
+        RefreshTime = 3000 : Sys.SaveCFG()
+        Dim F As Config = Open()
+        ClientDialogsTests.Click(F.BackUP)
+        Assert.True(F.Aback.Enabled)
+        F.RefreshTimeText.Text = "4000"
+        F.Button1.PerformClick()
+        Assert.Equal(4000, RefreshTime)
+        Dim Bak As String = Directory.GetFiles(Path.Combine(ConfPath, "Backup")).Single
+        F = Open()
+        ClientDialogsTests.Answer(Sub(m) m.DialogResult = DialogResult.OK)
+        F.RestoreBackup(Bak)
+        Assert.Equal(3000, RefreshTime)
+        Assert.Equal("3000", F.RefreshTimeText.Text)
+        F.Close()
+    End Sub
+
+    ' Two channels added (Enter in ComboBox1), one deleted (Button11), a switch back to the first
+    ' before its speed is typed: OK saves the names and each channel's speed.
+    <Fact>
+    Public Sub ChannelsAddedDeletedAndSwitchedAreSaved()
+        Dim F As Config = Open()
+        Dim KeyDown = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        ClientDialogsTests.Answer(Enumerable.Repeat(Of Action(Of Form))(Sub(m) m.DialogResult = DialogResult.Yes, 5).ToArray)
+        For Each Name As String In {"Резерв", "Запас"}
+            F.ComboBox1.Text = Name
+            KeyDown.Invoke(F.ComboBox1, {New KeyEventArgs(Keys.Enter)})
+        Next
+        F.ComboBox1.Text = "Запас"
+        F.Button11.PerformClick()
+        F.ComboBox1.SelectedIndex = 0
+        F.RxText.Text = "1024"
+        F.Button1.PerformClick()
+        LinesName = New String(19) {} : LineRx(0) = 0 : LineRx(1) = 0
+        Sys.ReadCFG()
+        Assert.Equal({"Основной", "Резерв", ""}, LinesName.Take(3).ToArray)
+        Assert.Equal({1024, 0}, LineRx.Take(2).ToArray)
+    End Sub
+
+    ' An unlicensed copy (Затык, the default) refuses the full-version option.
+    <Fact>
+    Public Sub UnlicensedCopyCannotSwitchOnGroupLimits()
+        Assert.True(Затык)
+        Dim F As Config = Open()
+        ClientDialogsTests.Click(F.CheckBox17)
+        Assert.False(F.CheckBox17.Checked)
+        F.Button1.PerformClick()
+        Assert.False(LimitsFromGroup)
+    End Sub
+End Class
