@@ -39,7 +39,7 @@ Module Sys
         "SortDirectional1 SortDirectional2 SortDirectional3 PeriodInd PeriodInd2 AutoGetHostsNames CardsData CardFltInd " & _
         "DefAgentSrvIP DefAgentTIsDIP DisableAgentUSRConf StepPriorDevide StepPriorMin StepPriorTime StepPriorTraffic SpdCorrK " & _
         "Exclam1 Exclam3 ShowInfoForm InfoStateShow NewVersionNumber PrevShownNewVersion Tips.ShowTipsOfTheDay " & _
-        "Sys.notShowLicense ML MT MW MH Sys.ListFontName Sys.ListFontSize Sys.ListFontStyle Sys.ListBackColor", " ")
+        "ViewMode Sys.notShowLicense ML MT MW MH Sys.ListFontName Sys.ListFontSize Sys.ListFontStyle Sys.ListBackColor", " ")
 
     ' The per-client record that LoadUsersData/LoadUserData copy to Users and SetUSRData copies back.
     Private ReadOnly ClientFields() As String = Split( _
@@ -67,6 +67,7 @@ Module Sys
         Dim FileName As String = ConfPath & "\SpdDirect.xml"
         Dim Root As XElement
         Dim OldReport As String = CashReportText
+        Dim OldViewMode As Boolean = ViewMode
         SyncLock CfgLock
             Try
                 If Not File.Exists(FileName) Then
@@ -120,6 +121,8 @@ Module Sys
             LoadClientsData = Clients.ToArray
         End SyncLock
 
+        ' A service distributes the speed whatever the view mode saved by the settings window.
+        If IamaService Then ViewMode = OldViewMode
         ' The rules of the older reader.
         If RefreshTime < 500 Then RefreshTime = 500
         If RefreshTime > 9999 Then RefreshTime = 9999
@@ -188,7 +191,17 @@ Module Sys
                 If UseCFGbackup And File.Exists(FileName) Then
                     Directory.CreateDirectory(ConfPath & "\Backup")
                     Dim Bak As String = ConfPath & "\Backup\SpdDirect_" & Today.ToString("yyyy-MM-dd", Inv) & ".xml"
-                    If Not File.Exists(Bak) Then File.Copy(FileName, Bak)
+                    If Not File.Exists(Bak) Then
+                        File.Copy(FileName, Bak)
+                        ' ArchiveBackup also packs the copy with WinRAR where it is installed.
+                        If ArchiveBackup Then
+                            Try
+                                Shell("""" & Environ("ProgramFiles") & "\WinRAR\WinRAR.exe"" a -ep """ & Bak & ".rar"" """ & Bak & """", AppWinStyle.Hide)
+                            Catch ex As Exception
+                                CfgLog("WinRAR: " & ex.Message)
+                            End Try
+                        End If
+                    End If
                 End If
                 Dim WS As New Xml.XmlWriterSettings With {.Indent = True, .NewLineHandling = Xml.NewLineHandling.Entitize}
                 Using S As FileStream = File.Create(FileName), W As Xml.XmlWriter = Xml.XmlWriter.Create(S, WS)
@@ -301,7 +314,8 @@ Module Sys
         If SortDirectional > 0 Then F.UsrList.Sorting = SortDirectional
         NotChange = True
         For I As Integer = 0 To F.UsrList.Columns.Count - 1
-            F.UsrList.Columns(I).DisplayIndex = ColumnsIndex(I)
+            ' Only a saved order (each place once) is applied; all zeros would reverse the columns.
+            If ColumnsIndex.Take(F.UsrList.Columns.Count).Distinct.Count = F.UsrList.Columns.Count Then F.UsrList.Columns(I).DisplayIndex = ColumnsIndex(I)
             If NotShowColumns(I) Then
                 F.UsrList.Columns(I).Width = 0
             Else
