@@ -314,6 +314,7 @@ Otyo:
                 GM.Add(New GroupsMoney(G, "0"))
             End If
         Next
+        GroupsCash = GM
 
         ' The list is sorted only after its items have been read by index above.
         GroupsList.Sort()
@@ -343,6 +344,7 @@ Fnd:
         ShowTipsOfTheDay = TipsOnStart.Checked
 
         LocalK = TrackBar1.Value
+        ViewMode = CheckBox21.Checked
 
         ' Spaces are removed and each remaining character becomes one entry: "a b c" gives 3
         ' entries. Empty text gives arrays of length zero.

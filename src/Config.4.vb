@@ -203,6 +203,7 @@ Partial Public Class Config
 
         ActMT.Visible = Not MTKey
         MTSrvPort.Text = MTPort
+        NeedMTReconnect = False ' the fields now hold the saved settings; filling them in one by one is no edit
 
         Label47.Text = MT_USR_LIM
         Label48.Left = Label47.Left + Label47.Width
@@ -340,7 +341,7 @@ Partial Public Class Config
 
     End Sub
 
-    Private Sub TextBox2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox2.TextChanged
         On Error Resume Next
         If IsNumeric(TextBox2.Text) Then Label13.Text = "мин. = " & CInt(TextBox2.Text) \ 60 & " часа(ов)"
     End Sub
