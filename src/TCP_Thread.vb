@@ -132,7 +132,7 @@ Public Class TCP_Thread
             Case "AGENT"
                 Cl.AgentVer = A(0).Trim(" "c)
                 If A.Length > 1 AndAlso IsDate(A(1)) Then Cl.AgentCreationDate = CDate(A(1))
-                Cl.NeedReIndex = True
+                Match(Cl)
                 Send(Cl, "CODE=" & Sys.AgentCode & "//")
             Case "NET_STAT"
                 If Cl.UserIndex >= 0 Then Layout.GetNetStat2(Cl.UserIndex)

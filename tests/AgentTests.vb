@@ -1,6 +1,7 @@
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Threading
+Imports System.Xml.Linq
 
 ' The agent server (TCP_Thread) on a free loopback port; the test plays the agent on 127.0.0.1.
 Public Class AgentTests
@@ -67,12 +68,70 @@ Public Class AgentTests
         WaitUntil(Function() Not Users(1).AgentConnected)
     End Sub
 
+    ' Ivanov (group Офис, balance 150.00, service to 2027-01-01) on 127.0.0.1 at the server's stand-in
+    ' (TI1), and an empty cards database with card C1/P1 of the given value, currency and group.
+    Private Shared Sub Seed(ByVal value As String, ByVal money As String, ByVal group As String)
+        ConfPath = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(ConfPath)
+        BasePath = Path.Combine(ConfPath, "Cards.mdb")
+        Dim data As String = Path.Combine(ConfPath, "TIServer.xml")
+        Call <TIServer Login="admin" Password="secret">
+                 <UserGroupList><UserGroupItem GUID="{G1}" DisplayName="Офис"/><UserGroupItem GUID="{G2}" DisplayName="Гости"/></UserGroupList>
+                 <UserList><UserItem DisplayName="Ivanov" Group="{G1}" BillState="2" Balance="150.00" AllCash="200.00"
+                               Date2="2027-01-01T00:00:00" UserIPAddr="127.0.0.1">
+                               <NetStatList><NetStat PeerIP="127.0.0.53" PeerPort="53" RxBytes="2048" TxBytes="512" LastActive="2026-01-01T10:00:00" RxCost="0" TxCost="0"/></NetStatList>
+                           </UserItem></UserList>
+             </TIServer>.Save(data)
+        Environment.SetEnvironmentVariable("TISERVER_DATA", data)
+        SrvIp = "127.0.0.1" : APILogin = "" : APIPass = "secret"
+        MonitorGroups = {""} : GroupsWeight = {{"Офис"}, {"1"}} : MGroupsToLines = {{"Офис"}, {"Main"}}
+        GoodDecimalSeparator = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator : BadDecimalSeparator = ""
+        Users = Nothing
+        If BG_Worker Is Nothing Then BG_Worker = New TIthread
+        BG_Worker.ConnectToSrv2()
+        Assert.Equal(2, ConnectState)
+        SQL.ReadSQL("INSERT INTO Cards VALUES ('C1', 'P1', ?, ?, '', '', '', ?, ?)", value, value, money, group)
+    End Sub
+
+    Private Shared Function Balance() As Double
+        Return CDbl(Srv.APIGetUserState("Ivanov")(19))
+    End Function
+
     <Fact>
-    Public Sub SendToTCPStreamReachesTheAgentAtThatIP()
+    Public Sub CardCreditsTheClientOnceAndASecondActivationIsRefused()
+        Seed("100", "Рублей", "")
+        UseWebCards = True : NoSendSpeed = True
+        Dim st As NetworkStream = Connect("AGENT=2.5|2024-03-01//CARD=C1|P1//")
+        Assert.StartsWith("CARD=OK|", WaitFor(st, "CARD="))
+        Assert.Equal(250.0, Balance())
+        Assert.Equal("Ivanov", SQL.ReadSQL("SELECT ClientName FROM Cards WHERE CardLogin = 'C1'")(0, 0))
+
+        ' The card page of the portal asks the same over HTTP.
+        Dim page As String = New WebClient With {.Encoding = Text.Encoding.UTF8}.DownloadString("http://127.0.0.1:" & Server.Port & "/activate?card=C1&pass=P1")
+        Assert.Contains("Карта уже активирована!", page)
+        Assert.Equal(250.0, Balance())
+    End Sub
+
+    <Fact>
+    Public Sub CardOfAnotherGroupIsRefusedAndStaysUnused()
+        Seed("100", "Рублей", "Гости")
+        Assert.Equal("ERR|Карта предназначена для другой группы!", Server.ActivateCard(0, "C1", "P1"))
+        Assert.Equal(150.0, Balance())
+        Assert.Equal("", SQL.ReadSQL("SELECT ActivateDate FROM Cards")(0, 0))
+    End Sub
+
+    <Fact>
+    Public Sub DaysCardExtendsTheServiceEndDate()
+        Seed("10", "Дней", "")
+        Assert.StartsWith("OK|", Server.ActivateCard(0, "C1", "P1"))
+        Assert.Equal(#1/11/2027#, CDate(Srv.APIGetAttr(3, "Ivanov", New Integer() {12})(0)))
+    End Sub
+
+    <Fact>
+    Public Sub NetStatRequestIsAnsweredThroughSendToTCPStream()
+        Seed("1", "Рублей", "")
         NoSendSpeed = True
-        Dim st As NetworkStream = Connect("AGENT=2.5|2024-03-01//")
-        WaitUntil(Function() Users(1).AgentConnected)
-        Server.SendToTCPStream(True, "127.0.0.1", "NET_STAT=1.2.3.4:80|//")
-        Assert.Equal("NET_STAT=1.2.3.4:80|", WaitFor(st, "NET_STAT="))
+        Dim st As NetworkStream = Connect("AGENT=2.5|2024-03-01//NET_STAT//")
+        Assert.StartsWith("NET_STAT=127.0.0.53:53|", WaitFor(st, "NET_STAT="))
     End Sub
 End Class
