@@ -18,6 +18,9 @@ Partial Public Class MainFRM
 
         If Not IamFirstStertAndNotConnect Then
             IamFirstStertAndNotConnect = True
+            ' The log trimming, and where the speed is shared out (the service too) the agent server and the line measuring.
+            LogsProcess.Start()
+            If Not IamaSVSlister Then TCP_Worker.Start() : SpdZam.Start()
 
             FirstStart = True
             If ConnectState <> 2 Then ConnectButton_Click(Me, Nothing)
