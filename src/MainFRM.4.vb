@@ -18,6 +18,9 @@ Partial Public Class MainFRM
 
         If Not IamFirstStertAndNotConnect Then
             IamFirstStertAndNotConnect = True
+            ' The log trimming, and where the speed is shared out (the service too) the agent server and the line measuring.
+            LogsProcess.Start()
+            If Not IamaSVSlister Then TCP_Worker.Start() : SpdZam.Start()
 
             FirstStart = True
             If ConnectState <> 2 Then ConnectButton_Click(Me, Nothing)
@@ -150,9 +153,9 @@ Partial Public Class MainFRM
 
         If My.Application.CommandLineArgs.Count > 0 Then
             If My.Application.CommandLineArgs(0).ToUpper.Contains("/CONFPATH=") Then
-                ' /ConfPath is refused unless РеалЗатык is set or USR_LIM is at least 9999. The
+                ' /ConfPath is refused unless the licence is unlimited (USR_LIM at least 9999). The
                 ' path is stored upper-cased, with quotes and trailing backslashes removed.
-                If Not РеалЗатык And USR_LIM < 9999 Then
+                If РеалЗатык Or USR_LIM < 9999 Then
                     MsgBox("Только безлимитная лицензия может использовать ключ /ConfPath", MsgBoxStyle.Exclamation)
                     Exit Sub
                 Else

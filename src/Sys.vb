@@ -191,7 +191,17 @@ Module Sys
                 If UseCFGbackup And File.Exists(FileName) Then
                     Directory.CreateDirectory(ConfPath & "\Backup")
                     Dim Bak As String = ConfPath & "\Backup\SpdDirect_" & Today.ToString("yyyy-MM-dd", Inv) & ".xml"
-                    If Not File.Exists(Bak) Then File.Copy(FileName, Bak)
+                    If Not File.Exists(Bak) Then
+                        File.Copy(FileName, Bak)
+                        ' ArchiveBackup also packs the copy with WinRAR where it is installed.
+                        If ArchiveBackup Then
+                            Try
+                                Shell("""" & Environ("ProgramFiles") & "\WinRAR\WinRAR.exe"" a -ep """ & Bak & ".rar"" """ & Bak & """", AppWinStyle.Hide)
+                            Catch ex As Exception
+                                CfgLog("WinRAR: " & ex.Message)
+                            End Try
+                        End If
+                    End If
                 End If
                 Dim WS As New Xml.XmlWriterSettings With {.Indent = True, .NewLineHandling = Xml.NewLineHandling.Entitize}
                 Using S As FileStream = File.Create(FileName), W As Xml.XmlWriter = Xml.XmlWriter.Create(S, WS)
@@ -304,7 +314,8 @@ Module Sys
         If SortDirectional > 0 Then F.UsrList.Sorting = SortDirectional
         NotChange = True
         For I As Integer = 0 To F.UsrList.Columns.Count - 1
-            F.UsrList.Columns(I).DisplayIndex = ColumnsIndex(I)
+            ' Only a saved order (each place once) is applied; all zeros would reverse the columns.
+            If ColumnsIndex.Take(F.UsrList.Columns.Count).Distinct.Count = F.UsrList.Columns.Count Then F.UsrList.Columns(I).DisplayIndex = ColumnsIndex(I)
             If NotShowColumns(I) Then
                 F.UsrList.Columns(I).Width = 0
             Else
