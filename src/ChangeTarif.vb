@@ -72,12 +72,13 @@ Public Class ChangeTarif
                     Next
                     If ii.Length > 0 Then
 
-                        GrpList.Items.Add(ii, 0)
+                        ' The list is sorted, so the added row need not be the last one.
+                        Dim Added As ListViewItem = GrpList.Items.Add(ii, 0)
                         ' Tag keeps the group name that the OK button compares with ClientGroup.
-                        GrpList.Items(GrpList.Items.Count - 1).Tag = I
+                        Added.Tag = I
                         If Me.Tag <> "-1" Then
                             ' Preselect the client's pending target group, ignoring case.
-                            If I.ToUpper = Users(Me.Tag).NewGroupID.ToUpper Then GrpList.Items(GrpList.Items.Count - 1).Selected = True
+                            If I.ToUpper = Users(Me.Tag).NewGroupID.ToUpper Then Added.Selected = True
                             Dim ИнтервалВремени As System.TimeSpan = Today - Users(Me.Tag).ChahgeTarifDate
                             ' A stored date 9999 or more days from today counts as unset; the
                             ' default year-1 date is about 739,000 days away, so tomorrow is shown
@@ -92,16 +93,16 @@ Public Class ChangeTarif
                             ' Bold marks the client's current group, as the tooltip says.
                             If I.ToUpper = Users(Me.Tag).ClientGroup.ToUpper Then
                                 Dim BoldFont As New Font(GrpList.Font.Name, GrpList.Font.Size, FontStyle.Bold)
-                                GrpList.Items(GrpList.Items.Count - 1).Font = BoldFont
+                                Added.Font = BoldFont
                             Else
                                 Dim BoldFont As New Font(GrpList.Font.Name, GrpList.Font.Size, FontStyle.Regular)
-                                GrpList.Items(GrpList.Items.Count - 1).Font = BoldFont
+                                Added.Font = BoldFont
                             End If
 
                         Else
                             MonthCalendar1.SetDate(Now.AddDays(1))
                             Dim BoldFont As New Font(GrpList.Font.Name, GrpList.Font.Size, FontStyle.Regular)
-                            GrpList.Items(GrpList.Items.Count - 1).Font = BoldFont
+                            Added.Font = BoldFont
                         End If
                         ' Match found, so stop scanning MonitorGroups.
                         Exit For
