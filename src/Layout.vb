@@ -1150,6 +1150,12 @@ kkk:
                 List.WriteEndDocument()
                 List.Flush()
                 ConstMod.Srv.UpdateList(3, NewUserList.ToString)
+                ' Given only the group's GUID, its name comes from the server's group list.
+                If Grp = "" Then
+                    Dim Groups As New XmlDocument
+                    Groups.LoadXml(ConstMod.Srv.GetList(2, Nothing, Nothing, 5))
+                    Grp = Groups.SelectSingleNode("/UserGroupList/UserGroupItem[@GUID='" & NewGrpID & "']/@DisplayName").Value
+                End If
                 Dim OldGrp As String = ConstMod.Users(GetUSrInd).ClientGroup
                 ConstMod.Users(GetUSrInd).ClientGroup = Grp
                 ConstMod.BG_Worker.WriteAction(ConstMod.Users(GetUSrInd).ClientName, "Пользователь перемещён в группу " & Grp & " из группы " & OldGrp)
