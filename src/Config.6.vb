@@ -186,7 +186,7 @@ Partial Public Class Config
     ''' Keeps the dependent controls' state current: the archive option follows the backup, the
     ''' MikroTik settings follow their check boxes, the balancing box is coloured like the others.
     ''' </summary>
-    Private Sub DependentControls(ByVal sender As Object, ByVal e As EventArgs) Handles QuickTimer.Tick, BackUP.CheckedChanged, BackUP.Click, Aback.CheckedChanged, MTEnableCheck.CheckedChanged, MTUseSyncClients.CheckedChanged, BalanceCheck.CheckedChanged, InetCheckBox.Click, WebCards.CheckedChanged, WebCards.Click
+    Private Sub DependentControls(ByVal sender As Object, ByVal e As EventArgs) Handles QuickTimer.Tick, BackUP.CheckedChanged, BackUP.Click, Aback.CheckedChanged, Aback.Click, MTEnableCheck.CheckedChanged, MTUseSyncClients.CheckedChanged, BalanceCheck.CheckedChanged, InetCheckBox.Click, WebCards.CheckedChanged, WebCards.Click
         Aback.Enabled = BackUP.Checked
         MTArea.Enabled = MTEnableCheck.Checked
         SyncArea.Enabled = MTUseSyncClients.Checked
@@ -256,6 +256,24 @@ Partial Public Class Config
         Else
             key.DeleteValue("TI speed Director (in " & Mode & ")", False)
         End If
+    End Sub
+    Private Sub Button14_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button14.Click
+        Dim d As New OpenFileDialog
+        d.InitialDirectory = ConfPath & "\Backup"
+        d.Filter = "Бэкап конфигурации (SpdDirect_*.xml)|SpdDirect_*.xml"
+        If d.ShowDialog = Windows.Forms.DialogResult.OK Then RestoreBackup(d.FileName)
+    End Sub
+
+    ''' <summary>Puts a daily copy back as the settings file, reads it and shows it.</summary>
+    Public Sub RestoreBackup(ByVal FileName As String)
+        Try
+            IO.File.Copy(FileName, ConfPath & "\SpdDirect.xml", True)
+            ReadCFG()
+            PerformLayout()
+            MsgBox("Конфигурация восстановлена", MsgBoxStyle.Information)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        End Try
     End Sub
 #End Region
 End Class
