@@ -5,9 +5,12 @@ Imports System.Xml.Linq
 
 ' The agent server (TCP_Thread) on a free loopback port; the test plays the agent on 127.0.0.1.
 Public Class AgentTests
+    Implements IDisposable
     Private ReadOnly Server As New TCP_Thread
+    Private ReadOnly Opened As New List(Of NetworkStream)
 
     Public Sub New()
+        TestEnv.Reset()
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()
         Server.Port = CType(l.LocalEndpoint, IPEndPoint).Port
@@ -15,6 +18,12 @@ Public Class AgentTests
         Server.Start()
         TCP_Worker = Server
         Users = {Client("Petrov", "10.0.0.7"), Client("Ivanov", "127.0.0.1")}
+    End Sub
+
+    ' The agents go before the next test: the server (which has no stop) lets them go at once.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Opened.ForEach(Sub(st) st.Close())
+        WaitUntil(Function() TCP_Clients.Count = 0)
     End Sub
 
     Private Shared Function Client(ByVal name As String, ByVal ip As String) As ConstMod.ClientInfo
@@ -26,6 +35,7 @@ Public Class AgentTests
     Private Function Connect(ByVal hello As String) As NetworkStream
         Dim st As NetworkStream = New TcpClient("127.0.0.1", Server.Port).GetStream()
         st.ReadTimeout = 5000
+        Opened.Add(st)
         Send(st, hello)
         Return st
     End Function
@@ -71,24 +81,12 @@ Public Class AgentTests
     ' Ivanov (group Офис, balance 150.00, service to 2027-01-01) on 127.0.0.1 at the server's stand-in
     ' (TI1), and an empty cards database with card C1/P1 of the given value, currency and group.
     Private Shared Sub Seed(ByVal value As String, ByVal money As String, ByVal group As String)
-        ConfPath = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(ConfPath)
-        BasePath = Path.Combine(ConfPath, "Cards.mdb")
-        Dim data As String = Path.Combine(ConfPath, "TIServer.xml")
-        Call <TIServer Login="admin" Password="secret">
-                 <UserGroupList><UserGroupItem GUID="{G1}" DisplayName="Офис"/><UserGroupItem GUID="{G2}" DisplayName="Гости"/></UserGroupList>
-                 <UserList><UserItem DisplayName="Ivanov" Group="{G1}" BillState="2" Balance="150.00" AllCash="200.00"
-                               Date2="2027-01-01T00:00:00" UserIPAddr="127.0.0.1">
-                               <NetStatList><NetStat PeerIP="127.0.0.53" PeerPort="53" RxBytes="2048" TxBytes="512" LastActive="2026-01-01T10:00:00" RxCost="0" TxCost="0"/></NetStatList>
-                           </UserItem></UserList>
-             </TIServer>.Save(data)
-        Environment.SetEnvironmentVariable("TISERVER_DATA", data)
-        SrvIp = "127.0.0.1" : APILogin = "" : APIPass = "secret"
-        MonitorGroups = {""} : GroupsWeight = {{"Офис"}, {"1"}} : MGroupsToLines = {{"Офис"}, {"Main"}}
-        GoodDecimalSeparator = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator : BadDecimalSeparator = ""
-        Users = Nothing
-        If BG_Worker Is Nothing Then BG_Worker = New TIthread
-        BG_Worker.ConnectToSrv2()
+        GroupsWeight = {{"Офис"}, {"1"}} : MGroupsToLines = {{"Офис"}, {"Main"}}
+        Serve(False, "secret",
+              <UserList><UserItem DisplayName="Ivanov" Group=<%= G1 %> BillState="2" Balance="150.00" AllCash="200.00"
+                            Date2="2027-01-01T00:00:00" UserIPAddr="127.0.0.1">
+                            <NetStatList><NetStat PeerIP="127.0.0.53" PeerPort="53" RxBytes="2048" TxBytes="512" LastActive="2026-01-01T10:00:00" RxCost="0" TxCost="0"/></NetStatList>
+                        </UserItem></UserList>)
         Assert.Equal(2, ConnectState)
         SQL.ReadSQL("INSERT INTO Cards VALUES ('C1', 'P1', ?, ?, '', '', '', ?, ?)", value, value, money, group)
     End Sub

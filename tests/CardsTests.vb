@@ -1,11 +1,12 @@
 ' The prepaid cards through CardsFRM and SQL.vb, on an SQLite file made from the Cards resource.
 Public Class CardsTests
     Implements IDisposable
-    Private ReadOnly Frm As CardsFRM = Global.IxsaVik.My.MyProject.Forms.CardsFRM
+    Private ReadOnly Frm As CardsFRM
 
     ' The list selects only once the window is up, as from the toolbar's "Карточки".
     Public Sub New()
-        BasePath = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb")
+        TestEnv.Reset()
+        Frm = Global.IxsaVik.My.MyProject.Forms.CardsFRM
         CharsToLogin = New String() {"1", "2"}
         CharsToPass = New String() {"x", "y"}
         Frm.Show()
@@ -14,16 +15,6 @@ Public Class CardsTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Frm.Close()
-    End Sub
-
-    ' Answers the next modal window (dialog or message box) once it is up.
-    Private Shared Sub Answer(ByVal act As Action(Of Form))
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Modal)
-                               If f IsNot Nothing Then t.Stop() : act(f)
-                           End Sub
-        t.Start()
     End Sub
 
     Private Shared Sub AddCard(ByVal login As String, ByVal activated As String)

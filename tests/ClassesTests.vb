@@ -4,11 +4,11 @@ Imports System.Threading
 
 ' LogsClass and ThreadSpeed on files in a temporary ConfPath.
 Public Class ClassesTests
-    Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+    Private ReadOnly Dir As String
 
     Public Sub New()
-        Directory.CreateDirectory(Dir)
-        ConfPath = Dir
+        TestEnv.Reset()
+        Dir = ConfPath
     End Sub
 
     <Fact>

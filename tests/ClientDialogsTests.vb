@@ -1,39 +1,25 @@
-Imports System.Globalization
-
 ' The client dialogs (UsrSettings, UsrStat, ToG, CardsEdit) driven through the actions that open
 ' them, with the values a user would enter set while each dialog is up, against the TI server
 ' stand-in (stubs/TIServer) on a data file each test writes.
 Public Class ClientDialogsTests
 
-    ' Groups Офис and Гости; Ivanov and Petrov work in Офис, Ivanov with 150.00 on his account.
+    Public Sub New()
+        TestEnv.Reset()
+    End Sub
+
+    ' Ivanov and Petrov work in Офис, Ivanov with 150.00 on his account.
     Private Shared Sub Connect(ByVal V2 As Boolean)
-        ConfPath = Path.Combine(Path.GetTempPath(), "ixsavik-dlg-" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(ConfPath)
-        Dim Data As String = Path.Combine(ConfPath, "TIServer.xml")
-        Dim Seed = <TIServer Login="admin" Password="secret">
-                       <UserGroupList>
-                           <UserGroupItem GUID="{G1}" DisplayName="Офис"/>
-                           <UserGroupItem GUID="{G2}" DisplayName="Гости"/>
-                       </UserGroupList>
-                       <AdvAttrDefList>
-                           <AdvAttrDef ID="100" DisplayName="Ф.И.О."/>
-                           <AdvAttrDef ID="101" DisplayName="Организация"/>
-                       </AdvAttrDefList>
-                       <UserList>
-                           <UserItem DisplayName="Ivanov" Group="{G1}" BillState="2" Balance="150.00" Date1="2026-01-01T00:00:00">
-                               <AdvAttrList><UserAttrItem DisplayName="Ф.И.О.">Иванов И. И.</UserAttrItem></AdvAttrList>
-                           </UserItem>
-                           <UserItem DisplayName="Petrov" Group="{G1}" BillState="2" Date1="2026-01-01T00:00:00"/>
-                       </UserList>
-                   </TIServer>
-        Seed.Save(Data)
-        Environment.SetEnvironmentVariable("TISERVER_DATA", Data)
-        SrvIp = "127.0.0.1" : APIPass = "secret"
-        APILogin = If(V2, "admin", "Только для ТИ v.2.0.0")
-        Users = Nothing : MonitorGroups = {""}
-        GoodDecimalSeparator = CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator : BadDecimalSeparator = ""
-        If BG_Worker Is Nothing Then BG_Worker = New TIthread
-        BG_Worker.ConnectToSrv2()
+        Serve(V2, "secret",
+              <AdvAttrDefList>
+                  <AdvAttrDef ID="100" DisplayName="Ф.И.О."/>
+                  <AdvAttrDef ID="101" DisplayName="Организация"/>
+              </AdvAttrDefList>,
+              <UserList>
+                  <UserItem DisplayName="Ivanov" Group=<%= G1 %> BillState="2" Balance="150.00" Date1="2026-01-01T00:00:00">
+                      <AdvAttrList><UserAttrItem DisplayName="Ф.И.О.">Иванов И. И.</UserAttrItem></AdvAttrList>
+                  </UserItem>
+                  <UserItem DisplayName="Petrov" Group=<%= G1 %> BillState="2" Date1="2026-01-01T00:00:00"/>
+              </UserList>)
         Assert.Equal(2, ConnectState)
     End Sub
 
@@ -44,28 +30,6 @@ Public Class ClientDialogsTests
     Private Shared Function Client(ByVal Name As String) As ConstMod.ClientInfo
         Return Users(TICore.FindUserIndex(Name))
     End Function
-
-    ' Acts on the modal windows in turn as each comes up: a step takes the topmost one that is not
-    ' the window the step before acted on (a dialog, then its message box, then the dialog again).
-    ' Steps run posted, so a window a step opens gets the next step.
-    Friend Shared Sub Answer(ByVal ParamArray Steps() As Action(Of Form))
-        Dim Queue As New Queue(Of Action(Of Form))(Steps)
-        Dim Last As Form = Nothing
-        Dim T As New Timer With {.Interval = 50}
-        AddHandler T.Tick, Sub()
-                               Dim F As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Modal AndAlso x.Visible)
-                               If F Is Nothing OrElse F Is Last Then Exit Sub
-                               Last = F
-                               If Queue.Count = 1 Then T.Stop()
-                               F.BeginInvoke(Queue.Dequeue(), F)
-                           End Sub
-        T.Start()
-    End Sub
-
-    ' A click as the mouse gives it (CheckBox has no PerformClick).
-    Friend Shared Sub Click(ByVal C As Control)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C, {EventArgs.Empty})
-    End Sub
 
     <Fact>
     Public Sub SettingsOkSetsStateDatesAndGroupChangeOfOneClient()
@@ -136,7 +100,7 @@ Public Class ClientDialogsTests
                    d.Button1.PerformClick()
                End Sub)
         Layout.SetUsrGroup({"Ivanov"})
-        Assert.Equal("{G2}", Attr("Ivanov", 7))
+        Assert.Equal(G2, Attr("Ivanov", 7))
         Assert.Equal(Balance, Attr("Ivanov", 48))
         Assert.Equal(NoRecalc, NoRecalculateCash)
     End Sub
@@ -159,7 +123,6 @@ Public Class ClientDialogsTests
 
     <Fact>
     Public Sub CardEditTakesOnlyANumberAsBalance()
-        BasePath = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb")
         MonitorGroups = {"VIP"}
         SQL.ReadSQL("INSERT INTO Cards VALUES ('C1', 'p', '10', '10', '', '', '', 'Рублей', '')")
         Dim Frm As CardsFRM = Global.IxsaVik.My.MyProject.Forms.CardsFRM

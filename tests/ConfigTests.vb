@@ -1,14 +1,12 @@
 ' The settings window (issue 13) opened as the main window's menu opens it, in a temporary
-' ConfPath with one group and one channel; message boxes are answered with ClientDialogsTests.Answer.
+' ConfPath with one group and one channel; message boxes are answered with TestEnv.Answer.
 Public Class ConfigTests
 
     Public Sub New()
-        ConfPath = Path.Combine(Path.GetTempPath(), "ixsavik-cfg-" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(ConfPath)
-        Environment.SetEnvironmentVariable("windir", ConfPath)
-        IamaService = False : SrvIp = "" : SleepGane = 10 : UseCFGbackup = False : UseMikroTik = False
+        TestEnv.Reset()
+        SleepGane = 10
         AllGroups = {"Офис"} : MonitorGroups = {"Офис"} : Users = {} : GroupsWeight = New String(,) {{"Офис"}, {"1"}}
-        LinesName = New String(19) {} : LinesName(0) = "Основной" : LinesNum = 1 : CurLine = 0
+        LinesName(0) = "Основной"
     End Sub
 
     Private Shared Function Open() As Config
@@ -36,14 +34,14 @@ Public Class ConfigTests
     Public Sub DailyBackupIsKeptAndRestored()
         RefreshTime = 3000 : Sys.SaveCFG()
         Dim F As Config = Open()
-        ClientDialogsTests.Click(F.BackUP)
+        Click(F.BackUP)
         Assert.True(F.Aback.Enabled)
         F.RefreshTimeText.Text = "4000"
         F.Button1.PerformClick()
         Assert.Equal(4000, RefreshTime)
         Dim Bak As String = Directory.GetFiles(Path.Combine(ConfPath, "Backup")).Single
         F = Open()
-        ClientDialogsTests.Answer(Sub(m) m.DialogResult = DialogResult.OK)
+        Answer(Sub(m) m.DialogResult = DialogResult.OK)
         F.RestoreBackup(Bak)
         Assert.Equal(3000, RefreshTime)
         Assert.Equal("3000", F.RefreshTimeText.Text)
@@ -56,7 +54,7 @@ Public Class ConfigTests
     Public Sub ChannelsAddedDeletedAndSwitchedAreSaved()
         Dim F As Config = Open()
         Dim KeyDown = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        ClientDialogsTests.Answer(Enumerable.Repeat(Of Action(Of Form))(Sub(m) m.DialogResult = DialogResult.Yes, 5).ToArray)
+        Answer(Enumerable.Repeat(Of Action(Of Form))(Sub(m) m.DialogResult = DialogResult.Yes, 5).ToArray)
         For Each Name As String In {"Резерв", "Запас"}
             F.ComboBox1.Text = Name
             KeyDown.Invoke(F.ComboBox1, {New KeyEventArgs(Keys.Enter)})
@@ -77,7 +75,7 @@ Public Class ConfigTests
     Public Sub UnlicensedCopyCannotSwitchOnGroupLimits()
         Assert.True(Затык)
         Dim F As Config = Open()
-        ClientDialogsTests.Click(F.CheckBox17)
+        Click(F.CheckBox17)
         Assert.False(F.CheckBox17.Checked)
         F.Button1.PerformClick()
         Assert.False(LimitsFromGroup)

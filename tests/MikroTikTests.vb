@@ -2,6 +2,9 @@ Imports System.Net
 Imports System.Net.Sockets
 
 Public Class MikroTikTests
+    Public Sub New()
+        TestEnv.Reset()
+    End Sub
 
     ' Frames words as the router's API does (lengths below &H4000), a sentence per array.
     Private Shared Function Frame(ParamArray sentences()() As String) As Byte()

@@ -2,19 +2,18 @@ Imports System.Reflection
 Imports System.Resources
 
 Public Class ResourcesTests
+    Public Sub New()
+        TestEnv.Reset()
+    End Sub
+
     ' Every form of the program is created, shown and closed. Errors from Windows APIs that Mono
     ' lacks are tolerated here; a missing resource is not.
     <Fact>
     Public Sub EveryFormOpensWithoutResourceError()
         Dim failed As New List(Of String)
-        Dim dir = Path.Combine(Path.GetTempPath(), "ixsavik-res-" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(dir)
-        ConstMod.ConfPath = dir : ConstMod.BasePath = dir & "\Cards.mdb"
-        ' Without windir MainFRM takes itself for the service (its check errs and resumes into the GoTo).
-        Environment.SetEnvironmentVariable("windir", dir)
-        ' The desktop program, whose licence agreement was accepted on an earlier start (declining
-        ' it ends the process, as does an unlicensed service).
-        ConstMod.IamaService = False : Sys.notShowLicense = True
+        ' TestEnv.Reset: the desktop program, whose licence agreement was accepted on an earlier
+        ' start (declining it ends the process, as does an unlicensed service), with windir set
+        ' (without it MainFRM takes itself for the service).
         ' Message boxes and dialogs that forms open while loading are closed as they come up.
         Dim closer As New Timer With {.Interval = 300}
         AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(m) m.Modal).ToList().ForEach(Sub(m) m.Close())
@@ -41,10 +40,6 @@ Public Class ResourcesTests
             If f IsNot Nothing Then f.Dispose()
         Next
         closer.Dispose()
-        ' Forms that the others opened (default instances such as MainFRM) go too.
-        Application.OpenForms.Cast(Of Form)().ToList().ForEach(Sub(o) o.Dispose())
-        Environment.SetEnvironmentVariable("windir", Nothing)
-        Sys.notShowLicense = False
         Assert.Empty(failed)
     End Sub
 

@@ -1,16 +1,12 @@
 Public Class SysTests
 
-    ' Each test keeps its configuration in a fresh folder.
-    Private Shared Function NewConfPath() As String
-        Dim d As String = Path.Combine(Path.GetTempPath(), "ixsavik-sys-" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(d)
-        ConstMod.ConfPath = d
-        Return d
-    End Function
+    Public Sub New()
+        TestEnv.Reset()
+    End Sub
 
     <Fact>
     Public Sub SaveThenReadKeepsLinesGroupsAndClients()
-        Dim d = NewConfPath()
+        Dim d = ConfPath
         ConstMod.SrvIp = "127.0.0.1"
         ConstMod.LinesName(1) = "Backup" : ConstMod.LinesNum = 2
         ConstMod.UseTimeRules(1) = True : ConstMod.Line24h(1, 0, 23) = "640"
@@ -44,13 +40,11 @@ Public Class SysTests
 
     <Fact>
     Public Sub ReadAnswersFalseWithoutAFile()
-        NewConfPath()
         Assert.False(Sys.ReadCFG())
     End Sub
 
     <Fact>
     Public Sub ReadAnswersFalseForAShortServerName()
-        NewConfPath()
         ConstMod.SrvIp = "ab"
         Sys.SaveCFG()
         ConstMod.SrvIp = "127.0.0.1"
@@ -60,7 +54,7 @@ Public Class SysTests
 
     <Fact>
     Public Sub OldConfIsReadAndSavedAsXml()
-        Dim d = NewConfPath()
+        Dim d = ConfPath
         Dim f(123) As String
         For i = 0 To 123 : f(i) = "0" : Next
         f(4) = "127.0.0.1" : f(9) = "100" : f(93) = "" : f(97) = "" : f(119) = "Arial" : f(120) = "9" : f(123) = "admin"
@@ -81,13 +75,9 @@ Public Class SysTests
 
     <Fact>
     Public Sub BetaTesterCopyWritesNothing()
-        Dim d = NewConfPath()
+        Dim d = ConfPath
         ConstMod.BetaTester = True
-        Try
-            Sys.SaveCFG()
-        Finally
-            ConstMod.BetaTester = False
-        End Try
+        Sys.SaveCFG()
         Assert.False(File.Exists(Path.Combine(d, "SpdDirect.xml")))
     End Sub
 

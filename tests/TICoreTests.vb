@@ -2,6 +2,9 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Class TICoreTests
+    Public Sub New()
+        TestEnv.Reset()
+    End Sub
 
     Private Shared Function Client(name As String, group As String, rx As Double, tx As Double) As ConstMod.ClientInfo
         Dim c As New ConstMod.ClientInfo

@@ -1,63 +1,32 @@
-Imports System.Globalization
-Imports System.Xml.Linq
-
 ' The program's work with the Traffic Inspector server, in TI1 and TI2 mode, against the server's
 ' stand-in (stubs/TIServer) on a data file each test writes.
 Public Class TIServerTests
-    Private Const G1 As String = "{6A0F0001-0000-4000-8000-000000000001}"
-    Private Const G2 As String = "{6A0F0001-0000-4000-8000-000000000002}"
     Private Data As String
 
-    ' Seeds the server (groups Офис and Гости; Ivanov active with 150.00 of 200.00 and his own
-    ' limits 64/32, Petrov with nothing left, Guest on the server's default speed) and connects.
+    Public Sub New()
+        TestEnv.Reset()
+    End Sub
+
+    ' Seeds the server (Ivanov active with 150.00 of 200.00 and his own limits 64/32, Petrov with
+    ' nothing left, Guest in Гости on the server's default speed) and connects.
     Private Sub Connect(ByVal V2 As Boolean, Optional ByVal Pass As String = "secret")
-        ConfPath = Path.Combine(Path.GetTempPath(), "ixsavik-ti-" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(ConfPath)
-        Data = Path.Combine(ConfPath, "TIServer.xml")
-        Dim Seed = <TIServer Login="admin" Password="secret">
-                       <UserGroupList>
-                           <UserGroupItem GUID=<%= G1 %> DisplayName="Офис"/>
-                           <UserGroupItem GUID=<%= G2 %> DisplayName="Гости"/>
-                       </UserGroupList>
-                       <UserList>
-                           <UserItem DisplayName="Ivanov" Group=<%= G1 %> BillState="2" Balance="150.00" AllCash="200.00"
-                               LastTrafficActive=<%= Date.Now.ToString("s") %> UserIPAddr="127.0.0.11" BandwidthIn="64" BandwidthOut="32">
-                               <AdvAttrList><UserAttrItem DisplayName="Ф.И.О.">Иванов И. И.</UserAttrItem></AdvAttrList>
-                           </UserItem>
-                           <UserItem DisplayName="Petrov" Group=<%= G1 %> BillState="2" Balance="0.00"/>
-                           <UserItem DisplayName="Guest" Group=<%= G2 %> BillState="2" BandwidthDef="1"/>
-                       </UserList>
-                   </TIServer>
-        Seed.Save(Data)
-        Environment.SetEnvironmentVariable("TISERVER_DATA", Data)
-        SrvIp = "127.0.0.1" : APIPass = Pass
-        APILogin = If(V2, "admin", "Только для ТИ v.2.0.0")
-        Users = Nothing : MonitorGroups = {""} : GroupsWeight = {{"Офис"}, {"1"}}
+        GroupsWeight = {{"Офис"}, {"1"}}
         LinesName(0) = "Main" : LineRx(0) = 1000 : LineTx(0) = 1000
         MGroupsToLines = {{"Офис", "Гости"}, {"Main", "Main"}}
-        GoodDecimalSeparator = CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator : BadDecimalSeparator = ""
-        ConnectError = "" : ErrWhenConnect = False
-        If BG_Worker Is Nothing Then BG_Worker = New TIthread
-        BG_Worker.ConnectToSrv2()
+        Data = Serve(V2, Pass,
+                     <UserList>
+                         <UserItem DisplayName="Ivanov" Group=<%= G1 %> BillState="2" Balance="150.00" AllCash="200.00"
+                             LastTrafficActive=<%= Date.Now.ToString("s") %> UserIPAddr="127.0.0.11" BandwidthIn="64" BandwidthOut="32">
+                             <AdvAttrList><UserAttrItem DisplayName="Ф.И.О.">Иванов И. И.</UserAttrItem></AdvAttrList>
+                         </UserItem>
+                         <UserItem DisplayName="Petrov" Group=<%= G1 %> BillState="2" Balance="0.00"/>
+                         <UserItem DisplayName="Guest" Group=<%= G2 %> BillState="2" BandwidthDef="1"/>
+                     </UserList>)
     End Sub
 
     Private Shared Function State(ByVal Name As String) As Object()
         Return Srv.APIGetUserState(Name)
     End Function
-
-    Private Shared Function Limits(ByVal Name As String) As Integer()
-        Return CType(Srv.APIGetAttr(3, Name, New Integer() {31, 32}), Object()).Select(Function(v) CInt(v)).ToArray
-    End Function
-
-    ' Answers the next modal window once it is up.
-    Private Shared Sub Answer(ByVal Act As Action(Of Form))
-        Dim T As New Timer With {.Interval = 50}
-        AddHandler T.Tick, Sub()
-                               Dim F As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Modal)
-                               If F IsNot Nothing Then T.Stop() : Act(F)
-                           End Sub
-        T.Start()
-    End Sub
 
     <Theory, InlineData(False), InlineData(True)>
     Public Sub ConnectReadsTheServersClientsAndGroups(ByVal V2 As Boolean)

@@ -3,17 +3,13 @@ Imports System.Drawing
 ' The windows of issue 5, driven through their own code (run under xvfb).
 Public Class WindowsTests
 
-    Private Shared Function NewConfPath() As String
-        Dim P As String = Path.Combine(Path.GetTempPath(), "ixsavik-win-" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(P)
-        ConstMod.ConfPath = P
-        Return P
-    End Function
+    Public Sub New()
+        TestEnv.Reset()
+    End Sub
 
     <Fact>
     Public Sub LogsFormShowsTheLinesOfEachLogFile()
-        Dim P As String = NewConfPath()
-        ConstMod.LogSuffix = "\SpdDirect.log"
+        Dim P As String = ConfPath
         File.WriteAllLines(Path.Combine(P, "SpdLine.log"), {"10:00 12000/3000"})
         File.WriteAllLines(Path.Combine(P, "Debug.log"), {"lim1", "lim2"})
         File.WriteAllLines(Path.Combine(P, "SpdDirect.log"), {"prog"})
@@ -43,7 +39,6 @@ Public Class WindowsTests
 
     <Fact>
     Public Sub WizardValuesReachTheSavedSettings()
-        NewConfPath()
         Dim W As New Wiz
         W.Show()
         W.SrvText.Text = "127.0.0.1"
@@ -60,7 +55,7 @@ Public Class WindowsTests
 
     <Fact>
     Public Sub CheckImageLoadsAnExistingPictureAndLeavesTheBoxEmptyForAMissingFile()
-        Dim P As String = NewConfPath()
+        Dim P As String = ConfPath
         Dim Pic As String = Path.Combine(P, "CardImg.dat")
         Using B As New Bitmap(7, 5)
             B.Save(Pic, Imaging.ImageFormat.Png)
