@@ -312,6 +312,8 @@ NextNode:
     Public Sub ConnectToSrv2()
         Try
             ConnectState = 1
+            ErrWhenConnect = False
+            ConnectError = ""
             Dim Login As String = ""
             If Not IsNothing(APILogin) Then Login = APILogin.Trim
             If Login = "Только для ТИ v.2.0.0" Then Login = ""

@@ -36,7 +36,6 @@ Public Class TIServerTests
         LinesName(0) = "Main" : LineRx(0) = 1000 : LineTx(0) = 1000
         MGroupsToLines = {{"Офис", "Гости"}, {"Main", "Main"}}
         GoodDecimalSeparator = CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator : BadDecimalSeparator = ""
-        ConnectError = "" : ErrWhenConnect = False
         If BG_Worker Is Nothing Then BG_Worker = New TIthread
         BG_Worker.ConnectToSrv2()
     End Sub
