@@ -52,6 +52,7 @@ Public Class SysTests
         Assert.Equal("ab", ConstMod.SrvIp)
     End Sub
 
+    ' The old SpdDirect.conf as the Windows program wrote it, in code page 1251.
     <Fact>
     Public Sub OldConfIsReadAndSavedAsXml()
         Dim d = ConfPath
@@ -59,7 +60,7 @@ Public Class SysTests
         For i = 0 To 123 : f(i) = "0" : Next
         f(4) = "127.0.0.1" : f(9) = "100" : f(93) = "" : f(97) = "" : f(119) = "Arial" : f(120) = "9" : f(123) = "admin"
         File.WriteAllText(Path.Combine(d, "SpdDirect.conf"), "b=15" & vbNewLine & Join(f, "||") & vbNewLine &
-                          "Office||Home" & vbNewLine & "Petrov||256||128||0||0||0||0||0||0||0||0" & vbNewLine)
+                          "Офис||Гости" & vbNewLine & "Petrov||256||128||0||0||0||0||0||0||0||0" & vbNewLine, Text.Encoding.GetEncoding(1251))
         ConstMod.SrvIp = "" : ConstMod.LoadClientsData = Nothing
         Assert.True(Sys.ReadCFG())
         Assert.True(File.Exists(Path.Combine(d, "SpdDirect.xml")))
@@ -71,6 +72,7 @@ Public Class SysTests
         Assert.Equal("admin", ConstMod.APILogin)
         Assert.Equal(500, ConstMod.RefreshTime) ' clamped
         Assert.Equal(256, ConstMod.LoadClientsData.Single.TopRx)
+        Assert.Equal({"Офис", "Гости"}, ConstMod.MonitorGroups)
     End Sub
 
     <Fact>

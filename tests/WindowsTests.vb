@@ -67,4 +67,29 @@ Public Class WindowsTests
         D.CheckImage(Path.Combine(P, "none.dat"), Box, False)
         Assert.Null(Box.Image)
     End Sub
+
+    ' Notes as AddNote writes them (PrintLine), one edited and then deleted in the notes window: the
+    ' other client's note and the edited text keep their Cyrillic in Notes.log.
+    <Fact>
+    Public Sub NotesKeepTheirCyrillicThroughEditAndDelete()
+        Dim Log As String = Path.Combine(ConfPath, "Notes.log")
+        Layout.AddNote({"Ivanov"}, "Звонить после 18")
+        Layout.AddNote({"Petrova"}, "Долг 200 руб.")
+        Dim F As Prim = Global.IxsaVik.My.MyProject.Forms.Prim
+        F.Show()
+        F.Log1.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "Ivanov").Selected = True
+        Answer(Sub(b)
+                   b.Controls.OfType(Of TextBox).Single.Text = "Звонить после 19"
+                   b.Controls.OfType(Of Button).First(Function(x) x.Text = "OK").PerformClick()
+               End Sub)
+        F.ИзменитьToolStripMenuItem.PerformClick()
+        Dim Lines() As String = File.ReadAllLines(Log)
+        Assert.Contains("||(изм. ", Lines(0))
+        Assert.EndsWith(")   Звонить после 19", Lines(0))
+        Assert.EndsWith("||Долг 200 руб.", Lines(1))
+        Answer(Sub(m) m.DialogResult = DialogResult.Yes)
+        F.УдалитьToolStripMenuItem.PerformClick()
+        Assert.Equal({"", Lines(1)}, File.ReadAllLines(Log))
+        F.Close()
+    End Sub
 End Class
