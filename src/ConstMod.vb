@@ -99,7 +99,7 @@ Module ConstMod
     Public MT_USR_LIM As Integer = 3
     Public MTKey As Boolean
     Public dev(), FD(), BanList() As String
-    Public DevLayout(,) As String
+    Public DevLayout(1, 99) As String
     Public BanListText As String = ""
     Public CPUcode As String = ""
     Public CPUname, YourDev, YourLogin As String

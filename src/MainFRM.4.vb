@@ -153,9 +153,9 @@ Partial Public Class MainFRM
 
         If My.Application.CommandLineArgs.Count > 0 Then
             If My.Application.CommandLineArgs(0).ToUpper.Contains("/CONFPATH=") Then
-                ' /ConfPath is refused unless the licence is unlimited (USR_LIM at least 9999). The
+                ' /ConfPath is refused unless РеалЗатык is set or USR_LIM is at least 9999. The
                 ' path is stored upper-cased, with quotes and trailing backslashes removed.
-                If РеалЗатык Or USR_LIM < 9999 Then
+                If Not РеалЗатык And USR_LIM < 9999 Then
                     MsgBox("Только безлимитная лицензия может использовать ключ /ConfPath", MsgBoxStyle.Exclamation)
                     Exit Sub
                 Else
