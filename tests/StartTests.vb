@@ -1,5 +1,9 @@
+Imports System.Collections.ObjectModel
+Imports System.Reflection
+
 ' The running program's refresh cycle (MainFRM.RefTimer -> BG_Worker.RefreshCycle, then the
-' counters) and the service/lister exchange, against the TI server stand-in (stubs/TIServer).
+' counters) and the service/lister exchange, against the TI server stand-in (stubs/TIServer); the
+' main window's load with /ConfPath, and the device list as the drive choice shows it.
 Public Class StartTests
 
     Public Sub New()
@@ -50,5 +54,48 @@ Public Class StartTests
         Assert.Equal({500, 200}, {U.SetRx, U.SetTx})
         Assert.Equal(128000L, U.CurRx)
         Assert.Equal(2, SVCconnState)
+    End Sub
+
+    <Fact>
+    Public Sub ConfPathSwitchKeepsTheSettingsInItsFolderAcrossStarts()
+        ' The program upper-cases the folder, so it is named without lower-case letters, relative to the
+        ' temporary folder (Mono maps the backslashes of a relative path only after "./").
+        Dim Home As String = ConfPath, Cwd As String = Environment.CurrentDirectory
+        Dim Other As String = "./IXSAVIK-" & Guid.NewGuid.ToString("N").ToUpper
+        Dim Args As PropertyInfo = GetType(ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Environment.CurrentDirectory = Path.GetTempPath() : Directory.CreateDirectory(Other)
+        Args.SetValue(Global.IxsaVik.My.MyProject.Application, New ReadOnlyCollection(Of String)({"/ConfPath=" & Other}))
+        Try
+            ' A refusal's message box is closed, so a refused switch fails the test instead of waiting.
+            Answer(Sub(F) F.Close())
+            Dim Main As MainFRM = Global.IxsaVik.My.MyProject.Forms.MainFRM
+            DevEngine = New DevInfo : HideStart = True
+            ' The first start: the agreement accepted, the settings saved.
+            Main.Form1_Load(Main, EventArgs.Empty)
+            SaveCFG()
+            Assert.True(File.Exists(Path.Combine(Other, "SpdDirect.xml")))
+            Assert.False(File.Exists(Path.Combine(Home, "SpdDirect.xml")))
+            ' The second start with the same switch finds them: no agreement again.
+            ConfPath = Home : Sys.notShowLicense = False
+            Main.Form1_Load(Main, EventArgs.Empty)
+            Assert.Equal(Other, ConfPath)
+            Assert.True(Sys.notShowLicense)
+        Finally
+            Args.SetValue(Global.IxsaVik.My.MyProject.Application, New ReadOnlyCollection(Of String)({}))
+            Environment.CurrentDirectory = Cwd
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DriveChoiceListsTheDevicesTheEnumerationFound()
+        ' Under Mono no disk answers (kernel32, setupapi and WMI are missing); the processor and
+        ' board code, kept from an earlier enumeration, still goes into the list.
+        DevEngine = New DevInfo
+        CPUcode = "BFEBFBFF000306C3MB1234" : CPUname = "Intel Core i5 + Board"
+        Dim Choice As HDDChois = Global.IxsaVik.My.MyProject.Forms.HDDChois
+        ' The list is built when the window is shown, as both callers show it.
+        Choice.Show() : Application.DoEvents()
+        Assert.Equal(1, Choice.HDDList.Items.Count)
+        Assert.Equal({CPUname, CPUcode}, {Choice.HDDList.Items(0).Text, Choice.HDDList.Items(0).Tag})
     End Sub
 End Class
