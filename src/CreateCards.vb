@@ -1,8 +1,8 @@
 Public Class CreateCards
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        ' Hide keeps the instance and CardsData; the result goes out through Tag.
+        ' The instance and CardsData are kept; the result goes out through Tag.
         Tag = DialogResult.Cancel
-        Hide()
+        DialogResult = DialogResult.Cancel ' not Hide(): Mono re-enables the windows ShowDialog disabled only when a modal form closes with a DialogResult (Form.OnFormClosed)
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -47,7 +47,7 @@ Public Class CreateCards
         CardsData(5) = LinkedTo.Text
 
         Tag = DialogResult.OK
-        Hide()
+        DialogResult = DialogResult.OK ' not Hide(): under Mono CardsFRM would stay disabled, and the search box moved to the toolbar's overflow then repaints with no parent (NullReferenceException)
 
 
     End Sub

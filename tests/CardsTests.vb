@@ -21,19 +21,23 @@ Public Class CardsTests
         SQL.ReadSQL("INSERT INTO Cards VALUES (?, 'p', '10', '10', ?, '', '', 'Рублей', '')", login, activated)
     End Sub
 
+    ' Under Mono the cards window must come back enabled after the dialog (a disabled one also
+    ' ended the program when the search box moved to the toolbar's overflow).
     <Fact>
-    Public Sub CreatedCardsHaveConfiguredLengthsAndCharacters()
-        CardsData(0) = "3" : CardsData(1) = "50" : CardsData(2) = "0" : CardsData(3) = "6" : CardsData(4) = "4" : CardsData(5) = ""
+    Public Sub CreatedCardsHaveConfiguredLengthsAndCharactersAndTheWindowStaysUsable()
+        MonitorGroups = {"Офис"}
+        CardsData(0) = "2" : CardsData(1) = "5" : CardsData(2) = "1" : CardsData(3) = "6" : CardsData(4) = "4" : CardsData(5) = "Офис"
         Answer(Sub(f) CType(f, CreateCards).Button1.PerformClick())
         Frm.NewCard.PerformClick()
-        Dim rows(,) As String = SQL.ReadSQL("SELECT CardLogin, CardPassword, CardPar2, ActivateDate FROM Cards")
-        Assert.Equal(3, rows.GetLength(1))
-        For r As Integer = 0 To 2
+        Dim rows(,) As String = SQL.ReadSQL("SELECT CardLogin, CardPassword, CardPar2, ActivateDate, MoneyType, LinkedTo FROM Cards")
+        Assert.Equal(2, rows.GetLength(1))
+        For r As Integer = 0 To 1
             Assert.Matches("^[12]{6}$", rows(0, r))
             Assert.Matches("^[xy]{4}$", rows(1, r))
-            Assert.Equal("50", rows(2, r))
-            Assert.Equal("", rows(3, r))
+            Assert.Equal({"5", "", "Дней", "Офис"}, {rows(2, r), rows(3, r), rows(4, r), rows(5, r)})
         Next
+        Assert.True(Frm.Enabled)
+        Assert.Equal(2, Frm.CardsList.VirtualListSize)
     End Sub
 
     <Fact>
