@@ -1299,6 +1299,7 @@ dff:
                     End If
 
                     ConstMod.Srv.APISetUserState(UsrName(u), CashInt, ConstMod.Users(GetUserIndex).State, Descr, Descr)
+                    ConstMod.Users(GetUserIndex).AllCash = CashInt
                 Else
                     Dim NewUserList As New System.Text.StringBuilder("")
                     Dim List As XmlWriter = XmlWriter.Create(NewUserList)

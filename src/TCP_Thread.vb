@@ -19,7 +19,7 @@ End Class
 ''' <summary>
 ''' Сервер агентов: TI speed Agent на ПК клиентов подключается на порт агентов (2477).
 ''' Сообщения в обе стороны заканчиваются на "//".
-''' Агент -> сервер: "AGENT=версия|дата создания//", "NET_STAT//", "CARD=логин|пароль//".
+''' Агент -> сервер: "AGENT=версия|дата создания//", "NET_STAT//", "CARD=логин|пароль[|сумма]//".
 ''' Сервер -> агент: "CODE=код агента//" (Sys.AgentCode из Key.lic, пустой без лицензии агента),
 ''' "SPEED=SetRx|SetTx|CurRx|CurTx|Traffic//" (если не NoSendSpeed), "NET_STAT=...//",
 ''' "CARD=OK|текст//" или "CARD=ERR|текст//".
@@ -137,7 +137,7 @@ Public Class TCP_Thread
             Case "NET_STAT"
                 If Cl.UserIndex >= 0 Then Layout.GetNetStat2(Cl.UserIndex)
             Case "CARD"
-                If A.Length > 1 Then Send(Cl, "CARD=" & ActivateCard(Cl.UserIndex, A(0), A(1)) & "//")
+                If A.Length > 1 Then Send(Cl, "CARD=" & ActivateCard(Cl.UserIndex, A(0), A(1), If(A.Length > 2, A(2).Trim, "")) & "//")
         End Select
     End Sub
 
@@ -193,31 +193,43 @@ Public Class TCP_Thread
     End Sub
 
     ''' <summary>
-    ''' Credits card Card/Pass to client Ind: "Дней" cards add days, others add CardPar2 to the
-    ''' balance. The card is marked used (ActivateDate, ClientName) before the credit and unmarked
-    ''' if the credit fails. Returns "OK|text" or "ERR|text".
+    ''' Credits card Card/Pass to client Ind: "Дней" cards add their days once; other cards credit
+    ''' Amount, no more than the card's balance CardPar2, or the whole balance when no Amount is given
+    ''' or with FullCardActivate, and CardPar2 goes down by it. A negative Amount (MinysCards only)
+    ''' moves money from the account onto the card. The first use marks the card (ActivateDate,
+    ''' ClientName); it stays that client's until spent. The card is updated before the credit and
+    ''' put back if the credit fails. Returns "OK|text" or "ERR|text".
     ''' </summary>
-    Public Function ActivateCard(ByVal Ind As Integer, ByVal Card As String, ByVal Pass As String) As String
+    Public Function ActivateCard(ByVal Ind As Integer, ByVal Card As String, ByVal Pass As String, Optional ByVal Amount As String = "") As String
         SyncLock CardLock
             Try
                 If Ind < 0 Then Return "ERR|Клиент с вашим IP-адресом не найден!"
                 If ConnectState <> 2 Then Return "ERR|Нет подключения к серверу. Попробуйте позже!"
                 Dim Name As String = Users(Ind).ClientName
-                Dim C(,) As String = SQL.ReadSQL("SELECT CardPar2, MoneyType, ActivateDate, LinkedTo FROM Cards WHERE CardLogin=? AND CardPassword=?", Card, Pass)
+                Dim C(,) As String = SQL.ReadSQL("SELECT CardPar2, MoneyType, ActivateDate, LinkedTo, ClientName FROM Cards WHERE CardLogin=? AND CardPassword=?", Card, Pass)
                 If IsNothing(C) Then Return "ERR|Неверный номер или пароль карты!"
-                If C(2, 0) <> "" Then Return "ERR|Карта уже активирована!"
+                Dim Days As Boolean = C(1, 0) = "Дней"
+                If C(2, 0) <> "" AndAlso (Days OrElse C(4, 0) <> Name) Then Return "ERR|Карта уже активирована!"
                 If C(3, 0) <> "" AndAlso C(3, 0).ToUpper <> ("" & Users(Ind).ClientGroup).ToUpper Then Return "ERR|Карта предназначена для другой группы!"
-                If IsNothing(SQL.ReadSQL("UPDATE Cards SET ActivateDate=?, ClientName=? WHERE CardLogin=? AND CardPassword=?", CStr(Now), Name, Card, Pass)) Then Return "ERR|Ошибка активации карты!"
+                Dim Sum As Double = CDbl(C(0, 0))
+                If Amount <> "" And Not FullCardActivate And Not Days Then
+                    If Not IsNumeric(Amount) OrElse CDbl(Amount) = 0 Then Return "ERR|Неверная сумма!"
+                    If CDbl(Amount) < 0 And Not MinysCards Then Return "ERR|Отрицательное пополнение запрещено!"
+                    Sum = Math.Min(CDbl(Amount), Sum)
+                End If
+                If Sum = 0 And Not Days Then Return "ERR|На карте не осталось средств!"
+                Dim Rest As String = If(Days, C(0, 0), CStr(CDbl(C(0, 0)) - Sum))
+                If IsNothing(SQL.ReadSQL("UPDATE Cards SET CardPar2=?, ActivateDate=?, ClientName=? WHERE CardLogin=? AND CardPassword=?", Rest, If(C(2, 0) = "", CStr(Now), C(2, 0)), Name, Card, Pass)) Then Return "ERR|Ошибка активации карты!"
 
                 Dim Res As String
-                If C(1, 0) = "Дней" Then
+                If Days Then
                     Res = Layout.AddDays(CInt(C(0, 0)), New String() {Name}, True)
                     If Res = "Время успешно добавлено!" Then Return "OK|Карта активирована! Добавлено дней: " & C(0, 0)
                 Else
-                    Res = Layout.AddCash(New String() {Name}, C(0, 0), True, "TI speed Director. Активация карты " & Card)
-                    If Res = "Баланс полнен!" Then Return "OK|Карта активирована! Баланс пополнен на " & C(0, 0) & " " & C(1, 0)
+                    Res = Layout.AddCash(New String() {Name}, CStr(Sum), True, "TI speed Director. Активация карты " & Card)
+                    If Res = "Баланс полнен!" Then Return "OK|" & If(Sum > 0, "Баланс пополнен на ", "С баланса на карту перечислено ") & Math.Abs(Sum) & " " & C(1, 0) & ". Остаток на карте: " & Rest
                 End If
-                SQL.ReadSQL("UPDATE Cards SET ActivateDate='', ClientName='' WHERE CardLogin=? AND CardPassword=?", Card, Pass)
+                SQL.ReadSQL("UPDATE Cards SET CardPar2=?, ActivateDate=?, ClientName=? WHERE CardLogin=? AND CardPassword=?", C(0, 0), C(2, 0), C(4, 0), Card, Pass)
                 Return "ERR|" & Res
             Catch ex As Exception
                 Return "ERR|Ошибка активации карты!"

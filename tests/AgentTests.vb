@@ -78,15 +78,16 @@ Public Class AgentTests
         WaitUntil(Function() Not Users(1).AgentConnected)
     End Sub
 
-    ' Ivanov (group Офис, balance 150.00, service to 2027-01-01) on 127.0.0.1 at the server's stand-in
-    ' (TI1), and an empty cards database with card C1/P1 of the given value, currency and group.
+    ' Ivanov (group Офис, balance 150.00, service to 2027-01-01) on 127.0.0.1 and Petrov (Офис) at the
+    ' server's stand-in (TI1), and an empty cards database with card C1/P1 of the given value, currency and group.
     Private Shared Sub Seed(ByVal value As String, ByVal money As String, ByVal group As String)
         GroupsWeight = {{"Офис"}, {"1"}} : MGroupsToLines = {{"Офис"}, {"Main"}}
         Serve(False, "secret",
               <UserList><UserItem DisplayName="Ivanov" Group=<%= G1 %> BillState="2" Balance="150.00" AllCash="200.00"
                             Date2="2027-01-01T00:00:00" UserIPAddr="127.0.0.1">
                             <NetStatList><NetStat PeerIP="127.0.0.53" PeerPort="53" RxBytes="2048" TxBytes="512" LastActive="2026-01-01T10:00:00" RxCost="0" TxCost="0"/></NetStatList>
-                        </UserItem></UserList>)
+                        </UserItem>
+                  <UserItem DisplayName="Petrov" Group=<%= G1 %> BillState="2" UserIPAddr="10.0.0.7"/></UserList>)
         Assert.Equal(2, ConnectState)
         SQL.ReadSQL("INSERT INTO Cards VALUES ('C1', 'P1', ?, ?, '', '', '', ?, ?)", value, value, money, group)
     End Sub
@@ -106,8 +107,45 @@ Public Class AgentTests
 
         ' The card page of the portal asks the same over HTTP.
         Dim page As String = New WebClient With {.Encoding = Text.Encoding.UTF8}.DownloadString("http://127.0.0.1:" & Server.Port & "/activate?card=C1&pass=P1")
-        Assert.Contains("Карта уже активирована!", page)
+        Assert.Contains("На карте не осталось средств!", page)
         Assert.Equal(250.0, Balance())
+    End Sub
+
+    Private Shared Function CardRow() As String()
+        Dim r(,) As String = SQL.ReadSQL("SELECT CardPar2, ClientName FROM Cards")
+        Return {r(0, 0), r(1, 0)}
+    End Function
+
+    ' The agent's card message with an amount: the card is spent in parts by its first client only.
+    <Fact>
+    Public Sub CardIsSpentInPartsByItsFirstClientOnly()
+        Seed("100", "Рублей", "")
+        NoSendSpeed = True
+        Dim st As NetworkStream = Connect("AGENT=2.5|2024-03-01//CARD=C1|P1|30//")
+        Assert.StartsWith("CARD=OK|", WaitFor(st, "CARD="))
+        Assert.Equal(180.0, Balance())
+        Assert.Equal({"70", "Ivanov"}, CardRow())
+        Assert.Equal("ERR|Карта уже активирована!", Server.ActivateCard(1, "C1", "P1", "10"))
+        Assert.StartsWith("OK|", Server.ActivateCard(0, "C1", "P1", "70"))
+        Assert.Equal(250.0, Balance())
+        Assert.Equal("ERR|На карте не осталось средств!", Server.ActivateCard(0, "C1", "P1", "10"))
+        Assert.Equal({"0", "Ivanov"}, CardRow())
+    End Sub
+
+    ' A negative amount moves money onto the card with MinysCards only; FullCardActivate ignores the amount.
+    <Fact>
+    Public Sub NegativeAmountNeedsMinysCardsAndFullCardActivateCreditsTheWholeBalance()
+        Seed("100", "Рублей", "")
+        Assert.Equal("ERR|Отрицательное пополнение запрещено!", Server.ActivateCard(0, "C1", "P1", "-20"))
+        Assert.Equal({"100", ""}, CardRow())
+        MinysCards = True
+        Assert.StartsWith("OK|", Server.ActivateCard(0, "C1", "P1", "-20"))
+        Assert.Equal(130.0, Balance())
+        Assert.Equal({"120", "Ivanov"}, CardRow())
+        FullCardActivate = True
+        Assert.StartsWith("OK|", Server.ActivateCard(0, "C1", "P1", "30"))
+        Assert.Equal(250.0, Balance())
+        Assert.Equal("0", CardRow()(0))
     End Sub
 
     <Fact>
@@ -121,7 +159,7 @@ Public Class AgentTests
     <Fact>
     Public Sub DaysCardExtendsTheServiceEndDate()
         Seed("10", "Дней", "")
-        Assert.StartsWith("OK|", Server.ActivateCard(0, "C1", "P1"))
+        Assert.StartsWith("OK|", Server.ActivateCard(0, "C1", "P1", "3"))
         Assert.Equal(#1/11/2027#, CDate(Srv.APIGetAttr(3, "Ivanov", New Integer() {12})(0)))
     End Sub
 

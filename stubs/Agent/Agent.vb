@@ -4,7 +4,7 @@
 ' request or a card activation typed on its console. Messages end with "//".
 '   Agent.exe [port]         (default 2477)
 '   netstat                  -> NET_STAT//
-'   card LOGIN PASSWORD      -> CARD=LOGIN|PASSWORD//
+'   card LOGIN PASSWORD [AMOUNT] -> CARD=LOGIN|PASSWORD[|AMOUNT]//
 '   quit
 Imports System.Net.Sockets
 Imports System.Text
@@ -24,7 +24,7 @@ Module Agent
             If L Is Nothing OrElse L.Trim = "quit" Then Exit Do
             Dim W() As String = L.Trim.Split(" "c)
             If W(0) = "netstat" Then Send(St, "NET_STAT//")
-            If W(0) = "card" And W.Length = 3 Then Send(St, "CARD=" & W(1) & "|" & W(2) & "//")
+            If W(0) = "card" And (W.Length = 3 Or W.Length = 4) Then Send(St, "CARD=" & W(1) & "|" & W(2) & If(W.Length = 4, "|" & W(3), "") & "//")
         Loop
         Cl.Close()
     End Sub
