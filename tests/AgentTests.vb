@@ -120,7 +120,6 @@ Public Class AgentTests
     <Fact>
     Public Sub CardIsSpentInPartsByItsFirstClientOnly()
         Seed("100", "Рублей", "")
-        NoSendSpeed = True
         Dim st As NetworkStream = Connect("AGENT=2.5|2024-03-01//CARD=C1|P1|30//")
         Assert.StartsWith("CARD=OK|", WaitFor(st, "CARD="))
         Assert.Equal(180.0, Balance())
