@@ -78,7 +78,7 @@ Public Class ChangeTarif
                         Added.Tag = I
                         If Me.Tag <> "-1" Then
                             ' Preselect the client's pending target group, ignoring case.
-                            If I.ToUpper = Users(Me.Tag).NewGroupID.ToUpper Then Added.Selected = True
+                            If I.ToUpper = UCase(Users(Me.Tag).NewGroupID) Then Added.Selected = True
                             Dim ИнтервалВремени As System.TimeSpan = Today - Users(Me.Tag).ChahgeTarifDate
                             ' A stored date 9999 or more days from today counts as unset; the
                             ' default year-1 date is about 739,000 days away, so tomorrow is shown

@@ -1631,10 +1631,9 @@ dff:
                     List.Flush()
                     ConstMod.Srv.UpdateList(3, NewUserList.ToString)
 
-                    ConstMod.Users(Ind).StopDate = ConstMod.Users(Ind).StopDate.AddDays(Days + FULL_INT_NEW)
-                    ConstMod.BG_Worker.WriteAction(ConstMod.Users(Ind).ClientName, "Время работы польз. продлено на " & Days & " день(ей) ")
-
                 End If
+                ConstMod.Users(Ind).StopDate = ConstMod.Users(Ind).StopDate.AddDays(Days + FULL_INT_NEW)
+                ConstMod.BG_Worker.WriteAction(ConstMod.Users(Ind).ClientName, "Время работы польз. продлено на " & Days & " день(ей) ")
 
 
                 Message = ConstMod.CashReportText.Replace("#1", Days).Replace("#2", (ConstMod.Users(Ind).StopDate - Date.Today).TotalDays).Replace("#3", " дней")

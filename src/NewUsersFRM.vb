@@ -37,8 +37,8 @@ Public Class NewUsersFRM
         For G = 0 To UsrList.SelectedItems.Count - 1
             ' Copies back what the limits dialog left in its text boxes, so the Rx/Tx and weight
             ' columns of every selected row match what was just set.
-            UsrList.SelectedItems(G).SubItems(1).Text = UsrLimits.RxText.Text & " / " & UsrLimits.TxText.Text
-            UsrList.SelectedItems(G).SubItems(2).Text = UsrLimits.PriorityText.Text
+            UsrList.SelectedItems(G).SubItems(1).Text = USrs.LimitsFRM.RxText.Text & " / " & USrs.LimitsFRM.TxText.Text
+            UsrList.SelectedItems(G).SubItems(2).Text = USrs.LimitsFRM.PriorityText.Text
         Next
     End Sub
 

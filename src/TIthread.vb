@@ -294,6 +294,7 @@ NextNode:
 
         Users(j).LineInd = TICore.FindLineIndexFromGroup(Users(j).ClientGroup)
         Users(j).IP1 = USR_Node.Attributes.GetNamedItem("UserIPAddr").Value
+        Users(j).HardIP = Users(j).IP1
         Users(j).IP2 = USR_Node.Attributes.GetNamedItem("UserIPAddr2").Value
         Users(j).LogonName = USR_Node.Attributes.GetNamedItem("LogonName").Value
         Users(j).Password = USR_Node.Attributes.GetNamedItem("Password").Value

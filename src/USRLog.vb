@@ -92,6 +92,7 @@ Partial Public Class USRLog
     Private Sub AutoGetHostsNamesCK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoGetHostsNamesCK.Click
         On Error Resume Next
         AutoGetHostsNames = AutoGetHostsNamesCK.Checked
+        Timer1.Enabled = AutoGetHostsNames
         UsrStat.Focus()
         ' Refreshes at once when turned on instead of waiting for the next timer tick.
         If AutoGetHostsNames Then Timer1_Tick(Me, Nothing)

@@ -6,6 +6,8 @@ Imports System.Xml
 ''' </summary>
 Public Class UsersCFG
     Dim UsrName() As String
+    ' The limits dialog SetUsrLimits2 showed, whose texts NewUsersFRM copies into its rows.
+    Public LimitsFRM As UsrLimits
 
     ''' <summary>
     ''' Under On Error Resume Next, a value that cannot be assigned leaves UsrName as Nothing. The
@@ -175,6 +177,7 @@ Public Class UsersCFG
         End If
         Dim I As Integer = -1
         Dim SettingsFRM As New UsrLimits
+        LimitsFRM = SettingsFRM
         Try
             I = FindUserIndex(UsrName(0))
             CurUserIND = I
