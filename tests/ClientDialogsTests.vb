@@ -1,4 +1,4 @@
-' The client dialogs (UsrSettings, UsrStat, ToG, CardsEdit) driven through the actions that open
+' The client dialogs (UsrSettings, UsrStat, ToG, CardsEdit, USRLog, the new-clients queue) driven through the actions that open
 ' them, with the values a user would enter set while each dialog is up, against the TI server
 ' stand-in (stubs/TIServer) on a data file each test writes.
 Public Class ClientDialogsTests
@@ -7,7 +7,7 @@ Public Class ClientDialogsTests
         TestEnv.Reset()
     End Sub
 
-    ' Ivanov and Petrov work in Офис, Ivanov with 150.00 on his account.
+    ' Ivanov and Petrov work in Офис, Ivanov with 150.00 on his account and a connection to 127.0.0.1.
     Private Shared Sub Connect(ByVal V2 As Boolean)
         Serve(V2, "secret",
               <AdvAttrDefList>
@@ -17,6 +17,7 @@ Public Class ClientDialogsTests
               <UserList>
                   <UserItem DisplayName="Ivanov" Group=<%= G1 %> BillState="2" Balance="150.00" Date1="2026-01-01T00:00:00">
                       <AdvAttrList><UserAttrItem DisplayName="Ф.И.О.">Иванов И. И.</UserAttrItem></AdvAttrList>
+                      <NetStatList><NetStat PeerIP="127.0.0.1" PeerPort="80" RxBytes="10" TxBytes="5" LastActive="2026-01-01T10:00:00"/></NetStatList>
                   </UserItem>
                   <UserItem DisplayName="Petrov" Group=<%= G1 %> BillState="2" Date1="2026-01-01T00:00:00"/>
               </UserList>)
@@ -103,6 +104,60 @@ Public Class ClientDialogsTests
         Assert.Equal(G2, Attr("Ivanov", 7))
         Assert.Equal(Balance, Attr("Ivanov", 48))
         Assert.Equal(NoRecalc, NoRecalculateCash)
+    End Sub
+
+    <Fact>
+    Public Sub GroupMoveWithNoGroupChosenIsRefused()
+        Connect(True)
+        Dim Refused As Boolean = False
+        Answer(Sub(f) CType(f, ToG).Button1.PerformClick(),
+               Sub(f)
+                   Refused = True
+                   f.DialogResult = DialogResult.OK
+               End Sub)
+        Layout.SetUsrGroup({"Ivanov"})
+        Assert.True(Refused)
+        Assert.Equal(G1, Attr("Ivanov", 7))
+    End Sub
+
+    ' Ticking the box in the open window fills the host column; unticking stops the timer.
+    <Fact>
+    Public Sub HostNamesAreResolvedOnceTheBoxIsTicked()
+        Connect(True)
+        Dim Host As String = "", Ticking As Boolean = True
+        Answer(Sub(f)
+                   Dim d As USRLog = CType(f, USRLog)
+                   Click(d.AutoGetHostsNamesCK)
+                   Dim Till As Date = Date.Now.AddSeconds(10)
+                   While d.UsrStat.Items(0).SubItems(1).Text = "" AndAlso Date.Now < Till
+                       Application.DoEvents() : Threading.Thread.Sleep(50)
+                   End While
+                   Host = d.UsrStat.Items(0).SubItems(1).Text
+                   Click(d.AutoGetHostsNamesCK)
+                   Ticking = d.Timer1.Enabled
+                   d.Close()
+               End Sub)
+        Call New NetStat("Ivanov").showNetStat()
+        Assert.Equal("localhost", Host)
+        Assert.False(Ticking)
+    End Sub
+
+    ' A client the refresh finds new on the server is queued; its row takes the limits set for it.
+    <Fact>
+    Public Sub QueuedClientRowShowsTheLimitsSet()
+        Connect(True)
+        Srv.APIAddUser(Nothing, "Sidorov", "Офис")
+        BG_Worker.GetUsers()
+        Global.IxsaVik.My.MyProject.Forms.MainFRM.NewUsersButton.PerformClick()
+        Dim Q As NewUsersFRM = Global.IxsaVik.My.MyProject.Forms.NewUsersFRM
+        Q.UsrList.Items(0).Selected = True
+        Answer(Sub(f)
+                   Dim d As UsrLimits = CType(f, UsrLimits)
+                   d.RxText.Text = "256" : d.TxText.Text = "128" : d.PriorityText.Text = "3"
+                   d.Button1.PerformClick()
+               End Sub)
+        Q.ЛимитыToolStripMenuItem.PerformClick()
+        Assert.Equal({"Sidorov", "256 / 128", "3"}, Q.UsrList.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(i) i.Text).ToArray)
     End Sub
 
     <Fact>

@@ -84,6 +84,26 @@ Public Class TIServerTests
     End Sub
 
     <Theory, InlineData(False), InlineData(True)>
+    Public Sub SearchFindsAClientByItsIP(ByVal V2 As Boolean)
+        Connect(V2)
+        Dim F As SearchForm = Global.IxsaVik.My.MyProject.Forms.SearchForm
+        F.Show()
+        F.SearchText.Text = "127.0.0.11"
+        Assert.Equal({"Ivanov"}, F.UsrList.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
+    End Sub
+
+    ' Each addition starts from the date the one before set, and is logged.
+    <Fact>
+    Public Sub AddedDaysAddUpUnderTI1()
+        Connect(False)
+        Users(TICore.FindUserIndex("Petrov")).StopDate = Date.Today.AddDays(10)
+        Layout.AddDays(5, {"Petrov"}, True, True)
+        Layout.AddDays(30, {"Petrov"}, True, True)
+        Assert.Equal(Date.Today.AddDays(45), Srv.APIGetAttr(3, "Petrov", New Integer() {12})(0))
+        Assert.Equal(2, File.ReadAllLines(Path.Combine(ConfPath, "Actions.log")).Length)
+    End Sub
+
+    <Theory, InlineData(False), InlineData(True)>
     Public Sub EditedClientMovesToTheChosenGroup(ByVal V2 As Boolean)
         Connect(V2)
         Dim F As New AutorizeSettings With {.Text = "Изменение клиента", .Tag = "Ivanov"}
