@@ -5,7 +5,11 @@
 '
 ' Data file: the path in the environment variable TISERVER_DATA, else TIServer.xml beside this dll.
 ' It is read at the first Logon; all objects of one process share the store of a file (one server,
-' many API clients). Writes change the store; APISaveUserConfig writes the file back.
+' many API clients). Writes change the store; APISaveUserConfig writes the file back. At the start
+' of each call (Logon included) the store is read again when the file's write time is not the one it
+' had when last read or written here (someone changed it outside, as at the server's console; the
+' store's unsaved changes are dropped); while the file is missing every call fails as a COM call
+' to a server that can't be reached does (COMException 0x800706BA) and works again once it is back.
 '   <TIServer Login="admin" Password="secret">       the API logon; a TI1 client gives no login
 '     <UserGroupList><UserGroupItem GUID="{G1}" DisplayName="Офис" /></UserGroupList>
 '     <AdvAttrDefList><AdvAttrDef ID="100" DisplayName="Ф.И.О." /></AdvAttrDefList>
@@ -33,6 +37,7 @@ Imports System.Xml
 <ProgId("TrafficInspector.API")>
 Public Class ApiServer
     Private Shared ReadOnly Stores As New Dictionary(Of String, XmlDocument)
+    Private Shared ReadOnly Stamps As New Concurrent.ConcurrentDictionary(Of String, Date)
     Private Shared ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
     Private Shared ReadOnly Defaults(,) As String = {{"Group", ""}, {"BillState", "0"}, {"BillMode", "0"}, {"Note", ""},
         {"DialInClient", "0"}, {"BlockReason", "0"}, {"Date2", ""}, {"Currency", ""}, {"CreditLimit", "0"},
@@ -53,9 +58,10 @@ Public Class ApiServer
         Dim D As XmlDocument = Nothing
         SyncLock Stores
             If Not Stores.TryGetValue(F, D) Then
-                D = Load(F)
+                D = New XmlDocument With {.XmlResolver = Nothing}
                 Stores(F) = D
             End If
+            Fresh(D, F)
         End SyncLock
         SyncLock D
             Dim R As XmlElement = D.DocumentElement
@@ -66,8 +72,16 @@ Public Class ApiServer
         Doc = D : DataFile = F
     End Sub
 
-    Private Shared Function Load(ByVal F As String) As XmlDocument
-        Dim D As New XmlDocument With {.XmlResolver = Nothing}
+    ''' <summary>Fails as an unreachable server while the file is missing; reads it again when it was changed outside.</summary>
+    Private Shared Sub Fresh(ByVal D As XmlDocument, ByVal F As String)
+        If Not File.Exists(F) Then Throw New COMException("Сервер RPC недоступен.", &H800706BA)
+        SyncLock D
+            Dim T As Date = File.GetLastWriteTimeUtc(F), Was As Date
+            If Not Stamps.TryGetValue(F, Was) OrElse Was <> T Then Load(D, F) : Stamps(F) = T
+        End SyncLock
+    End Sub
+
+    Private Shared Sub Load(ByVal D As XmlDocument, ByVal F As String)
         D.Load(F)
         If D.DocumentElement.Name <> "TIServer" Then Throw New InvalidDataException(F & ": корневой элемент не TIServer")
         For Each L As String In {"UserGroupList", "UserList"}
@@ -79,8 +93,7 @@ Public Class ApiServer
         For Each U As XmlElement In D.DocumentElement.SelectNodes("UserList/UserItem")
             Complete(U)
         Next
-        Return D
-    End Function
+    End Sub
 
     ''' <summary>Fills a client's missing attributes and writes its money as n.nn.</summary>
     Private Shared Sub Complete(ByVal U As XmlElement)
@@ -105,11 +118,13 @@ Public Class ApiServer
     Public Sub APISaveUserConfig()
         SyncLock Need()
             Doc.Save(DataFile)
+            Stamps(DataFile) = File.GetLastWriteTimeUtc(DataFile)
         End SyncLock
     End Sub
 
     Private Function Need() As XmlDocument
         If Doc Is Nothing Then Throw New InvalidOperationException("Нет входа в API сервера (Logon)")
+        Fresh(Doc, DataFile)
         Return Doc
     End Function
 #End Region
