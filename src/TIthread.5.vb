@@ -24,7 +24,7 @@ Partial Public Class TIthread
         Dim e As Object
         If TI2 = True Then
             If Me.GetUsersTI2 = False Then
-                Return False
+                NowReadingUsers = False : Return False
             End If
         Else
             Dim tmp As Object
@@ -36,7 +36,7 @@ Partial Public Class TIthread
                 ReConnectStatus = True
                 ConnectState = connection_status.нет_соединения
                 BG_Worker.WriteError(Err)
-                GetUsers2 = False
+                GetUsers2 = False : NowReadingUsers = False
                 Exit Function
             End If
 

@@ -1,3 +1,4 @@
+Imports System.Reflection
 ' The program's work with the Traffic Inspector server, in TI1 and TI2 mode, against the server's
 ' stand-in (stubs/TIServer) on a data file each test writes.
 Public Class TIServerTests
@@ -116,5 +117,37 @@ Public Class TIServerTests
         Assert.ThrowsAny(Of Exception)(Function() State("Petrov"))
         Assert.DoesNotContain("Petrov", File.ReadAllText(Data))
         Assert.Equal(-1, TICore.FindUserIndex("Petrov"))
+    End Sub
+
+    ' A client added at the server's console (later than the stand-in last read or wrote the file)
+    ' joins the new-clients queue at the refresh cycle's re-read; "Клиенты" lists him in his group.
+    <Fact>
+    Public Sub ClientAddedAtTheServerJoinsTheNewClientsQueue()
+        Connect(True)
+        Dim X As XElement = XElement.Load(Data)
+        X.Element("UserList").Add(<UserItem DisplayName="Sidorov" Group=<%= G2 %> BillState="2" UserIPAddr="127.0.0.14"/>)
+        X.Save(Data) : File.SetLastWriteTime(Data, Now.AddSeconds(1))
+        RefreshCount = 29 : BG_Worker.RefreshCycle()
+        Dim F = Global.IxsaVik.My.MyProject.Forms
+        F.MainFRM.NewUsersButton.PerformClick()
+        Assert.Equal("Гости", F.NewUsersFRM.UsrList.Items("Sidorov").Group.Header)
+    End Sub
+
+    ' The refresh cycle's re-read finds the server gone; once it is back the reconnect timer's tick
+    ' connects again.
+    <Theory, InlineData(False), InlineData(True)>
+    Public Sub LostServerIsReconnectedOnceItIsBack(ByVal V2 As Boolean)
+        Connect(V2)
+        File.Move(Data, Data & ".away")
+        RefreshCount = 29 : BG_Worker.RefreshCycle()
+        Assert.Equal(0, ConnectState)
+        Assert.True(ReConnectStatus)
+        File.Move(Data & ".away", Data)
+        Dim T As Timer = Global.IxsaVik.My.MyProject.Forms.MainFRM.ReConnectTimer
+        GetType(Timer).GetMethod("OnTick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(T, {EventArgs.Empty})
+        ' ConnectToSrv may stop watching its thread before the thread ends (ThreadState not Running).
+        CType(GetType(Layout).GetField("ConThread", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), Threading.Thread).Join()
+        Assert.Equal(2, ConnectState)
+        Assert.False(ReConnectStatus)
     End Sub
 End Class
