@@ -295,6 +295,8 @@ Otyo:
         Next
 
         MonitorSpeed = CheckBox12.Checked
+        MonitorSpeedRequest = MonitorLineRequest.Text
+        MonitorSpeedPeriod = Int(TextBox2.Text)
         LimitsFromGroup = CheckBox17.Checked
 
         ReDim GroupsWeight(1, AllGroups.Length - 1)

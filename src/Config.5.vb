@@ -235,6 +235,11 @@ Partial Public Class Config
         For i = 0 To ComboBox1.Items.Count - 1
             If ComboBox1.Items(i).ToString.ToUpper = ComboBox1.Text.ToUpper Then
                 If MsgBox("Удалить канал """ & ComboBox1.Text & """?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+                    ' The channels after it move up one place with their widths, modes and schedules.
+                    For j = i To LineRx.Length - 2
+                        LineRx(j) = LineRx(j + 1) : LineTx(j) = LineTx(j + 1) : UseTimeRules(j) = UseTimeRules(j + 1) : UseAdaptiveLineBandwidth(j) = UseAdaptiveLineBandwidth(j + 1)
+                        For h = 0 To 23 : Line24h(j, 0, h) = Line24h(j + 1, 0, h) : Line24h(j, 1, h) = Line24h(j + 1, 1, h) : Next
+                    Next
                     ComboBox1.Items.Remove(ComboBox1.Items(i))
                     ComboBox1.Text = ""
                     If i > ComboBox1.Items.Count - 1 Then

@@ -173,7 +173,7 @@ Module ConstMod
 #End Region
 
 #Region "Distribution"
-    Public SleepGane As Integer = 3
+    Public SleepGane As Integer = 10
     Public TrafficDelta As Integer = 25
     Public TdeltaHigh As Single = 1.25
     Public TdeltaLow As Single = 0.8
@@ -218,7 +218,7 @@ Module ConstMod
     Public DefAgentTIsDIP As String = ""
     Public CharsToLogin() As String = Split("1 2 3 4 5 6 7 8 9", " ")
     Public CharsToPass() As String = Split("1 2 3 4 5 6 7 8 9 a b c d e f g h k m n p q r s t u v w x y z", " ")
-    Public CardsData(5) As String
+    Public CardsData() As String = {"1", "100", "0", "8", "12", ""}
     Public CardFltInd As Integer
     Public BreakSQL As Boolean
 #End Region

@@ -395,6 +395,10 @@ GetId:
         End Select
     End Sub
 
+    ''' <summary>
+    ''' Takes each client's speed for SetMTLimits; with UseMikroTikSync it also adds, updates,
+    ''' switches and deletes clients and secrets to match.
+    ''' </summary>
     <STAThread()>
     Private Sub SyncTIandMTusers()
         On Error Resume Next
@@ -410,7 +414,7 @@ GetId:
         Dim UsrChanged As Boolean = False
         For UsrID = 0 To Me.Musr.Length - 1
             ' Only router entries 0..MT_USR_LIM are offered to the server as new users.
-            If MT_USR_LIM < UsrID Then Exit For
+            If MT_USR_LIM < UsrID Or Not UseMikroTikSync Then Exit For
             Dim UsrExist As Boolean = False
             If IsNothing(Users) Then GoTo AddNewUser
             For NowUsr = 0 To Users.Length - 1
@@ -440,7 +444,7 @@ AddNewUser:
                 If MT_USR_LIM < MtUsrID Then Exit For
                 If CrClnt.ClientName.ToUpper = AbUsr.Name.ToUpper Then
                     'we have basicly same users Lets compare values
-                    If AbUsr.IP.Length > 11 Then
+                    If AbUsr.IP.Length > 11 And UseMikroTikSync Then
                         If (CrClnt.IP <> AbUsr.IP) Or (CrClnt.IP2 <> "0.0.0.0") Or (CrClnt.Mac <> "000000000000") Or (CrClnt.LogonName <> "") Or (CrClnt.Password <> "") Or (CrClnt.IsDialIn) Or ((AbUsr.Comment <> "") And (CrClnt.Prim <> AbUsr.Comment)) Then
                             Users(ID).IP = AbUsr.IP
                             Dim Setnames() As Integer
@@ -535,9 +539,9 @@ AddNewUser:
                     ' command is sent only when the router's disabled flag differs. AbUsr.Disabled
                     ' is refreshed only by the next secrets read.
                     If Not CrClnt.State = TazState.Activated Or ((CrClnt.StopDate - Date.Today).TotalDays < 1) Or (CrClnt.StartDate - Date.Today).TotalDays > 0 Or CrClnt.Blocked = True Then
-                        If Not AbUsr.Disabled Then PausaOrStartUser(AbUsr.Name, 0)
+                        If Not AbUsr.Disabled And UseMikroTikSync Then PausaOrStartUser(AbUsr.Name, 0)
                     Else
-                        If AbUsr.Disabled Then PausaOrStartUser(AbUsr.Name, 1)
+                        If AbUsr.Disabled And UseMikroTikSync Then PausaOrStartUser(AbUsr.Name, 1)
                     End If
 
                     Exit For
@@ -547,7 +551,7 @@ AddNewUser:
 
 
             'We shall to delete user if even him no Mikrotik users list
-            If Not UsrFnd And MTSyncAlg = 1 And CrClnt.ClientGroup = GroupToMTusers Then
+            If Not UsrFnd And MTSyncAlg = 1 And CrClnt.ClientGroup = GroupToMTusers And UseMikroTikSync Then
                 Dim str(0) As String
                 str(0) = CrClnt.ClientName
                 Layout.DeleteUsers(str, True)

@@ -121,7 +121,7 @@ Partial Public Class MainFRM
 
     End Sub
 
-    Private Sub СообщениеОшибкиToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub СообщениеОшибкиToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles СообщениеОшибкиToolStripMenuItem.Click
 
         ' MT_ErrText must not be Nothing here; empty text shows nothing.
         If MT_ErrText.Length > 0 Then

@@ -126,6 +126,7 @@ Partial Class MainFRM
     Friend WithEvents НастройкиToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem12 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ОтключитьСинхронизациюToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents СообщениеОшибкиToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ВыходИзIxsaVikToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ВсплывающиеПодсказкиToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ColumnHeader13 As System.Windows.Forms.ColumnHeader

@@ -136,6 +136,7 @@ Partial Public Class MainFRM
         Me.ВсплывающиеПодсказкиToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripMenuItem12 = New System.Windows.Forms.ToolStripSeparator
         Me.ОтключитьСинхронизациюToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.СообщениеОшибкиToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ВыходИзIxsaVikToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripStatusLabel1 = New System.Windows.Forms.ToolStripStatusLabel
         Dim ToolTip1 As System.Windows.Forms.ToolTip = New System.Windows.Forms.ToolTip(Me.components)
@@ -1135,9 +1136,9 @@ Partial Public Class MainFRM
         '
         'MT_ContextMenu
         '
-        Me.MT_ContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.НастройкиToolStripMenuItem, Me.ВсплывающиеПодсказкиToolStripMenuItem, Me.ToolStripMenuItem12, Me.ОтключитьСинхронизациюToolStripMenuItem, Me.ВыходИзIxsaVikToolStripMenuItem})
+        Me.MT_ContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.НастройкиToolStripMenuItem, Me.ВсплывающиеПодсказкиToolStripMenuItem, Me.ToolStripMenuItem12, Me.ОтключитьСинхронизациюToolStripMenuItem, Me.СообщениеОшибкиToolStripMenuItem, Me.ВыходИзIxsaVikToolStripMenuItem})
         Me.MT_ContextMenu.Name = "MT_ContextMenu"
-        Me.MT_ContextMenu.Size = New System.Drawing.Size(260, 98)
+        Me.MT_ContextMenu.Size = New System.Drawing.Size(260, 120)
         '
         'НастройкиToolStripMenuItem
         '
@@ -1166,6 +1167,12 @@ Partial Public Class MainFRM
         Me.ОтключитьСинхронизациюToolStripMenuItem.Name = "ОтключитьСинхронизациюToolStripMenuItem"
         Me.ОтключитьСинхронизациюToolStripMenuItem.Size = New System.Drawing.Size(259, 22)
         Me.ОтключитьСинхронизациюToolStripMenuItem.Text = "Отключить синхрониз. с MikroTik"
+        '
+        'СообщениеОшибкиToolStripMenuItem
+        '
+        Me.СообщениеОшибкиToolStripMenuItem.Name = "СообщениеОшибкиToolStripMenuItem"
+        Me.СообщениеОшибкиToolStripMenuItem.Size = New System.Drawing.Size(259, 22)
+        Me.СообщениеОшибкиToolStripMenuItem.Text = "Сообщение ошибки"
         '
         'ВыходИзIxsaVikToolStripMenuItem
         '

@@ -4,7 +4,6 @@ Public Class ConfigTests
 
     Public Sub New()
         TestEnv.Reset()
-        SleepGane = 10
         AllGroups = {"Офис"} : MonitorGroups = {"Офис"} : Users = {} : GroupsWeight = New String(,) {{"Офис"}, {"1"}}
         LinesName(0) = "Основной"
     End Sub
@@ -68,6 +67,64 @@ Public Class ConfigTests
         Sys.ReadCFG()
         Assert.Equal({"Основной", "Резерв", ""}, LinesName.Take(3).ToArray)
         Assert.Equal({1024, 0}, LineRx.Take(2).ToArray)
+    End Sub
+
+    ' A fresh copy's first OK passes the window's own checks; the new-cards dialog starts from
+    ' the designer's values.
+    <Fact>
+    Public Sub FreshDefaultsPassOkAndFillTheNewCardsDialog()
+        Answer(Sub(m) m.Close())
+        Dim F As Config = Open()
+        F.Button1.PerformClick()
+        Assert.False(F.Visible)
+        Dim C As CreateCards = Global.IxsaVik.My.MyProject.Forms.CreateCards
+        C.Show()
+        Assert.Equal({"1", "100", "Рублей", "8", "12"}, {C.CardsN.Text, C.ParN.Text, C.CashNameCombo.Text, C.LoginLen.Text, C.PassLen.Text})
+        C.Close()
+    End Sub
+
+    ' Channels A 5000, B 4000, C 777: B deleted, C keeps 777 after OK and a new read.
+    <Fact>
+    Public Sub DeletedChannelTakesItsWidthAlong()
+        LinesName(1) = "Резерв" : LinesName(2) = "Запас" : LinesNum = 3
+        LineRx(0) = 5000 : LineRx(1) = 4000 : LineRx(2) = 777
+        Dim F As Config = Open()
+        F.ComboBox1.SelectedIndex = 1
+        Answer(Sub(m) m.DialogResult = DialogResult.Yes)
+        F.Button11.PerformClick()
+        F.Button1.PerformClick()
+        LineRx(1) = 0 : Sys.ReadCFG()
+        Assert.Equal({"Основной", "Запас", ""}, LinesName.Take(3).ToArray)
+        Assert.Equal({5000, 777}, LineRx.Take(2).ToArray)
+    End Sub
+
+    ' The monitoring address and period are stored on OK and read back; a pass of the monitor
+    ' fetches that address and logs what it measured.
+    <Fact>
+    Public Sub MonitoringAddressIsStoredAndFetched()
+        Dim L As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        L.Start()
+        Dim Url As String = "http://127.0.0.1:" & CType(L.LocalEndpoint, Net.IPEndPoint).Port & "/test.bin"
+        Dim Got As Task(Of String) = Task.Run(Function()
+                                                   Using C = L.AcceptTcpClient(), S = C.GetStream()
+                                                       Dim Buf(4095) As Byte
+                                                       Dim Req As String = Text.Encoding.ASCII.GetString(Buf, 0, S.Read(Buf, 0, Buf.Length))
+                                                       Dim Head = Text.Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & "Content-Length: 100000" & vbCrLf & vbCrLf)
+                                                       S.Write(Head, 0, Head.Length) : S.Write(New Byte(99999) {}, 0, 100000)
+                                                       Return Req
+                                                   End Using
+                                               End Function)
+        Dim F As Config = Open()
+        F.CheckBox12.Checked = True
+        F.MonitorLineRequest.Text = Url
+        F.TextBox2.Text = "5"
+        F.Button1.PerformClick()
+        MonitorSpeedRequest = "" : MonitorSpeedPeriod = 60 : Sys.ReadCFG()
+        Assert.Equal(Url, MonitorSpeedRequest) : Assert.Equal(5, MonitorSpeedPeriod)
+        Call New ThreadSpeed().Check()
+        L.Stop()
+        Assert.StartsWith("GET /test.bin ", Got.Result)
+        Assert.Contains(" || Основной || ", File.ReadAllText(ConfPath & ThreadSpeed.SpeedLog, Text.Encoding.Default))
     End Sub
 
     ' An unlicensed copy (Затык, the default) refuses the full-version option.

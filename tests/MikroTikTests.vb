@@ -110,8 +110,11 @@ Public Class MikroTikTests
         Return c
     End Function
 
+    ' "Синхронизировать клиентов" (UseMikroTikSync) off: no client is added, no secret switched,
+    ' the queue still follows the client. On: the new secret becomes a client, the stopped
+    ' client's secret is disabled and its session ended.
     <Fact>
-    Public Sub SyncAddsNewSecretAndDisablesStoppedClient()
+    Public Sub SyncAddsNewSecretAndDisablesStoppedClientOnlyWhenItsBoxIsOn()
         Dim router = StartRouter("<Item menu=""/ppp/secret"" name=""stopped"" password=""1"" remote-address=""192.168.88.102"" disabled=""false"" />" &
                                  "<Item menu=""/ppp/secret"" name=""newbie"" password=""2"" remote-address=""192.168.88.103"" disabled=""false"" />" &
                                  "<Item menu=""/ppp/active"" name=""stopped"" address=""192.168.88.102"" />")
@@ -123,9 +126,14 @@ Public Class MikroTikTests
             Srv.Logon(Nothing, "pw")
             GroupToMTusers = "ppp"
             ConstMod.Users = {Client("stopped", "192.168.88.102", 1)}
-            MikroTikControlSpeed = False
+            MikroTikControlSpeed = True
             Dim c As New MT_Controller
             c.CheckMTState()
+            c.CheckMTState()
+            Assert.ThrowsAny(Of Exception)(Function() Srv.APIGetAttr(3, "newbie", {2}))
+            Assert.Contains("=name=stopped=password=1=remote-address=192.168.88.102=disabled=false", Print("/ppp/secret"))
+            Assert.Contains("=name=SpeedLimit_stopped=target-addresses=192.168.88.102=interface=all=max-limit=256000/512000", Print("/queue/simple"))
+            UseMikroTikSync = True
             c.CheckMTState()
             Assert.Equal(New Object() {"192.168.88.103", "{G1}"}, Srv.APIGetAttr(3, "newbie", {2, 7}))
             Assert.Equal(2, Srv.APIGetUserState("newbie")(4))
@@ -156,8 +164,9 @@ Public Class MikroTikTests
         End Try
     End Sub
 
+    ' A failed login leaves the link down; the router tray icon's "Сообщение ошибки" shows why.
     <Fact>
-    Public Sub WrongRouterPasswordLeavesMTDisconnected()
+    Public Sub WrongRouterPasswordLeavesMTDisconnectedAndTheErrorItemShowsWhy()
         Dim router = StartRouter("")
         Try
             MikroTikPass = "wrong"
@@ -167,6 +176,12 @@ Public Class MikroTikTests
             Assert.False(MT_Connected)
             Assert.Contains("invalid user name or password", MT_ErrText)
             Assert.Null(MT_Worker)
+            Dim Shown As Boolean = False
+            Answer(Sub(m)
+                       Shown = True : m.Close()
+                   End Sub)
+            Global.IxsaVik.My.MyProject.Forms.MainFRM.MTNotifyIcon.ContextMenuStrip.Items("СообщениеОшибкиToolStripMenuItem").PerformClick()
+            Assert.True(Shown)
         Finally
             StopRouter(router)
         End Try
