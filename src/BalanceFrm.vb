@@ -20,6 +20,11 @@ Public Class BalanceFRM
                 grp = Me.GroupsList.CheckedItems(i).SubItems(1).Text
                 sum = 0
 
+                If Me.GroupsList.CheckedItems(i).Group Is Nothing Then
+                    MsgBox("Группа с клиентами " & Chr(34) & Me.GroupsList.CheckedItems(i).Text & Chr(34) & " не привязана ни к одной группе балансировки!", MsgBoxStyle.Exclamation)
+                    Exit Sub
+                End If
+
                 For n = 0 To Config.GroupsList.CheckedItems.Count - 1
                     If grp = Config.GroupsList.CheckedItems(n).SubItems(1).Text Then sum = sum + 1
                 Next n
@@ -34,8 +39,8 @@ Public Class BalanceFRM
             For j = 0 To Me.GroupsList.Groups.Count - 1
 
                 ' Items.Count counts every row in the group, checked or not.
-                If Me.GroupsList.Groups(j).Items.Count < 2 Then
-                    MsgBox("Каждой группе балансировки должны соответствать минимум две группы с клиентами! В вашем случае группа балансировки " & Chr(34) & Me.GroupsList.Groups(j).Name & Chr(34) & " привязана только к " & Me.GroupsList.Groups(j).Items.Count & " группе с клиентами.", MsgBoxStyle.Exclamation)
+                If Me.GroupsList.Groups(j).Items.Count < 2 OrElse CheckedCount(Me.GroupsList.Groups(j)) = 1 Then
+                    MsgBox("Каждой группе балансировки должны соответствать минимум две группы с клиентами! В вашем случае группа балансировки " & Chr(34) & Me.GroupsList.Groups(j).Name & Chr(34) & " привязана только к " & Math.Min(Me.GroupsList.Groups(j).Items.Count, CheckedCount(Me.GroupsList.Groups(j))) & " группе с клиентами.", MsgBoxStyle.Exclamation)
                     Exit Sub
                 End If
             Next j
@@ -46,8 +51,7 @@ Public Class BalanceFRM
             k = 0
             For x = 0 To Me.GroupsList.CheckedItems.Count - 1
                 ' VB strings have no escapes, so the separator is two backslashes, as in "Group
-                ' A\\Bal1". A checked row with no balancing group has Group = Nothing and throws
-                ' here, which ends in Cancel.
+                ' A\\Bal1". A checked row with no balancing group is rejected by the check above.
                 BalancedGroups(x) = Me.GroupsList.CheckedItems(x).Text & "\\" & Me.GroupsList.CheckedItems(x).Group.Name
             Next x
 
@@ -65,6 +69,14 @@ Public Class BalanceFRM
         Me.Close()
 
     End Sub
+
+    Private Function CheckedCount(ByVal g As ListViewGroup) As Integer
+        Dim c As Integer = 0
+        For Each it As ListViewItem In g.Items
+            If it.Checked Then c = c + 1
+        Next
+        Return c
+    End Function
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         On Error Resume Next
