@@ -40,6 +40,7 @@ Public Class Bgroups
         Try
             ' The last remaining group cannot be deleted, so at least one always exists.
             If GroupsList.Items.Count = 1 Then MsgBox("Должна присутствовать хотя бы одна группа балансировки!", MsgBoxStyle.Exclamation, Nothing) : Exit Sub
+            If GroupsList.SelectedItems.Count = 0 Then MsgBox("Выберите группу балансировки!", MsgBoxStyle.Exclamation, Nothing) : Exit Sub
             If MsgBox("Удалить выбранные элементы?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 ' MultiSelect is off in the designer, so at most one item can be selected.
                 GroupsList.SelectedItems.Item(0).Remove()
