@@ -109,6 +109,8 @@ Public Class CardsFRM
         CardsList.Enabled = False
         Application.DoEvents()
 
+        BreakSQL = False
+
         For I As Integer = 0 To CardsList.SelectedIndices.Count - 1
 
             ' Rows are deleted by login alone.
@@ -245,7 +247,7 @@ Public Class CardsFRM
 
                         Dim e As String = Err.Description
 
-                        For j As Integer = 0 To Cards.GetLongLength(0)
+                        For j As Integer = 0 To Cards.GetLongLength(0) - 1
                             NewC(j, NewC.GetLongLength(1) - 2) = Cards(j, iR)
                         Next
 
@@ -387,9 +389,9 @@ Public Class CardsFRM
             Dim CardWidth As Integer = 0
 
             ' Every card on the page uses the widest of the three estimates.
-            If LoginSize > PasswordSize And LoginSize > ParSize Then CardWidth = LoginSize
-            If PasswordSize > LoginSize And PasswordSize > ParSize Then CardWidth = PasswordSize
-            If ParSize > LoginSize And ParSize > PasswordSize Then CardWidth = ParSize
+            If LoginSize >= PasswordSize And LoginSize >= ParSize Then CardWidth = LoginSize
+            If PasswordSize >= LoginSize And PasswordSize >= ParSize Then CardWidth = PasswordSize
+            If ParSize >= LoginSize And ParSize >= PasswordSize Then CardWidth = ParSize
 
             If e.PageSettings.PrintableArea.Width < CardWidth Then
                 MsgBox("Область печати шире размера бумаги!", MsgBoxStyle.Critical)
@@ -401,7 +403,7 @@ Public Class CardsFRM
 
                 ' When the next 95-pixel card will not fit, this card is left for the next page.
                 ' Exit Sub also skips the reset below, so the index survives.
-                If Y + 85 >= e.PageSettings.PrintableArea.Height Then
+                If Y + 95 >= e.PageSettings.PrintableArea.Height Then
                     e.HasMorePages = True
                     NowPrintingP = I
                     Exit Sub
@@ -411,18 +413,20 @@ Public Class CardsFRM
                 ' columns.
                 e.Graphics.DrawImage(Printer.Image, New Rectangle(X, Y, CardWidth, 95))
 
-                e.Graphics.DrawRectangle(New Pen(Brushes.Black), X, Y, CardWidth, 95)
-                e.Graphics.DrawRectangle(New Pen(Brushes.Black), X + 1, Y + 1, CardWidth - 2, 93)
+                Using CardPen As New Pen(Brushes.Black), CardFont As New Font("Courier new", 12, FontStyle.Bold)
+                    e.Graphics.DrawRectangle(CardPen, X, Y, CardWidth, 95)
+                    e.Graphics.DrawRectangle(CardPen, X + 1, Y + 1, CardWidth - 2, 93)
 
-                Dim CardListItem As ListViewItem = CardsList.Items(CardsList.SelectedIndices(I))
+                    Dim CardListItem As ListViewItem = CardsList.Items(CardsList.SelectedIndices(I))
 
-                e.Graphics.DrawString("Номинал: " & CardListItem.SubItems(2).Text & " " & CardListItem.SubItems(4).Text, New Font("Courier new", 12, FontStyle.Bold), Brushes.Black, X + 10, Y + 15)
-                e.Graphics.DrawString("Логин  : " & CardListItem.SubItems(0).Text, New Font("Courier new", 12, FontStyle.Bold), Brushes.Black, X + 10, Y + 40)
-                e.Graphics.DrawString("Пароль : " & CardListItem.SubItems(1).Text, New Font("Courier new", 12, FontStyle.Bold), Brushes.Black, X + 10, Y + 65)
+                    e.Graphics.DrawString("Номинал: " & CardListItem.SubItems(2).Text & " " & CardListItem.SubItems(4).Text, CardFont, Brushes.Black, X + 10, Y + 15)
+                    e.Graphics.DrawString("Логин  : " & CardListItem.SubItems(0).Text, CardFont, Brushes.Black, X + 10, Y + 40)
+                    e.Graphics.DrawString("Пароль : " & CardListItem.SubItems(1).Text, CardFont, Brushes.Black, X + 10, Y + 65)
+                End Using
 
                 ' Wraps to a new row when another card plus its gap would pass the printable
                 ' width.
-                If X + CardWidth * 2 + (N + 1) * 20 >= e.PageSettings.PrintableArea.Width Then
+                If X + CardWidth * 2 + 20 >= e.PageSettings.PrintableArea.Width Then
                     X = 10 : Y += 100 : N = 0
                 Else
                     X += CardWidth + 20 : N += 1
@@ -448,7 +452,7 @@ Public Class CardsFRM
         Dim SelectedN As Integer
 
         ' Stays 0 when the range is being deselected.
-        If e.IsSelected Then SelectedN = Math.Abs(e.EndIndex - e.StartIndex)
+        If e.IsSelected Then SelectedN = Math.Abs(e.EndIndex - e.StartIndex) + 1
 
         ToolStripStatusLabel2.Text = "Выбрано: " & SelectedN
 
@@ -512,6 +516,8 @@ Public Class CardsFRM
             ToolStripButton3.Visible = True
             Application.DoEvents()
 
+            BreakSQL = False
+
             For I As Integer = 0 To CardsList.SelectedIndices.Count - 1
 
                 CashId = CInt(CardsList.Items(CardsList.SelectedIndices(I)).SubItems(3).Text)
@@ -521,6 +527,11 @@ Public Class CardsFRM
                 ' Sets the balance column (CardPar2), not the denomination, and matches each row
                 ' by both login and password.
                 SQL.ReadSQL("UPDATE Cards SET CardPar2='" & SqlText(CardsEdit.Par.Text) & "', MoneyType='" & SqlText(CardsEdit.CashNameCombo.Text) & "', LinkedTo='" & SqlText(CardsEdit.LinkedTo.Text) & "' WHERE CardLogin='" & SqlText(Card) & "' and CardPassword='" & SqlText(Pass) & "'")
+
+                If BreakSQL Then
+                    BreakSQL = False
+                    Exit For
+                End If
 
                 ToolStripProgressBar1.Value = I
                 Application.DoEvents()
