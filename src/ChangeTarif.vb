@@ -16,14 +16,14 @@ Public Class ChangeTarif
 
 
     ''' <summary>
-    ''' The designer gives Button1 DialogResult Cancel, so only the OK assignment below makes the
-    ''' click count as saving.
+    ''' Button1 has no DialogResult of its own: the dialog closes only when a result is set below,
+    ''' and stays open for a choice when no group is selected.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         On Error Resume Next
         If Me.Tag <> "-1" Then
             ' Choosing the group the client already belongs to is refused.
-            If GrpList.SelectedItems.Count > 0 AndAlso GrpList.SelectedItems.Item(0).Tag = Users(Me.Tag).ClientGroup Then
+            If GrpList.SelectedItems.Count > 0 AndAlso GrpList.SelectedItems.Item(0).Tag.ToString.ToUpper = Users(Me.Tag).ClientGroup.ToUpper Then
                 MsgBox("Незачем менять группу на " & Users(Me.Tag).ClientGroup & Chr(13) & Chr(10) & _
                 "Клиент итак присутствует в группе " & Users(Me.Tag).ClientGroup, MsgBoxStyle.Exclamation)
                 DialogResult = Windows.Forms.DialogResult.Cancel
@@ -33,7 +33,7 @@ Public Class ChangeTarif
         If GrpList.SelectedItems.Count > 0 Then
             DialogResult = Windows.Forms.DialogResult.OK
         Else
-            DialogResult = Windows.Forms.DialogResult.Cancel
+            DialogResult = Windows.Forms.DialogResult.None
             MsgBox("Выберите одну группу ", MsgBoxStyle.Exclamation)
             GrpList.Focus()
             Exit Sub
@@ -113,7 +113,11 @@ NextITem:
             Next
         Next
 
-        CheckBox1.Checked = Users(Me.Tag).WithChangeTarifNoChangeMoney
+        If Me.Tag <> "-1" Then
+            CheckBox1.Checked = Users(Me.Tag).WithChangeTarifNoChangeMoney
+        Else
+            CheckBox1.Checked = False
+        End If
 
         GrpList.Select()
         GrpList.Focus()

@@ -106,6 +106,7 @@ Public Class ClientDialogsTests
         Assert.Equal(NoRecalc, NoRecalculateCash)
     End Sub
 
+    ' The refusal leaves the window open, so a group can still be chosen in it.
     <Fact>
     Public Sub GroupMoveWithNoGroupChosenIsRefused()
         Connect(True)
@@ -114,10 +115,15 @@ Public Class ClientDialogsTests
                Sub(f)
                    Refused = True
                    f.DialogResult = DialogResult.OK
+               End Sub,
+               Sub(f)
+                   Dim d As ToG = CType(f, ToG)
+                   d.GrpList.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Гости").Selected = True
+                   d.Button1.PerformClick()
                End Sub)
         Layout.SetUsrGroup({"Ivanov"})
         Assert.True(Refused)
-        Assert.Equal(G1, Attr("Ivanov", 7))
+        Assert.Equal(G2, Attr("Ivanov", 7))
     End Sub
 
     ' Ticking the box in the open window fills the host column; unticking stops the timer.
