@@ -123,7 +123,7 @@ Partial Public Class Config
             Dim LName As String = ""
             Dim LNum As Integer = -1
             LName = GroupsList.Items(s).SubItems(1).Text
-            LNum = ComboBox1.FindString(LName)
+            LNum = ComboBox1.FindStringExact(LName)
             If LNum = -1 Then 'Не найден
                 TabControl1.SelectTab(2)
                 GroupsList.Select()
@@ -246,8 +246,6 @@ Otyo:
         Next
         NotChange = False
 
-        MainFRM.RefTimer.Interval = RefreshTime
-
         ' Entries are split on commas and trimmed: "a, b ,c" gives "a", "b", "c".
         NoOFFUsers = Split(NoOFFUsersText.Text, ",") 'Скрываем не использующих интернет.
 
@@ -286,9 +284,11 @@ Otyo:
 
         ReDim MGroupsToLines(1, MonitorGroups.Length - 1)
         For s = 0 To MonitorGroups.Length - 1
-            MGroupsToLines(0, s) = GroupsList.CheckedItems(s).SubItems(0).Text
-            If GroupsList.Items(s).SubItems(1).Text.Length > 2 Then
-                MGroupsToLines(1, s) = GroupsList.CheckedItems(s).SubItems(1).Text
+            Dim GItem As ListViewItem = GroupsList.Items(s)
+            If GroupsList.CheckedItems.Count > 0 Then GItem = GroupsList.CheckedItems(s)
+            MGroupsToLines(0, s) = GItem.SubItems(0).Text
+            If GItem.SubItems(1).Text.Length > 2 Then
+                MGroupsToLines(1, s) = GItem.SubItems(1).Text
             Else
                 MGroupsToLines(1, s) = LinesName(0)
             End If
@@ -331,6 +331,7 @@ Otyo:
         ' The stored period is kept within 500 to 9999 ms, so 15000 is stored as 9999.
         If RefreshTime < 500 Then RefreshTime = 500
         If RefreshTime > 9999 Then RefreshTime = 9999
+        MainFRM.RefTimer.Interval = RefreshTime
 
         ' The loop runs backward because groups are removed inside it. Names are compared ignoring
         ' case. A match jumps past the removal, so only groups not being monitored are dropped.

@@ -98,6 +98,20 @@ Public Class ConfigTests
         Assert.Equal({5000, 777}, LineRx.Take(2).ToArray)
     End Sub
 
+    ' With no group ticked every group is monitored, each on the channel chosen for it.
+    <Fact>
+    Public Sub UntickedGroupsKeepTheirChannels()
+        AllGroups = {"Офис", "Гости"} : MonitorGroups = {"Офис", "Гости"} : LinesName(1) = "Резерв" : LinesNum = 2
+        MGroupsToLines = {{"Офис", "Гости"}, {"Основной", "Резерв"}}
+        Dim F As Config = Open()
+        For Each Item As ListViewItem In F.GroupsList.Items
+            Item.Checked = False
+        Next
+        F.Button1.PerformClick()
+        Assert.Equal({"Офис", "Гости"}, MonitorGroups)
+        Assert.Equal(1, TICore.FindLineIndexFromGroup("Гости"))
+    End Sub
+
     ' The monitoring address and period are stored on OK and read back; a pass of the monitor
     ' fetches that address and logs what it measured.
     <Fact>
