@@ -472,9 +472,9 @@ Label2:
                 If CInt(ArSt(0)) > InternalVersion Then
                     ' The same version is never shown twice.
                     If PrevShownNewVersion >= CInt(ArSt(0)) Then Exit Sub
-                    ' Skips the number and two line-break characters. For "105", CR, LF, "notes",
-                    ' the length is 3 and the text from position 6 is "notes".
-                    NewVerInfo.VerInfo.Text = Mid(st, ArSt(0).Length + 3)
+                    ' Skips the first line, including any CR, and its LF. For "105", CR, LF, "notes",
+                    ' the length is 4 and the text from position 6 is "notes".
+                    NewVerInfo.VerInfo.Text = Mid(st, ArSt(0).Length + 2)
                     NewVerInfo.VerInfo.Select()
                     NewVerInfo.VerInfo.Focus()
                     NewVerInfo.VerInfo.SelectionStart = 0
