@@ -24,8 +24,13 @@ Public NotInheritable Class HumorBox
         Clipboard.Clear()
         ' Copies the text of whichever item raised the click, so every handler that forwards its
         ' own sender here copies its own number.
+        Err.Clear()
         Clipboard.SetText(sender.Text)
-        MsgBox("№ скопирован в буфер", MsgBoxStyle.Information)
+        If Err.Number = 0 Then
+            MsgBox("№ скопирован в буфер", MsgBoxStyle.Information)
+        Else
+            MsgBox(Err.Description, MsgBoxStyle.Critical)
+        End If
     End Sub
 
     Private Sub Z251029539887ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles Z251029539887ToolStripMenuItem.Click
