@@ -396,8 +396,8 @@ Partial Public Class MainFRM
 
 
         For Each s In UsrNames
-            ' The array grows by one slot per name, and MenuCount indexes the slot being filled.
-            ReDim Preserve UsrMenuA(UsrMenuA.Length)
+            ' The array holds one slot per name, and MenuCount indexes the slot being filled.
+            ReDim Preserve UsrMenuA(MenuCount)
             UsrMenuA(MenuCount) = New ToolStripMenuItem(s)
 
             ' A "-" entry becomes an item with that text and no image or submenu, but it still
