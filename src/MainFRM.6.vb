@@ -41,6 +41,7 @@ Partial Public Class MainFRM
         If ConnectState < 2 Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
 
         StatusStrip1.Cursor = Cursors.WaitCursor
+        If ContextMenuStrip3 IsNot Nothing Then ContextMenuStrip3.Dispose()
         ContextMenuStrip3 = New ContextMenuStrip
         With ContextMenuStrip3
             .Items.Clear()
@@ -80,6 +81,7 @@ Partial Public Class MainFRM
         If ConnectState < 2 Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
         If IsNothing(Users) Or IsNothing(Users(0).ClientName) Then Exit Sub
         StatusStrip1.Cursor = Cursors.WaitCursor
+        If ContextMenuStrip3 IsNot Nothing Then ContextMenuStrip3.Dispose()
         ContextMenuStrip3 = New ContextMenuStrip
         With ContextMenuStrip3
             .Items.Clear()
@@ -105,6 +107,7 @@ Partial Public Class MainFRM
         On Error Resume Next
         If ConnectState < 2 Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
         StatusStrip1.Cursor = Cursors.WaitCursor
+        If ContextMenuStrip3 IsNot Nothing Then ContextMenuStrip3.Dispose()
         ContextMenuStrip3 = New ContextMenuStrip
         With ContextMenuStrip3
             .Items.Clear()
@@ -131,6 +134,7 @@ Partial Public Class MainFRM
         If ConnectState < 2 Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
 
         StatusStrip1.Cursor = Cursors.WaitCursor
+        If ContextMenuStrip3 IsNot Nothing Then ContextMenuStrip3.Dispose()
         ContextMenuStrip3 = New ContextMenuStrip
         With ContextMenuStrip3
             .Items.Clear()
@@ -152,6 +156,7 @@ Partial Public Class MainFRM
         If ConnectState < 2 Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
         If IsNothing(AllGroups) Then Exit Sub
         StatusStrip1.Cursor = Cursors.WaitCursor
+        If ContextMenuStrip3 IsNot Nothing Then ContextMenuStrip3.Dispose()
         ContextMenuStrip3 = New ContextMenuStrip
         With ContextMenuStrip3
             .Items.Clear()
@@ -221,7 +226,7 @@ Partial Public Class MainFRM
                         If Users.Length < 25 Then
                             stL.Image = My.Resources.network_local
                             stj.Image = My.Resources.old_go_top
-                            stj.Image = My.Resources.show
+                            stW.Image = My.Resources.show
                             stk.Image = My.Resources.gnome_settings_default_applications
                             stg.Image = My.Resources.gnome_status
                             Msgx.Image = My.Resources.messageBW
@@ -324,9 +329,9 @@ Partial Public Class MainFRM
                 End If
             End If
         Next
-        ' This drops the two initial spare slots, leaving one slot per non-empty group name. For
-        ' example, 3 names give length 5, trimmed to 3.
-        ReDim Preserve sm(sm.Length - 3)
+        ' This keeps only the slots filled for groups that got at least one client. For
+        ' example, 3 such groups give sj = 3, trimmed to length 3.
+        ReDim Preserve sm(sj - 1)
         ' The group items follow the search item and separator added at the top.
         ContextMenuStrip3.Items.AddRange(sm)
 
