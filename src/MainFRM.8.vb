@@ -39,6 +39,7 @@ Partial Public Class MainFRM
             Exit Sub
         End If
         StatusStrip1.Cursor = Cursors.WaitCursor
+        If ContextMenuStrip3 IsNot Nothing Then ContextMenuStrip3.Dispose()
         ContextMenuStrip3 = New ContextMenuStrip
         ContextMenuStrip3.Items.Clear()
         Dim ClientsList(0) As String
@@ -71,6 +72,7 @@ Partial Public Class MainFRM
 
     Private Sub УчётныеДанныеToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles УчётныеДанныеToolStripMenuItem.Click
         On Error Resume Next
+        If UsrList.SelectedItems.Count = 0 Then Exit Sub
         ' Only the first selected client is used, even when several are selected.
         AutorizeSettings.Tag = UsrList.SelectedItems.Item(0).Text
         AutorizeSettings.Text = "Авторизация - " & UsrList.SelectedItems.Item(0).Text

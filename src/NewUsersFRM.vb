@@ -114,6 +114,7 @@ Public Class NewUsersFRM
 
     Private Sub УчётныеДанныеToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles УчётныеДанныеToolStripMenuItem.Click
         On Error Resume Next
+        If UsrList.SelectedItems.Count = 0 Then Exit Sub
         ' Only the first selected client is edited; its name goes into Tag for GetInfo to use.
         AutorizeSettings.Tag = UsrList.SelectedItems(0).Text
         AutorizeSettings.Text = "Авторизация - " & UsrList.SelectedItems(0).Text

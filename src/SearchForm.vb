@@ -90,6 +90,7 @@ Public Class SearchForm
     End Sub
     Private Sub УчётныеДанныеToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles УчётныеДанныеToolStripMenuItem.Click
         On Error Resume Next
+        If UsrList.SelectedItems.Count = 0 Then Exit Sub
         ' Only the first selected user is used, even when several are selected.
         AutorizeSettings.Tag = UsrList.SelectedItems(0).Text
         AutorizeSettings.Text = "Авторизация - " & UsrList.SelectedItems(0).Text
