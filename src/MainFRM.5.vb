@@ -445,7 +445,7 @@ Partial Public Class MainFRM
             EditUsr.ShortcutKeys = Keys.Q Or Keys.Control
             DSelUsr.ShortcutKeys = Keys.V Or Keys.Control
             Rest.ShortcutKeys = Keys.W Or Keys.Control
-            ShowStat.ShortcutKeys = Keys.R Or Keys.Control
+            ShowStat.ShortcutKeys = Keys.I Or Keys.Control
             SndMess.ShortcutKeys = Keys.T Or Keys.Control
             ToGRPItem.ShortcutKeys = Keys.G Or Keys.Control
             Delete.ShortcutKeys = Keys.D Or Keys.Control

@@ -246,7 +246,7 @@ Partial Public Class MainFRM
                         stj.ShortcutKeys = Keys.Control Or Keys.Q
                         stW.ShortcutKeys = Keys.Control Or Keys.V
                         stk.ShortcutKeys = Keys.Control Or Keys.W
-                        stg.ShortcutKeys = Keys.Control Or Keys.R
+                        stg.ShortcutKeys = Keys.Control Or Keys.I
                         Msgx.ShortcutKeys = Keys.Control Or Keys.T
                         stH.ShortcutKeys = Keys.Control Or Keys.G
                         Authx.ShortcutKeys = Keys.Control Or Keys.L

@@ -422,7 +422,7 @@ Partial Public Class MainFRM
         '
         Me.СтатистикаToolStripMenuItem.Image = My.Resources.Resources.gnome_status
         Me.СтатистикаToolStripMenuItem.Name = "СтатистикаToolStripMenuItem"
-        Me.СтатистикаToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.R), System.Windows.Forms.Keys)
+        Me.СтатистикаToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.I), System.Windows.Forms.Keys)
         Me.СтатистикаToolStripMenuItem.Size = New System.Drawing.Size(224, 22)
         Me.СтатистикаToolStripMenuItem.Text = "Статистика / Атриб."
         '
