@@ -32,6 +32,7 @@ Public Class Prim
         Dim i, m_Count, m_Count2, m_Count3, m_Count4, m_Count5 As Integer
         Dim NowD, CurD, Curd2 As Date
         Dim ListItem As ListViewItem
+        Dim m_Match As Boolean
         ' The period chosen last time, kept in PeriodInd, is restored when the form has none
         ' selected.
         If Period.SelectedIndex = -1 Then Period.SelectedIndex = PeriodInd
@@ -66,7 +67,9 @@ Public Class Prim
                     ' The pattern is matched against the whole raw line, so a search also hits the
                     ' client and date fields. Like treats * ? # and [ in the search text as
                     ' wildcards, and # matches any digit.
-                    If m_ValSplit(m_Count).ToUpper Like "*" & SearchText.Text.ToUpper & "*" Then
+                    m_Match = False
+                    m_Match = m_ValSplit(m_Count).ToUpper Like "*" & SearchText.Text.ToUpper & "*"
+                    If m_Match Then
 
                         ListItem = New ListViewItem(m_ValSplit2(1))
                         ListItem.SubItems.Add(m_ValSplit2(0))
@@ -95,7 +98,9 @@ Public Class Prim
                 m_Count4 = (NowD - CurD).TotalDays
                 m_Count5 = (CurD - Curd2).TotalDays
                 If m_Count4 >= -1 And m_Count5 > 0 Then
-                    If m_ValSplit(i).ToUpper Like "*" & SearchText.Text.ToUpper & "*" Then
+                    m_Match = False
+                    m_Match = m_ValSplit(i).ToUpper Like "*" & SearchText.Text.ToUpper & "*"
+                    If m_Match Then
 
                         ListItem = New ListViewItem(m_ValSplit2(1))
                         ListItem.SubItems.Add(m_ValSplit2(0))
@@ -192,6 +197,7 @@ Public Class Prim
         Dim m_Index As Integer
         Dim OurData As String
         m_Val = ""
+        If Log1.SelectedItems.Count = 0 Then Exit Sub
         m_Index = Log1.SelectedItems(0).Index
         OurData = Log1.SelectedItems(0).SubItems(2).Text
         If OurData.Contains("(изм.") Then
@@ -214,7 +220,7 @@ Public Class Prim
             ' The search key ends with vbCrLf, so only a stored line followed by a line break can
             ' be replaced.
             m_Value = Log1.Items(m_Index).SubItems(1).Text & "||" & Log1.Items(m_Index).Text & "||" & Log1.Items(m_Index).SubItems(2).Text & vbCrLf
-            If m_Value.Contains("(изм.") Then
+            If m_Value.Contains("(изм.") AndAlso Not m_Data.Contains(m_Value) Then
                 Dim P1, P2 As Integer
                 P1 = InStr(m_Value, "(изм.")
                 P2 = InStr(P1 + 1, m_Value, ")") + 2
@@ -320,9 +326,9 @@ Public Class Prim
         PeriodInd2 = TabControl1.SelectedIndex
     End Sub
 
-    Private Sub TabControl1_TabIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.TabIndexChanged
+    Private Sub TabControl1_TabIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         On Error Resume Next
-        If TabControl1.TabIndex = 0 Then
+        If TabControl1.SelectedIndex = 0 Then
             Log1.Select() : Exit Sub
         Else
             Log2.Select() : Exit Sub

@@ -135,14 +135,16 @@ Public Class SearchForm
                 If IsNothing(Users(i).ClientName) Then Continue For
 
                 ' Wrapping the text in "*" makes this a substring match. Characters such as ?, #
-                ' and [ in the search text keep their Like meaning. Name and group are matched
-                ' untrimmed, while IP, FIO and note are matched trimmed. The IP is not
-                ' upper-cased.
-                If Users(i).ClientName.ToUpper Like "*" & SearchText.Text.ToUpper & "*" _
-                        Or Users(i).ClientGroup.ToUpper Like "*" & SearchText.Text.ToUpper & "*" _
+                ' and [ in the search text keep their Like meaning; a text that is no valid pattern
+                ' matches nothing. Name and group are matched untrimmed, while IP, FIO and note are
+                ' matched trimmed. The IP is not upper-cased.
+                Dim Found As Boolean = False
+                Found = UCase(Users(i).ClientName) Like "*" & SearchText.Text.ToUpper & "*" _
+                        Or UCase(Users(i).ClientGroup) Like "*" & SearchText.Text.ToUpper & "*" _
                         Or Users(i).HardIP Like "*" & SearchText.Text.Trim(" "c) & "*" _
-                        Or Users(i).FIO.ToUpper Like "*" & SearchText.Text.ToUpper.Trim(" "c) & "*" _
-                        Or Users(i).Prim.ToUpper Like "*" & SearchText.Text.ToUpper.Trim(" "c) & "*" Then
+                        Or UCase(Users(i).FIO) Like "*" & SearchText.Text.ToUpper.Trim(" "c) & "*" _
+                        Or UCase(Users(i).Prim) Like "*" & SearchText.Text.ToUpper.Trim(" "c) & "*"
+                If Found Then
                     AddItm(i)
                 End If
             Next

@@ -68,8 +68,8 @@ Public Class WindowsTests
         Assert.Null(Box.Image)
     End Sub
 
-    ' Notes as AddNote writes them (PrintLine), one edited and then deleted in the notes window: the
-    ' other client's note and the edited text keep their Cyrillic in Notes.log.
+    ' Notes as AddNote writes them (PrintLine), one edited twice and then deleted in the notes
+    ' window: the other client's note and the edited text keep their Cyrillic in Notes.log.
     <Fact>
     Public Sub NotesKeepTheirCyrillicThroughEditAndDelete()
         Dim Log As String = Path.Combine(ConfPath, "Notes.log")
@@ -78,14 +78,16 @@ Public Class WindowsTests
         Dim F As Prim = Global.IxsaVik.My.MyProject.Forms.Prim
         F.Show()
         F.Log1.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "Ivanov").Selected = True
-        Answer(Sub(b)
-                   b.Controls.OfType(Of TextBox).Single.Text = "Звонить после 19"
-                   b.Controls.OfType(Of Button).First(Function(x) x.Text = "OK").PerformClick()
-               End Sub)
-        F.ИзменитьToolStripMenuItem.PerformClick()
+        For Each Text As String In {"Звонить после 19", "Звонить после 20"}
+            Answer(Sub(b)
+                       b.Controls.OfType(Of TextBox).Single.Text = Text
+                       b.Controls.OfType(Of Button).First(Function(x) x.Text = "OK").PerformClick()
+                   End Sub)
+            F.ИзменитьToolStripMenuItem.PerformClick()
+        Next
         Dim Lines() As String = File.ReadAllLines(Log)
         Assert.Contains("||(изм. ", Lines(0))
-        Assert.EndsWith(")   Звонить после 19", Lines(0))
+        Assert.EndsWith(")   Звонить после 20", Lines(0))
         Assert.EndsWith("||Долг 200 руб.", Lines(1))
         Answer(Sub(m) m.DialogResult = DialogResult.Yes)
         F.УдалитьToolStripMenuItem.PerformClick()
