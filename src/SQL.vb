@@ -2,6 +2,7 @@ Imports System.Data.OleDb
 
 Module SQL
     Public SQL_Status As String = ""
+    Private UpdatingDB As Boolean = False
 
     ''' <summary>
     ''' Returns a column-major array, result(column, row). It is Nothing on failure or zero rows; a
@@ -21,40 +22,44 @@ Module SQL
             ' Only text that starts with "SELECT " after leading spaces is filled into a DataSet;
             ' anything else runs as a non-query.
             If Mid(SQLtext.ToUpper.TrimStart(" "c), 1, 7) = "SELECT " Then
-                Dim Connect As OleDbConnection = New OleDbConnection
-                Connect.ConnectionString = connectStr
-                Connect.Open()
-                Dim ADAP As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter( _
-                    Nothing, Connect)
-                ADAP.SelectCommand.CommandText = SQLtext
-                For Each V As Object In Values : ADAP.SelectCommand.Parameters.AddWithValue("?", V) : Next
-                Dim DSet As DataSet = New DataSet  ' датасэт сейчас пустой
-                ADAP.Fill(DSet, "*")
-                Dim row As Data.DataRow
+                Using Connect As OleDbConnection = New OleDbConnection
+                    Connect.ConnectionString = connectStr
+                    Connect.Open()
+                    Dim ADAP As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter( _
+                        Nothing, Connect)
+                    ADAP.SelectCommand.CommandText = SQLtext
+                    For Each V As Object In Values : ADAP.SelectCommand.Parameters.AddWithValue("?", V) : Next
+                    Dim DSet As DataSet = New DataSet  ' датасэт сейчас пустой
+                    ADAP.Fill(DSet, "*")
+                    Dim row As Data.DataRow
 
-                ' With zero rows the second upper bound is -1; the array is replaced by Nothing
-                ' after the loop.
-                Dim tmp(DSet.Tables("*").Columns.Count - 1, DSet.Tables("*").Rows.Count - 1) As String
+                    ' With zero rows the second upper bound is -1; the array is replaced by Nothing
+                    ' after the loop.
+                    Dim tmp(DSet.Tables("*").Columns.Count - 1, DSet.Tables("*").Rows.Count - 1) As String
 
-                Dim index As Integer = 0
-                For Each row In DSet.Tables("*").Rows
-                    For i As Integer = 0 To DSet.Tables("*").Columns.Count - 1
-                        tmp(i, index) = row(i).ToString()
-                    Next i
-                    index += 1
-                    Application.DoEvents()
-                Next row
-                Connect.Close()
-                If DSet.Tables("*").Rows.Count = 0 Then tmp = Nothing
-                result = tmp
+                    Dim index As Integer = 0
+                    For Each row In DSet.Tables("*").Rows
+                        For i As Integer = 0 To DSet.Tables("*").Columns.Count - 1
+                            tmp(i, index) = row(i).ToString()
+                        Next i
+                        index += 1
+                        Application.DoEvents()
+                    Next row
+                    Connect.Close()
+                    If DSet.Tables("*").Rows.Count = 0 Then tmp = Nothing
+                    result = tmp
+                End Using
             Else
                 Dim objCommand As OleDbCommand
                 objCommand = New OleDbCommand(SQLtext)
                 For Each V As Object In Values : objCommand.Parameters.AddWithValue("?", V) : Next
                 objCommand.Connection = New OleDbConnection(connectStr)
                 objCommand.Connection.Open()
-                objCommand.ExecuteNonQuery()
-                objCommand.Connection.Close()
+                Try
+                    objCommand.ExecuteNonQuery()
+                Finally
+                    objCommand.Connection.Close()
+                End Try
                 SQL_Status = "ОК"
                 Dim tmp(0, 0) As String
                 tmp(0, 0) = ""
@@ -63,9 +68,18 @@ Module SQL
 
         Catch ex As Exception
             CardsFRM.Status.Text = "Ошибка: " & ex.Message
-            ' Every failure triggers a schema check, and the original error is logged only when
-            ' UpdateDB returns False.
-            If Not UpdateDB() Then BG_Worker.ErrToLog(ex, "Ошибка:")
+            ' Every failure outside a schema update triggers a schema check, and the original error is
+            ' logged only when UpdateDB returns False.
+            If UpdatingDB Then
+                BG_Worker.ErrToLog(ex, "Ошибка:")
+            Else
+                UpdatingDB = True
+                Try
+                    If Not UpdateDB() Then BG_Worker.ErrToLog(ex, "Ошибка:")
+                Finally
+                    UpdatingDB = False
+                End Try
+            End If
             result = Nothing
         End Try
         Return result
@@ -79,32 +93,33 @@ Module SQL
         Try
             'Обновляем базу...
             Dim connectStr As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source='" & BasePath & "'"
-            Dim Connect As OleDbConnection = New OleDbConnection
-            Connect.ConnectionString = connectStr
-            Connect.Open()
-            Dim ADAP As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter( _
-                Nothing, Connect)
-            ADAP.SelectCommand.CommandText = "SELECT * FROM Cards"
-            Dim DSet As DataSet = New DataSet  ' датасэт сейчас пустой
-            ADAP.Fill(DSet, "*")
+            Using Connect As OleDbConnection = New OleDbConnection
+                Connect.ConnectionString = connectStr
+                Connect.Open()
+                Dim ADAP As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter( _
+                    Nothing, Connect)
+                ADAP.SelectCommand.CommandText = "SELECT * FROM Cards"
+                Dim DSet As DataSet = New DataSet  ' датасэт сейчас пустой
+                ADAP.Fill(DSet, "*")
 
-            For i As Integer = 0 To DSet.Tables("*").Columns.Count - 1
-                If DSet.Tables("*").Columns(i).Caption = "LinkedTo" Then
-                    Connect.Close()
-                    Return True
+                For i As Integer = 0 To DSet.Tables("*").Columns.Count - 1
+                    If DSet.Tables("*").Columns(i).Caption = "LinkedTo" Then
+                        Connect.Close()
+                        Return True
+                    End If
+                Next i
+                Connect.Close()
+
+                ' ReadSQL returns Nothing on failure, so Nothing here means the ALTER did not succeed.
+                If IsNothing(ReadSQL("ALTER TABLE Cards ADD LinkedTo STRING")) Then
+                    MsgBox("Ошибка обновления БД карт полаты!", MsgBoxStyle.Critical)
+                    BG_Worker.WriteToLog("Ошибка обновления БД карт оплаты", False)
+                Else
+                    BG_Worker.WriteToLog("БД карт оплаты успешно обновлена", False)
                 End If
-            Next i
-            Connect.Close()
-
-            ' ReadSQL returns Nothing on failure, so Nothing here means the ALTER did not succeed.
-            If IsNothing(ReadSQL("ALTER TABLE Cards ADD LinkedTo STRING")) Then
-                MsgBox("Ошибка обновления БД карт полаты!", MsgBoxStyle.Critical)
-                BG_Worker.WriteToLog("Ошибка обновления БД карт оплаты", False)
-            Else
-                BG_Worker.WriteToLog("БД карт оплаты успешно обновлена", False)
-            End If
-            Connect.Close()
-            Return True
+                Connect.Close()
+                Return True
+            End Using
         Catch ex As Exception
             CardsFRM.Status.Text = "Ошибка обновления БД карт оплаты: " & ex.Message
             BG_Worker.ErrToLog(ex, "Ошибка обновления БД карт оплаты: ")

@@ -7,6 +7,8 @@ Imports Mono.Data.Sqlite
 Namespace Global.System.Data.OleDb
 
     Public Class OleDbConnection
+        Implements IDisposable
+
         Public Property ConnectionString As String
         Friend Db As SqliteConnection
 
@@ -28,6 +30,10 @@ Namespace Global.System.Data.OleDb
 
         Public Sub Close()
             If Db IsNot Nothing Then Db.Close()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Close()
         End Sub
     End Class
 
