@@ -293,6 +293,7 @@ Public Class SearchForm
             КопироватьДанныеToolStripMenuItem.Enabled = True
             СброситьПарольToolStripMenuItem.Enabled = True
             ДополнительноToolStripMenuItem.Enabled = True
+            ПользовательToolStripMenuItem.Enabled = True
             БалансToolStripMenuItem.Enabled = True
             ПримечаниеToolStripMenuItem.Enabled = True
         End If
@@ -312,7 +313,7 @@ Public Class SearchForm
 
         ' Up on the first row hands focus back to the search box with the caret at the end. Down
         ' there (SearchText_KeyDown) selects the first row.
-        If e.KeyCode = Keys.Up AndAlso UsrList.Items.Count > 0 AndAlso UsrList.FocusedItem.Index = 0 Then
+        If e.KeyCode = Keys.Up AndAlso UsrList.Items.Count > 0 AndAlso UsrList.FocusedItem IsNot Nothing AndAlso UsrList.FocusedItem.Index = 0 Then
             SearchText.Focus()
             SearchText.Select(SearchText.Text.Length, 0)
         End If
