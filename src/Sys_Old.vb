@@ -42,6 +42,7 @@ Module Sys_Old
         ' A file that still lacks the marker is renamed to SpdDirect_OLD.conf, so later reads do
         ' not retry it, and False is returned.
         If InStr(buffer, "b=15") = 0 Then
+            System.IO.File.Delete(ConfPath & "\SpdDirect_OLD.conf")
             Rename(ConfPath & "\SpdDirect.conf", ConfPath & "\SpdDirect_OLD.conf")
             Return False
         End If
@@ -150,7 +151,7 @@ Module Sys_Old
             ConstMod.MonitorGroups(sI) = sW(sI)
         Next sI
         ReDim Preserve ConstMod.LoadClientsData(dice.Length - 2)
-        For sI = 3 To dice.Length
+        For sI = 3 To dice.Length - 1
             sW = Split(dice(sI), "||")
             If IsNothing(sW) Then Continue For
             If sW(0) = "" Then Continue For
