@@ -61,14 +61,15 @@ Partial Public Class TIthread
             Users(i).CurTx = 0
         Next
 
-        ' A user whose line is unknown is looked up by group. If that fails and the map does not
-        ' match the monitor groups, every group is mapped to the first line, all users are
-        ' resolved again, and this call ends without setting limits.
+        ' A user whose line is unknown is looked up by group. If that fails for a user of a
+        ' monitored group, the map does not match the monitor groups: every group is mapped to the
+        ' first line, all users are resolved again, and this call ends without setting limits. A
+        ' user outside the monitored groups keeps no line and holds back no one.
         For i = 0 To Users.Length - 1
             If Users(i).LineInd = -1 Then
                 Users(i).LineInd = FindLineIndexFromGroup(Users(i).ClientGroup)
                 If Users(i).LineInd = -1 Then
-                    If MonitorGroups.Length > 0 And Not MGroupsToLines.Length = MonitorGroups.Length - 1 Then
+                    If MonitorGroups.Length > 0 And MonitorGroups.Contains(Users(i).ClientGroup, StringComparer.OrdinalIgnoreCase) Then
                         ReDim MGroupsToLines(1, MonitorGroups.Length)
 
                         For k = 0 To MGroupsToLines.Length \ 2 - 1
@@ -445,12 +446,12 @@ Partial Public Class TIthread
         Next
 
         Dim NumTract As Integer = 0
+        ' Before the loop LivesRx holds the sum of the virtual limits, so the difference is the
+        ' spare capacity to hand out.
+        LivesRx = RxLimLow - LivesRx
+        LivesTx = txLimLow - LivesTx
         Do
-            ' On entry LivesRx holds the sum of the virtual limits, so the difference is the spare
-            ' capacity to hand out. It is floored at 0 when users already take more than the line.
-            LivesRx = RxLimLow - LivesRx
-            LivesTx = txLimLow - LivesTx
-
+            ' It is floored at 0 when users already take more than the line.
             If LivesRx < 0 Then LivesRx = 0
             If LivesTx < 0 Then LivesTx = 0
 
@@ -668,11 +669,11 @@ Partial Public Class TIthread
                 If Users(i).CurVIP Then
 
                     If Users(i).CurTopRx <> 0 Then
-                        ' Assigning the share fraction, which lies between 0 and 1, to an Integer
-                        ' rounds it to 0 or 1. A 0 is then raised to 1, so each VIP adds the whole
-                        ' bonus line on top of its own top.
-                        Dim tmpRxCoef As Integer = NumRealUsersConnectedVIP(0, i)
-                        Dim tmpTxCOef As Integer = NumRealUsersConnectedVIP(1, i)
+                        ' The share fraction, which lies between 0 and 1, scales the bonus line.
+                        ' A 0 is raised to 1, so a VIP without a share adds the whole bonus line
+                        ' on top of its own top.
+                        Dim tmpRxCoef As Single = NumRealUsersConnectedVIP(0, i)
+                        Dim tmpTxCOef As Single = NumRealUsersConnectedVIP(1, i)
                         If tmpRxCoef = 0 Then tmpRxCoef = 1
                         If tmpTxCOef = 0 Then tmpTxCOef = 1
                         ' For VIP users this replaces the shared limit computed above. Only the
