@@ -118,11 +118,10 @@ Partial Public Class TIthread
                             Users(j).PrevSetRx = itemp1(11)
                             Users(j).PrevSetTx = itemp1(12)
                             Users(j).Traffic = itemp1(3)
-                            ' \ divides as whole numbers, so these are whole megabytes: 1,572,864
-                            ' bytes gives 1, not 1.5.
-                            Users(j).BytesIN = Math.Round(e(20) \ (1024 * 1024), 2)
-                            Users(j).BytesOUT = Math.Round(e(21) \ (1024 * 1024), 2)
-                            Users(j).BytesFromCash = Math.Round(e(22) \ (1024 * 1024), 2)
+                            ' Megabytes rounded to two decimals: 1,572,864 bytes gives 1.5.
+                            Users(j).BytesIN = Math.Round(e(20) / (1024 * 1024), 2)
+                            Users(j).BytesOUT = Math.Round(e(21) / (1024 * 1024), 2)
+                            Users(j).BytesFromCash = Math.Round(e(22) / (1024 * 1024), 2)
 
                             If Users(j).Priority = 0 Then Users(j).Priority = 1
 

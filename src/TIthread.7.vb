@@ -62,6 +62,7 @@ Partial Public Class TIthread
                 If LoopRefresh Then
                     Dim BasicUserData As Object
                     BasicUserData = Srv.APIGetUserState(UserID)
+                    If Err.Description <> "" Then ReConnectStatus = True : ConnectState = 0 : BG_Worker.WriteError(Err) : Exit Sub
                     Users(spt).Cash = CDbl(BasicUserData(19))
                     Users(spt).Traffic = CDbl(BasicUserData(16))  'already in MBytes
                     ' This may clear isConnected, but the rest of this pass still runs for the
@@ -69,11 +70,11 @@ Partial Public Class TIthread
                     Users(spt).isConnected = CBool(BasicUserData(10))
                     If Not BasicUserData(24).ToString.Contains("0.0.0.0") Then Users(spt).IP = BasicUserData(24)
 
-                    ' Backslash is integer division, so the result is in whole mebibytes:
-                    ' 3,000,000 bytes gives 2.
-                    Users(spt).BytesIN = Math.Round(BasicUserData(20) \ (1024 * 1024), 2)
-                    Users(spt).BytesOUT = Math.Round(BasicUserData(21) \ (1024 * 1024), 2)
-                    Users(spt).BytesFromCash = Math.Round(BasicUserData(22) \ (1024 * 1024), 2)
+                    ' The result is in mebibytes rounded to two decimals:
+                    ' 3,000,000 bytes gives 2.86.
+                    Users(spt).BytesIN = Math.Round(BasicUserData(20) / (1024 * 1024), 2)
+                    Users(spt).BytesOUT = Math.Round(BasicUserData(21) / (1024 * 1024), 2)
+                    Users(spt).BytesFromCash = Math.Round(BasicUserData(22) / (1024 * 1024), 2)
                 End If
 
                 Users(spt).WievRx = CLng(UserData(0)) 'long
