@@ -85,6 +85,7 @@ Partial Public Class TIthread
                             End If
                         Next
                     End If
+                    If NewGrNAme = "" Then Exit Sub
                     'Проверка суммы клиента перед переносм
                     Dim CurCash As Single = Users(CurUserIND).Cash
 
@@ -121,6 +122,7 @@ Partial Public Class TIthread
                             End If
                         Next
                     End If
+                    If NewGroupGuid = "" Then Exit Sub
                     Layout.SetUsrGroupTI2(tmpUSers, NewGroupGuid, True)
                     If Users(CurUserIND).WithChangeTarifNoChangeMoney Then
                         Dim Ret2 As String = "", CurClnt As Xml.XmlNode
