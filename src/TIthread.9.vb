@@ -48,6 +48,7 @@ Partial Public Class TIthread
                 ' can be written back to code 12 afterwards; GetAttr(1) from code 48 restarts the
                 ' session.
                 GetAttr = Srv.APIGetAttr(3, Users(UserIND).ClientName, GetAttrIND)
+                If IsNothing(GetAttr) Then Exit Sub
 
                 Srv.APISetUserState(Users(UserIND).ClientName, -1, 0, "Script", "Очищаем сессию")
                 Srv.APISetUserState(Users(UserIND).ClientName, GetAttr(1), 2, "Script", "Запускаем сессию")
