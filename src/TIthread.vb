@@ -248,18 +248,19 @@ NextNode:
         LastTrafficActiveValue = USR_Node.Attributes.GetNamedItem("LastTrafficActive").Value
         ' The user counts as connected if traffic was seen within the last 120 seconds; traffic 90
         ' seconds ago gives True, 150 seconds ago gives False.
-        diff = CInt((Date.Now - LastTrafficActiveValue).TotalSeconds)
+        diff = CInt(Math.Min((Date.Now - LastTrafficActiveValue).TotalSeconds, Integer.MaxValue))
         If diff < 120 Then Users(j).isConnected = True Else Users(j).isConnected = False
         Dim txt = USR_Node.Attributes.GetNamedItem("Balance").Value
         ' The decimal separator is detected once, from the first balance parsed, and reused for
-        ' every later balance and traffic value. Scanning from the end takes the last non-digit,
-        ' so "12,50" yields ",".
+        ' every later balance and traffic value. Scanning from the end takes the last non-digit
+        ' other than a minus sign, so "12,50" yields ",".
         If BadDecimalSeparator = "" Then
             For i = txt.Length - 1 To 0 Step -1
-                If IsNumeric(txt.Chars(i)) = False Then BadDecimalSeparator = txt.Chars(i) : Exit For
+                If IsNumeric(txt.Chars(i)) = False AndAlso txt.Chars(i) <> "-"c Then BadDecimalSeparator = txt.Chars(i) : Exit For
             Next
         End If
-        Users(j).Cash = CDbl(txt.Replace(BadDecimalSeparator, GoodDecimalSeparator))
+        If BadDecimalSeparator <> "" Then txt = txt.Replace(BadDecimalSeparator, GoodDecimalSeparator)
+        Users(j).Cash = CDbl(txt)
         Users(j).CashName = USR_Node.Attributes.GetNamedItem("Currency").Value
         Dim sGroupDisplayName As String = ""
         sGroupDisplayName = USR_Node.Attributes.GetNamedItem("GroupDisplayName").Value
@@ -273,7 +274,9 @@ NextNode:
             End If
             Users(j).ClientGroup = sGroupDisplayName
         End If
-        Users(j).Traffic = CDbl(m_node.Attributes.GetNamedItem("BillTraffic").Value.Replace(BadDecimalSeparator, GoodDecimalSeparator))
+        Dim traf As String = m_node.Attributes.GetNamedItem("BillTraffic").Value
+        If BadDecimalSeparator <> "" Then traf = traf.Replace(BadDecimalSeparator, GoodDecimalSeparator)
+        Users(j).Traffic = CDbl(traf)
         ' Byte counters become megabytes (divided by 1048576) rounded to two places; 5242880 gives
         ' 5.00.
         Users(j).BytesIN = Convert.ToDouble(Math.Round(CLng(m_node.Attributes.GetNamedItem("RxBytes").Value) / 1048576, 2))

@@ -9,7 +9,8 @@ Public Class TIServerTests
     End Sub
 
     ' Seeds the server (Ivanov active with 150.00 of 200.00 and his own limits 64/32, Petrov with
-    ' nothing left, Guest in Гости on the server's default speed) and connects.
+    ' nothing left and no traffic since the zero date, Guest in Гости on the server's default
+    ' speed) and connects.
     Private Sub Connect(ByVal V2 As Boolean, Optional ByVal Pass As String = "secret")
         GroupsWeight = {{"Офис"}, {"1"}}
         LinesName(0) = "Main" : LineRx(0) = 1000 : LineTx(0) = 1000
@@ -20,7 +21,7 @@ Public Class TIServerTests
                              LastTrafficActive=<%= Date.Now.ToString("s") %> UserIPAddr="127.0.0.11" BandwidthIn="64" BandwidthOut="32">
                              <AdvAttrList><UserAttrItem DisplayName="Ф.И.О.">Иванов И. И.</UserAttrItem></AdvAttrList>
                          </UserItem>
-                         <UserItem DisplayName="Petrov" Group=<%= G1 %> BillState="2" Balance="0.00"/>
+                         <UserItem DisplayName="Petrov" Group=<%= G1 %> BillState="2" Balance="0.00" LastTrafficActive="1899-12-30T00:00:00"/>
                          <UserItem DisplayName="Guest" Group=<%= G2 %> BillState="2" BandwidthDef="1"/>
                      </UserList>)
     End Sub
@@ -42,6 +43,7 @@ Public Class TIServerTests
         Assert.Equal("127.0.0.11", U.IP)
         Assert.True(U.isConnected)
         Assert.Equal("Иванов И. И.", U.FIO)
+        Assert.False(Users(TICore.FindUserIndex("Petrov")).isConnected)
     End Sub
 
     <Fact>
