@@ -1,5 +1,7 @@
 Friend Class frmTip
 
+    Private checkboxLoaded As Boolean
+
     ''' <summary>
     ''' Settings are saved only when the checkbox differs from ShowTipsOfTheDay, so closing without
     ''' a change writes nothing. On Error Resume Next lets the form close even if SaveCFG fails.
@@ -14,8 +16,11 @@ Friend Class frmTip
     End Sub
 
     Private Sub frmTip_Layout(ByVal sender As Object, ByVal e As System.Windows.Forms.LayoutEventArgs) Handles Me.Layout
-        ' Layout runs as the window opens, so the checkbox starts from the saved setting.
-        chkLoadTipsAtStartup.Checked = ShowTipsOfTheDay
+        ' The first layout runs as the window opens, so the checkbox starts from the saved setting.
+        If Not checkboxLoaded Then
+            chkLoadTipsAtStartup.Checked = ShowTipsOfTheDay
+            checkboxLoaded = True
+        End If
     End Sub
 
     Private Sub frmTip_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -23,7 +28,7 @@ Friend Class frmTip
         lblTipText.Text = GetTip(0)
         ' CurTip counts from zero and the title counts from one, so CurTip 0 shows "Совет №1".
         Me.Text = "Совет №" & CStr(Tips.CurTip + 1)
-        Button1.Enabled = False
+        Button1.Enabled = (Tips.CurTip > 0)
     End Sub
 
     Private Sub cmdNextTip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNextTip.Click
