@@ -13,7 +13,7 @@ Module Tips
         ' Both buttons are enabled first, then the bounds checks below turn off the one at an end.
         frmTip.Button1.Enabled = True
         frmTip.cmdNextTip.Enabled = True
-        If CurTip < 0 Then
+        If CurTip <= 0 Then
             CurTip = 0
             frmTip.Button1.Enabled = False
         End If
