@@ -160,7 +160,7 @@ Public Class CardsFRM
         ' 125 leaves room for the 61-pixel toolbar, the status strip and the window frame.
         CardsList.Size = New Point(Me.Width - 15, Me.Height - 125)
 
-        Dim toolitemsw As Integer = 0
+        Dim ToolItemsWidth As Integer = 0
 
         ' Only visible items before the progress bar are summed; ToolStripButton3 after it is
         ' subtracted separately.
@@ -169,14 +169,14 @@ Public Class CardsFRM
             If ToolStrip1.Items(Ind).Name.ToUpper.Contains("PROGRESS") Then Exit For
 
             If ToolStrip1.Items(Ind).Visible Then
-                toolitemsw += ToolStrip1.Items(Ind).Width
+                ToolItemsWidth += ToolStrip1.Items(Ind).Width
             End If
 
         Next Ind
 
         ' The bar fills the rest of the toolbar. At width 959 with the five leading items visible
         ' (111 + 57 + 64 + 51 + 65 = 348), Width = 959 - 65 - 348 - 45 = 501.
-        ToolStripProgressBar1.Width = Me.Width - ToolStripButton3.Width - toolitemsw - 45
+        ToolStripProgressBar1.Width = Me.Width - ToolStripButton3.Width - ToolItemsWidth - 45
 
     End Sub
 

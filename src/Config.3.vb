@@ -414,9 +414,9 @@ Fnd:
     Private Sub Config_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         On Error Resume Next
         Dim vls As String
-        Dim svsl As String
+        Dim ListerRunCommand As String
         vls = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\SOFTWARE\Microsoft\Windows\CurrentVersion\Run\", "TI speed Director (in ViewMode)", Nothing)
-        svsl = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\SOFTWARE\Microsoft\Windows\CurrentVersion\Run\", "TI speed Director (in ServiceListerMode)", Nothing)
+        ListerRunCommand = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\SOFTWARE\Microsoft\Windows\CurrentVersion\Run\", "TI speed Director (in ServiceListerMode)", Nothing)
 
         Dim flstd As String
         flstd = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\SOFTWARE\Microsoft\Windows\CurrentVersion\Run\", "TI speed Director (in NormalMode)", Nothing)
@@ -433,11 +433,11 @@ Fnd:
             End If
         End If
 
-        If IsNothing(svsl) Then
+        If IsNothing(ListerRunCommand) Then
             CheckBox1.Checked = False
         Else
 
-            If IamaSVSlister = True And svsl.ToUpper.Contains(Application.ExecutablePath.ToUpper) Then
+            If IamaSVSlister = True And ListerRunCommand.ToUpper.Contains(Application.ExecutablePath.ToUpper) Then
                 CheckBox1.Checked = True
                 Exit Sub
             End If

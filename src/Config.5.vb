@@ -166,10 +166,10 @@ Partial Public Class Config
                 MsgBox("TI speed Director поддерживает работу максимум с " & ComboBox1.Items.Count & " каналами", MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
-            Dim val123 As String = ComboBox1.Text.ToUpper.Replace("""", " ")
-            val123 = val123.Replace("||", "_")
+            Dim NewLineName As String = ComboBox1.Text.ToUpper.Replace("""", " ")
+            NewLineName = NewLineName.Replace("||", "_")
             For i As Integer = 0 To ComboBox1.Items.Count - 1
-                If ComboBox1.Items(i).ToString.ToUpper = val123 Then
+                If ComboBox1.Items(i).ToString.ToUpper = NewLineName Then
                     MsgBox("Такой канал уже существует!", MsgBoxStyle.Information) : Exit Sub
                 End If
             Next
@@ -317,24 +317,24 @@ Partial Public Class Config
                 SaveCFG(False)
             End If
 
-            Dim isz1 As String = InputBox("Введите на сколько % пользователю разрешено кратковременно превышать свои ограничения скорости, например - 100", , ComfortSurfProz)
-            If isz1 = "" Then CheckBox20.Checked = False : Exit Sub
+            Dim ProzText As String = InputBox("Введите на сколько % пользователю разрешено кратковременно превышать свои ограничения скорости, например - 100", , ComfortSurfProz)
+            If ProzText = "" Then CheckBox20.Checked = False : Exit Sub
 
 
-            If Not IsNumeric(isz1) Then MsgBox("Неверное число!", MsgBoxStyle.Exclamation) : Exit Sub
-            Dim isz2 As String = InputBox("Введите на сколько % у пользователя кратковременно будет повышаться вес (приоритет) трафика, например - 100", , ComfortSurfPriorProz)
-            If isz2 = "" Then CheckBox20.Checked = False : Exit Sub
+            If Not IsNumeric(ProzText) Then MsgBox("Неверное число!", MsgBoxStyle.Exclamation) : Exit Sub
+            Dim PriorProzText As String = InputBox("Введите на сколько % у пользователя кратковременно будет повышаться вес (приоритет) трафика, например - 100", , ComfortSurfPriorProz)
+            If PriorProzText = "" Then CheckBox20.Checked = False : Exit Sub
 
 
-            If Not IsNumeric(isz2) Then MsgBox("Неверное число!", MsgBoxStyle.Exclamation) : Exit Sub
-            Dim isz3 As String = InputBox("Введите на какое время в секундах пользователю разрешено превышать свои ограничения скорости, например - 5", , ComfortSurfTime)
-            If isz3 = "" Then CheckBox20.Checked = False : Exit Sub
+            If Not IsNumeric(PriorProzText) Then MsgBox("Неверное число!", MsgBoxStyle.Exclamation) : Exit Sub
+            Dim TimeText As String = InputBox("Введите на какое время в секундах пользователю разрешено превышать свои ограничения скорости, например - 5", , ComfortSurfTime)
+            If TimeText = "" Then CheckBox20.Checked = False : Exit Sub
 
 
-            If Not IsNumeric(isz3) Then MsgBox("Неверное число!", MsgBoxStyle.Exclamation) : Exit Sub
-            ComfortSurfProz = CInt(isz1)
-            ComfortSurfPriorProz = CInt(isz2)
-            ComfortSurfTime = CInt(isz3)
+            If Not IsNumeric(TimeText) Then MsgBox("Неверное число!", MsgBoxStyle.Exclamation) : Exit Sub
+            ComfortSurfProz = CInt(ProzText)
+            ComfortSurfPriorProz = CInt(PriorProzText)
+            ComfortSurfTime = CInt(TimeText)
 
         End If
 

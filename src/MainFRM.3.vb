@@ -154,10 +154,10 @@ Partial Public Class MainFRM
 
         If LinesNum = 0 Then LinesNum = 1
         If CompactView = False Then
-            Dim ZZ As Integer = W \ LinesNum
+            Dim LabelWidth As Integer = W \ LinesNum
             For i = 0 To 19
                 If i < LinesNum Then
-                    ToolStrip1.Items(i + 12).Width = ZZ
+                    ToolStrip1.Items(i + 12).Width = LabelWidth
                 Else
                     ToolStrip1.Items(i + 12).Width = 1
                 End If

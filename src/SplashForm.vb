@@ -137,15 +137,15 @@ Public Class SplashForm
 
     Private Sub SplashForm_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         On Error Resume Next
-        Dim sttm As Date = Now
+        Dim SplashStart As Date = Now
         Me.Left = (System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width - Me.Width) \ 2
         Me.Top = (System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height - Me.Height) \ 2
         Me.Refresh()
         MainFRM.Show()
 
-        ' Pads the splash time to 2000 ms from sttm; if 300 ms have passed it sleeps 1700, and
+        ' Pads the splash time to 2000 ms from SplashStart; if 300 ms have passed it sleeps 1700, and
         ' Math.Max stops a negative wait. The sleep blocks the UI thread.
-        System.Threading.Thread.Sleep(Math.Max(0, 2000 - (Now - sttm).TotalMilliseconds))
+        System.Threading.Thread.Sleep(Math.Max(0, 2000 - (Now - SplashStart).TotalMilliseconds))
 
         Me.Hide()
 

@@ -87,8 +87,8 @@ Partial Public Class TIthread
 
         Dim RxLimLow As Integer = LineRx(LineIndex)
         Dim txLimLow As Integer = LineTx(LineIndex)
-        Dim uOCemblemi As Integer = 0
-        Dim Wemblemi As Integer = 0
+        Dim SleepReserveRx As Integer = 0
+        Dim SleepReserveTx As Integer = 0
 
         ' Each connected user on this line with a small but nonzero rate reserves SleepGane out of
         ' the line capacity. The totals are taken off the bonus line at 577.
@@ -97,10 +97,10 @@ Partial Public Class TIthread
                 If c.isConnected Then
                     If c.LineInd = LineIndex Then
                         If c.CurRx < RemoveLimMinTrafic And c.CurRx > 2 Then
-                            RxLimLow -= SleepGane : uOCemblemi += SleepGane
+                            RxLimLow -= SleepGane : SleepReserveRx += SleepGane
                         End If
                         If c.CurTx < RemoveLimMinTrafic And c.CurTx > 2 Then
-                            txLimLow -= SleepGane : Wemblemi += SleepGane
+                            txLimLow -= SleepGane : SleepReserveTx += SleepGane
                         End If
                     End If
                 End If
@@ -159,17 +159,16 @@ Partial Public Class TIthread
 
 
                 If IsNothing(Users(i).ResetPriorityTime) Then Users(i).ResetPriorityTime = ""
-                Dim NextPriorEndStrQW As Date = Today
                 ' The reset time is appended to tomorrow's date and the string is converted back
                 ' to a Date. Both the format of ResetPriorityTime and this conversion follow the
                 ' current culture.
-                Dim NextpriorEndqq As Date = NextPriorEndStrQW.AddDays(1) & " " & Users(i).ResetPriorityTime
+                Dim NextPriorEnd As Date = Today.AddDays(1) & " " & Users(i).ResetPriorityTime
                 If Users(i).UseOneDayPriority Then
 
                     ' Once the daily deadline has passed, the next one is set and traffic is
                     ' snapshotted, so the cut restarts from zero.
                     If (Users(i).TodayPriorEnd - Now).TotalSeconds < 0 Then
-                        Users(i).TodayPriorEnd = NextpriorEndqq
+                        Users(i).TodayPriorEnd = NextPriorEnd
                         Users(i).TodayTraffic = Users(i).Traffic
                         OneDayPriorityPresent = True
                     Else
@@ -203,7 +202,7 @@ Partial Public Class TIthread
                 Else
                     ' The snapshot is kept current while the feature is off, so enabling it later
                     ' counts only traffic from that point on.
-                    Users(i).TodayPriorEnd = NextpriorEndqq
+                    Users(i).TodayPriorEnd = NextPriorEnd
                     Users(i).TodayTraffic = Users(i).Traffic
                 End If
 
@@ -659,8 +658,8 @@ Partial Public Class TIthread
 
         ' This is the bonus capacity for VIP users, less what was reserved for sleeping users.
         Dim CheckedBLine As UserLine = BG_Worker.CheckBonus(LineIndex)
-        CheckedBLine.RxLine -= uOCemblemi
-        CheckedBLine.TxLine -= Wemblemi
+        CheckedBLine.RxLine -= SleepReserveRx
+        CheckedBLine.TxLine -= SleepReserveTx
 
         For i = 0 To Users.Length - 1 'set
 

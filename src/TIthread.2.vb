@@ -8,13 +8,13 @@ Partial Public Class TIthread
         ' Errors never stop this function. Only the Err.Number check after the two server reads
         ' turns a failed fetch into a reconnect request.
         On Error Resume Next
-        Dim accum As String
-        Dim accumy As String
-        Dim accumghop As Integer
+        Dim UserGroup As String
+        Dim MonitoredGroup As String
+        Dim Index As Integer
         Dim QATTRS() As Integer
         Dim AllowRefresh As Boolean
         Dim NotMonitoring As Boolean
-        Dim HMMM As Boolean
+        Dim OnServer As Boolean
         Dim AlreadyExist As Boolean
         ' Re-entry guard. Exit Function leaves the default Boolean result, so a call made while
         ' reading is already under way returns False.
@@ -46,16 +46,16 @@ Error_: ReConnectStatus = True
             Or Not IsArray(XmlAllGroups(0)) Then GoTo Error_
 
             TimeWhenRefreshedUsers = Now
-            accumghop = 0
+            Index = 0
             ' AllGroups gets the same count as the server list. For example, UBound 4 gives slots
             ' 0 to 4, holding the first field of each row.
-            accumghop = UBound(XmlAllGroups)
-            ReDim AllGroups(accumghop)
-            accumghop = 0
-            Dim AAA As Object
-            For Each AAA In XmlAllGroups
-                AllGroups(accumghop) = AAA(0)
-                accumghop += 1
+            Index = UBound(XmlAllGroups)
+            ReDim AllGroups(Index)
+            Index = 0
+            Dim GroupItem As Object
+            For Each GroupItem In XmlAllGroups
+                AllGroups(Index) = GroupItem(0)
+                Index += 1
             Next
 
             Dim MG As String
@@ -71,8 +71,8 @@ Error_: ReConnectStatus = True
             ' effect.
             If GroupExist = False Then
                 ReDim MonitorGroups(AllGroups.Length - 1)
-                For accumghop = 0 To AllGroups.Length - 1
-                    MonitorGroups(accumghop) = AllGroups(accumghop)
+                For Index = 0 To AllGroups.Length - 1
+                    MonitorGroups(Index) = AllGroups(Index)
                 Next
             End If
             Dim tmp As Integer() = {25, 75, 44, 45, 11, 12, 78, 50, 51, 2, 63, 31, 32, 65, 7}
@@ -84,14 +84,14 @@ Error_: ReConnectStatus = True
             Dim Device As Object
             Dim fs As String
             Dim HaveClients As Boolean
-            Dim localaccumind As Integer
+            Dim UserIndex As Integer
             Dim re As Boolean
             Dim UsersCount As Integer = 0
             If IsNothing(Users) = False Then UsersCount = Users.Length
             fs = "" : HaveClients = False : AllowRefresh = False
-            For accumghop = 0 To UserListMaxLen
-                If IsNothing(UserList(accumghop)(0)) Then GoTo Proceed3
-                fs = UserList(accumghop)(0)
+            For Index = 0 To UserListMaxLen
+                If IsNothing(UserList(Index)(0)) Then GoTo Proceed3
+                fs = UserList(Index)(0)
                 Device = Srv.APIGetAttr(3, fs, QATTRS)
                 userstate = Srv.APIGetUserState(fs)
                 re = False
@@ -103,13 +103,13 @@ Error_: ReConnectStatus = True
                 If userstate(2) = "" Then GoTo Proceed3
                 AlreadyExist = False
 
-                For localaccumind = 0 To UsersCount - 1
-                    If IsNothing(Users(localaccumind).ClientName) = False Then
-                        If Users(localaccumind).ClientName.ToUpper = fs.ToUpper Then
+                For UserIndex = 0 To UsersCount - 1
+                    If IsNothing(Users(UserIndex).ClientName) = False Then
+                        If Users(UserIndex).ClientName.ToUpper = fs.ToUpper Then
                             AlreadyExist = True
                             ' When a name matches more than once, only the last GETUSR result is
                             ' kept in AllowRefresh.
-                            AllowRefresh = GETUSR(fs, localaccumind, Device, userstate)
+                            AllowRefresh = GETUSR(fs, UserIndex, Device, userstate)
                             HaveClients = True
                         End If
                     End If
@@ -145,54 +145,54 @@ Proceed3:
             ' The loop walks downward, so shrinking Users by one keeps the next index in range.
             ' Clients whose group is no longer monitored skip the name search and are removed, as
             ' are clients missing from the server list.
-            For accumghop = Users.Length - 1 To 0 Step -1
-                HMMM = False
-                NotMonitoring = True : accum = Users(accumghop).ClientGroup.ToUpper
-                For Each accumy In MonitorGroups
-                    If accumy.ToUpper = accum Then NotMonitoring = False : Exit For
+            For Index = Users.Length - 1 To 0 Step -1
+                OnServer = False
+                NotMonitoring = True : UserGroup = Users(Index).ClientGroup.ToUpper
+                For Each MonitoredGroup In MonitorGroups
+                    If MonitoredGroup.ToUpper = UserGroup Then NotMonitoring = False : Exit For
                 Next
                 If NotMonitoring = True Then GoTo Proceed4
-                For localaccumind = UBound(UserList) To 0 Step -1
-                    fs = UserList(localaccumind)(0)
-                    If fs.ToUpper = Users(accumghop).ClientName.ToUpper Then
-                        HMMM = True : Exit For
+                For UserIndex = UBound(UserList) To 0 Step -1
+                    fs = UserList(UserIndex)(0)
+                    If fs.ToUpper = Users(Index).ClientName.ToUpper Then
+                        OnServer = True : Exit For
                     End If
                 Next
 Proceed4:
-                If HMMM = False Then
-                    CopyUSRData(accumghop)
+                If OnServer = False Then
+                    CopyUSRData(Index)
                     ReDim Preserve Users(Users.Length - 2)
                 End If
             Next
         End If
         If IamaSVSlister = False Then
             If Затык = False And SyncRASandTI = True Then
-                For accumghop = 0 To Users.Length - 1
+                For Index = 0 To Users.Length - 1
                     ' A disconnect fires only on the change from state 2 to another state.
                     ' PrevState is updated for every client, so the command runs once per change.
-                    If Users(accumghop).PrevState = 2 And Not Users(accumghop).State = 2 Then
-                        If Users(accumghop).IsDialIn = True Then
+                    If Users(Index).PrevState = 2 And Not Users(Index).State = 2 Then
+                        If Users(Index).IsDialIn = True Then
                             ' Quotes are stripped from the name so it cannot close the quoted
                             ' netsh argument early.
-                            Shell("netsh ras set client name=""" & Replace(Users(accumghop).ClientName, """", "") & """ state=disconnect", vbHide)
+                            Shell("netsh ras set client name=""" & Replace(Users(Index).ClientName, """", "") & """ state=disconnect", vbHide)
                         End If
                     End If
-                    Users(accumghop).PrevState = Users(accumghop).State
+                    Users(Index).PrevState = Users(Index).State
                 Next
             End If
         End If
-        For accumghop = 0 To Users.Length - 1
-            For localaccumind = 0 To GroupsWeight.GetLongLength(1) - 1
+        For Index = 0 To Users.Length - 1
+            For UserIndex = 0 To GroupsWeight.GetLongLength(1) - 1
                 ' This group match is case-sensitive, unlike the monitor-group checks. A weight of
                 ' 0 is raised to 1.
-                If GroupsWeight(0, localaccumind) = Users(accumghop).ClientGroup Then
-                    Users(accumghop).GroupPriority = GroupsWeight(1, localaccumind)
-                    If Users(accumghop).GroupPriority = 0 Then
-                        Users(accumghop).GroupPriority = 1
+                If GroupsWeight(0, UserIndex) = Users(Index).ClientGroup Then
+                    Users(Index).GroupPriority = GroupsWeight(1, UserIndex)
+                    If Users(Index).GroupPriority = 0 Then
+                        Users(Index).GroupPriority = 1
                     End If
                 End If
             Next
-            GetFIO(accumghop)
+            GetFIO(Index)
         Next
         Srv.APISaveUserConfig()
         ' The warning appears only while connected, and the connection state is then reset.
@@ -219,10 +219,10 @@ Proceed4:
     Public Sub GetFIO(ByVal i As Integer)
         On Error Resume Next
         Dim xml As XmlDocument = New XmlDocument()
-        Dim AAA As String = ""
+        Dim AttrXml As String = ""
         Dim QATTRS() As Integer
         If TI2 = True Then
-            AAA = Srv.getadvattr(Users(i).GUID, False, False)
+            AttrXml = Srv.getadvattr(Users(i).GUID, False, False)
         Else
             UsrStat.Tag = Srv.APIGetListXML(17, , , 2)
             Dim el As Object
@@ -232,7 +232,7 @@ Proceed4:
             ' Position 0 is the advanced-attribute XML. Positions 1 to 5 follow the order of the
             ' codes in tmp.
             el = Device
-            AAA = el(0)
+            AttrXml = el(0)
             Users(i).Prim = el(1)
             Users(i).LogonName = el(2)
             Users(i).Password = el(3)
@@ -243,7 +243,7 @@ Proceed4:
         ' FIO is cleared first, so without a matching item it stays empty. If several items match,
         ' the last one wins.
         Users(i).FIO = ""
-        xml.LoadXml(AAA)
+        xml.LoadXml(AttrXml)
         Dim e As XmlNodeList = xml.SelectNodes("/AdvAttrList/UserAttrItem")
         Dim n As Object
         For Each n In e

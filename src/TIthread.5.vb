@@ -221,8 +221,8 @@ Partial Public Class TIthread
                 Next
                 ' Reached only when the name is not in the previous snapshot, so the client is
                 ' new.
-                For Each qxz0 As String In MonitorGroups
-                    If qxz0 = Users(j).ClientGroup Then
+                For Each MonitoredGroup As String In MonitorGroups
+                    If MonitoredGroup = Users(j).ClientGroup Then
                         BG_Worker.CleanUser(j)
                         IUsersInit = True
                     End If
@@ -247,10 +247,10 @@ e_check:
         ' The snapshot is rebuilt on every call, so the next call finds new and moved clients
         ' against this list.
         ReDim AllUsers(1, Users.Length - 1)
-        Dim ktmp7 As Integer
-        For ktmp7 = 0 To Users.Length - 1
-            AllUsers(0, ktmp7) = Users(ktmp7).ClientName
-            AllUsers(1, ktmp7) = Users(ktmp7).ClientGroup
+        Dim UserIndex As Integer
+        For UserIndex = 0 To Users.Length - 1
+            AllUsers(0, UserIndex) = Users(UserIndex).ClientName
+            AllUsers(1, UserIndex) = Users(UserIndex).ClientGroup
         Next
 
         ReConnectStatus = False

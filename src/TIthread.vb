@@ -89,7 +89,7 @@ Partial Public Class TIthread
         ' On Error Resume Next.
         Err.Description = ""
         Dim tmp As Boolean
-        Dim ulXMLria As String = Srv.GetList(3, Nothing, Nothing, 5)
+        Dim UserListXml As String = Srv.GetList(3, Nothing, Nothing, 5)
         If Err.Description <> "" Then
             ReConnectStatus = True
             ConnectState = 0
@@ -99,7 +99,7 @@ Partial Public Class TIthread
         End If
         GetUsersTI2 = True
         Dim XML As New System.Xml.XmlDocument
-        XML.LoadXml(ulXMLria)
+        XML.LoadXml(UserListXml)
         Dim oldlen As Integer = 0
         If IsNothing(Users) = False Then oldlen = Users.Length
         Dim m_nodesF As System.Xml.XmlNodeList
@@ -197,23 +197,23 @@ NextNode:
         Next
         'пропавшие пользователи
         Dim found As Boolean
-        Dim YG As Boolean
+        Dim NotMonitored As Boolean
         Dim _gn As String
         ' Walk backwards because each removal shrinks the array by one from the end after
         ' CopyUSRData(i), so the indices still to visit below i stay valid.
         For i = Users.Length - 1 To 0 Step -1
             ' A user whose group is no longer monitored keeps found at False and is removed the
             ' same way as a user absent from the server list.
-            YG = True
+            NotMonitored = True
             found = False
             _gn = Users(i).ClientGroup.ToUpper
             For Each mg In MonitorGroups
                 If mg.ToUpper = _gn Then
-                    YG = False
+                    NotMonitored = False
                     Exit For
                 End If
             Next
-            If YG = False Then
+            If NotMonitored = False Then
                 For z = m_nodesF.Count - 1 To 0 Step -1
                     Dim uname = m_nodesF(z).Attributes.GetNamedItem("DisplayName").Value
                     If uname.ToUpper = Users(i).ClientName.ToUpper Then

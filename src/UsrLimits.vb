@@ -93,17 +93,17 @@ Public Class UsrLimits
             Exit Sub
         End If
 
-        Dim PsPs As String = vbCrLf & vbCrLf & _
+        Dim ZeroLimitsNote As String = vbCrLf & vbCrLf & _
             "PS: Если ограничение на приём и передачу = 0, то программа " & _
             "будет игнорировать пользователя (не назначать ограничения, " & _
             "не учитывать его трафик при установке ограничений другим пользователям)."
 
         If RxText.Text = 0 And TxText.Text <> 0 Then
-            MsgBox("Задайте ограничение на приём!" & PsPs, MsgBoxStyle.Exclamation)
+            MsgBox("Задайте ограничение на приём!" & ZeroLimitsNote, MsgBoxStyle.Exclamation)
             RxText.Select()
             Exit Sub
         ElseIf TxText.Text = 0 And RxText.Text <> 0 Then
-            MsgBox("Задайте ограничение на отдачу!" & PsPs, MsgBoxStyle.Exclamation)
+            MsgBox("Задайте ограничение на отдачу!" & ZeroLimitsNote, MsgBoxStyle.Exclamation)
             TxText.Select()
             Exit Sub
         End If
