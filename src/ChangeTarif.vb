@@ -52,7 +52,7 @@ Public Class ChangeTarif
         Dim I As String
         ' Below 2 there is no usable server connection, so the dialog cancels before filling the
         ' list.
-        If ConnectState < 2 Then
+        If ConnectState < ConnState.Ok Then
             MsgBox("Вначале подключитсь к серверу!", MsgBoxStyle.Exclamation)
             DialogResult = Windows.Forms.DialogResult.Cancel
 

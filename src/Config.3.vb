@@ -399,7 +399,7 @@ Fnd:
 
         ' A connection is started only when a server is set, ConnectState is below 2, and
         ' SaveAndNoConnect is False.
-        If SrvIp <> "" And ConnectState < 2 And SaveAndNoConnect = False Then
+        If SrvIp <> "" And ConnectState < ConnState.Ok And SaveAndNoConnect = False Then
             MainFRM.ConnectButton_Click(MainFRM, Nothing)
         End If
 

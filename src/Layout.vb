@@ -19,11 +19,11 @@ Module Layout
         ConstMod.FirstGOtoConnect = True
 
         If (ConThread.ThreadState = Threading.ThreadState.SuspendRequested) Or (ConThread.ThreadState = Threading.ThreadState.Running) Then Exit Sub
-        If ConstMod.ConnectState <> 2 Then
+        If ConstMod.ConnectState <> ConnState.Ok Then
             ConThread = New Thread(ConThreadStart)
         End If
 
-        If ConstMod.ConnectState = 2 Then
+        If ConstMod.ConnectState = ConnState.Ok Then
 TryDissConnect:
             If ConstMod.IamaService = False Then
                 ConstMod.BG_Worker.SetTILimits()
@@ -53,7 +53,7 @@ TryDissConnect:
                     Exit Do
                 End If
 
-                If ConstMod.ConnectState = 2 Then
+                If ConstMod.ConnectState = ConnState.Ok Then
                     ConThread.Interrupt()
                     ConThread.Abort()
                     Exit Do
@@ -65,7 +65,7 @@ TryDissConnect:
 
             If ConstMod.ConnectState = 0 Then GoTo TryDissConnect
 
-            ConstMod.ConnectState = 2
+            ConstMod.ConnectState = ConnState.Ok
             ConstMod.ReConnectStatus = False
             If ConstMod.IamaService = False Then
                 MainFRM.ConnectButton.BackColor = Color.GreenYellow
@@ -74,7 +74,7 @@ TryDissConnect:
             End If
 
 
-            If ConstMod.IamaSVSlister And ConstMod.ConnectState = 2 Then
+            If ConstMod.IamaSVSlister And ConstMod.ConnectState = ConnState.Ok Then
                 Try
                     Dim U_prc() As Process = System.Diagnostics.Process.GetProcessesByName("TIsDprovider")
                     For ui As Integer = 0 To U_prc.Length - 1
@@ -102,7 +102,7 @@ TryDissConnect:
 
         Try
 
-            If ConstMod.ConnectState <> 2 Then
+            If ConstMod.ConnectState <> ConnState.Ok Then
                 MsgBox("Вначале следует подключиться к серверу!", MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -450,7 +450,7 @@ EndFor:
             LVI.ForeColor = Color.Teal
         End If
 
-        If ConstMod.ConnectState < 2 Then
+        If ConstMod.ConnectState < ConnState.Ok Then
             If ConstMod.Users(Ind).PublicSetRx <> 0 Then
                 LVI.Font = ConstMod.FNT_(1)
                 LVI.ForeColor = Color.Gray
@@ -950,7 +950,7 @@ kkk:
                 End If
             End If
 
-            If ConstMod.ConnectState < 2 Then
+            If ConstMod.ConnectState < ConnState.Ok Then
                 If ConstMod.Users(UsrIND).PublicSetRx <> 0 Then
                     MainFRM.UsrList.Items(ListIND).Font = ConstMod.FNT_(1)
                     MainFRM.UsrList.Items(ListIND).ForeColor = Color.Gray
@@ -966,7 +966,7 @@ kkk:
 
         On Error Resume Next
 
-        If ConstMod.ConnectState <> 2 Then
+        If ConstMod.ConnectState <> ConnState.Ok Then
             MsgBox("Вначале следует подключиться к серверу!", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -996,7 +996,7 @@ kkk:
 
     Public Sub SetUsrGroup(ByVal UsrName() As String)
 
-        If ConstMod.ConnectState <> 2 Then
+        If ConstMod.ConnectState <> ConnState.Ok Then
             MsgBox("Вначале следует подключиться к серверу!", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -1110,7 +1110,7 @@ kkk:
 
     Public Sub SetUsrGroupTI2(ByVal UsrName() As String, Optional ByVal GRPID As String = "", Optional ByVal Quit As Boolean = False)
 
-        If ConstMod.ConnectState <> 2 And Quit = False Then
+        If ConstMod.ConnectState <> ConnState.Ok And Quit = False Then
 
             MsgBox("Вначале следует подключиться к серверу!", MsgBoxStyle.Exclamation)
             Exit Sub
@@ -1183,7 +1183,7 @@ kkk:
 
         Dim Usrz As String
 
-        If ConstMod.ConnectState <> 2 Then
+        If ConstMod.ConnectState <> ConnState.Ok Then
             If Not Quiet Then MsgBox("Вначале следует подключиться к серверу!", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -1278,7 +1278,7 @@ dff:
         If IsNothing(UsrName) Then Return ""
         If Cash = "" Then Return ""
 
-        If ConstMod.ConnectState <> 2 Then
+        If ConstMod.ConnectState <> ConnState.Ok Then
             If Not QuiteAction Then MsgBox("Вначале следует подключиться к серверу!", MsgBoxStyle.Exclamation)
             Return "Ошибка пополнения баланса!"
         End If
@@ -1358,7 +1358,7 @@ dff:
 
         Try
 
-            If ConstMod.ConnectState <> 2 Then
+            If ConstMod.ConnectState <> ConnState.Ok Then
                 MsgBox("Вначале следует подключиться к серверу!", MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -1430,7 +1430,7 @@ dff:
         Dim Th As Thread
         Dim Ts As ThreadStart
 
-        If ConstMod.ConnectState <> 2 Then
+        If ConstMod.ConnectState <> ConnState.Ok Then
             MsgBox("Вначале следует подключиться к серверу!", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -1450,7 +1450,7 @@ dff:
         Dim USRs(0) As String
 
 
-        If ConstMod.ConnectState <> 2 Then
+        If ConstMod.ConnectState <> ConnState.Ok Then
 
             MsgBox("Вначале следует подключиться к серверу!", MsgBoxStyle.Exclamation)
             Exit Sub
@@ -1476,7 +1476,7 @@ dff:
         Dim USRs(0) As String
 
 
-        If ConstMod.ConnectState <> 2 Then
+        If ConstMod.ConnectState <> ConnState.Ok Then
 
             MsgBox("Вначале следует подключиться к серверу!", MsgBoxStyle.Exclamation)
             Exit Sub
@@ -1499,7 +1499,7 @@ dff:
         Dim USRs(0) As String
 
 
-        If ConstMod.ConnectState <> 2 Then
+        If ConstMod.ConnectState <> ConnState.Ok Then
 
             MsgBox("Вначале следует подключиться к серверу!", MsgBoxStyle.Exclamation)
             Exit Sub
@@ -1523,7 +1523,7 @@ dff:
         Dim Th As Thread
         Dim Ts As ThreadStart
 
-        If ConstMod.ConnectState <> 2 Then
+        If ConstMod.ConnectState <> ConnState.Ok Then
             MsgBox("Вначале следует подключиться к серверу!", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -1542,7 +1542,7 @@ dff:
         Dim Ts As ThreadStart
         Dim Th As Thread
 
-        If ConstMod.ConnectState <> 2 Then
+        If ConstMod.ConnectState <> ConnState.Ok Then
             MsgBox("Вначале следует подключиться к серверу!", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -1577,7 +1577,7 @@ dff:
     Optional ByVal QuitMode As Boolean = False, _
     Optional ByVal NoSendMsg As Boolean = False) As String
 
-        If ConstMod.ConnectState <> 2 And Not QuitMode Then
+        If ConstMod.ConnectState <> ConnState.Ok And Not QuitMode Then
 
             MsgBox("Вначале следует подключиться к серверу!", MsgBoxStyle.Exclamation)
             Return "Ошибка пополнения баланса!"

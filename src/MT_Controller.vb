@@ -88,7 +88,7 @@ GetNewConnection:
             ' pass. Sync and limits run every pass on the cached Musr.
             If IntCounter >= 15 Then
 
-                If ConnectState = 2 Then IntCounter = 0
+                If ConnectState = ConnState.Ok Then IntCounter = 0
                 MT_Worker.Send("/ppp/secret/print", True)    'Read Users configs
                 ReadAnswer("SECRETS")
                 MT_Worker.Send("/ppp/active/print", True) ' Read Users who is logonned in System
@@ -402,7 +402,7 @@ GetId:
     <STAThread()>
     Private Sub SyncTIandMTusers()
         On Error Resume Next
-        If ConnectState <> 2 Then Exit Sub
+        If ConnectState <> ConnState.Ok Then Exit Sub
 
         If IsNothing(Me.Musr) Then Exit Sub
         If IsNothing(Users) Then Exit Sub

@@ -44,7 +44,7 @@ Partial Public Class MainFRM
             Затычка(, False)
         End If
 
-        If (Now - TI2DEMOStart).TotalMinutes > 60 And ConnectState = 2 And TI2 = True And Users.Length > 3 Then
+        If (Now - TI2DEMOStart).TotalMinutes > 60 And ConnectState = ConnState.Ok And TI2 = True And Users.Length > 3 Then
             If TI2DEMOStart = Nothing Then
                 TI2DEMOStart = Now
             Else
@@ -199,7 +199,7 @@ Partial Public Class MainFRM
         On Error Resume Next
         If DontSaveColumnWidth = True Then Exit Sub
 
-        If ConnectState <> 2 Then Exit Sub
+        If ConnectState <> ConnState.Ok Then Exit Sub
 
         NowWizard = False
         If NotShowColumns(e.ColumnIndex) = True Then
@@ -308,7 +308,7 @@ Partial Public Class MainFRM
             GetUsers_Refre_Thread.IsBackground = True
             GetUsers_Refre_Thread.Start()
         End If
-        If Not IamaService And ConnectState = 2 Then Counters()
+        If Not IamaService And ConnectState = ConnState.Ok Then Counters()
         If UseMikroTik And IsNothing(MTThread) Then
             MTThread = New Thread(AddressOf New MT_Controller().Go)
             MTThread.IsBackground = True
@@ -339,7 +339,7 @@ Partial Public Class MainFRM
             End If
             PrevMT_State = MT_Connected
         End If
-        ReConnectTimer.Enabled = ReConnectStatus And ConnectState <> 2
+        ReConnectTimer.Enabled = ReConnectStatus And ConnectState <> ConnState.Ok
         If UseCFGbackup And Not IamaService And LastConfigSaveTime.Date <> Today Then SaveCFG()
         If Not Text.EndsWith(TitleSuffix) Then Text &= TitleSuffix
     End Sub

@@ -23,7 +23,7 @@ Partial Public Class MainFRM
             If Not IamaSVSlister Then TCP_Worker.Start() : SpdZam.Start()
 
             FirstStart = True
-            If ConnectState <> 2 Then ConnectButton_Click(Me, Nothing)
+            If ConnectState <> ConnState.Ok Then ConnectButton_Click(Me, Nothing)
             FirstStart = False
         End If
 

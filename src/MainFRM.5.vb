@@ -309,7 +309,7 @@ Partial Public Class MainFRM
 
                     ' While not connected, a connect is attempted only once, after the first
                     ' start. When connected, RefreshCount is set to 30.
-                    If ConstMod.ConnectState < 2 Then
+                    If ConstMod.ConnectState < ConnState.Ok Then
                         If ConstMod.FirstStart = False And ConstMod.FirstGOtoConnect = False Then
 
                             ConstMod.FirstGOtoConnect = True
@@ -342,7 +342,7 @@ Partial Public Class MainFRM
 
         ' This runs only on the tick where the state drops from 2 to below 2. Only rows whose Y
         ' position lies inside the list's height are greyed.
-        If ConstMod.ConnectState < 2 And ConstMod.PrevConnectState = 2 Then
+        If ConstMod.ConnectState < ConnState.Ok And ConstMod.PrevConnectState = 2 Then
             For UsrL As Integer = 0 To UsrList.Items.Count - 1
                 Dim WinPosX As Point = UsrList.Items(UsrL).Position
 
@@ -374,7 +374,7 @@ Partial Public Class MainFRM
     Public Sub CreateMenu1(ByVal UsrNames() As String)
         On Error Resume Next
         ' Menus are only built while ConnectState is 2 or more.
-        If ConstMod.ConnectState < 2 Then
+        If ConstMod.ConnectState < ConnState.Ok Then
 
             MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information)
             Exit Sub

@@ -38,7 +38,7 @@ Partial Public Class MainFRM
         ' On Error Resume Next lets a failing step continue, so the cursor reset at the end of the
         ' handler still runs.
         On Error Resume Next
-        If ConnectState < 2 Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
+        If ConnectState < ConnState.Ok Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
 
         StatusStrip1.Cursor = Cursors.WaitCursor
         If ContextMenuStrip3 IsNot Nothing Then ContextMenuStrip3.Dispose()
@@ -78,7 +78,7 @@ Partial Public Class MainFRM
 
     Private Sub Status2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Status2.Click
         On Error Resume Next
-        If ConnectState < 2 Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
+        If ConnectState < ConnState.Ok Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
         If IsNothing(Users) Or IsNothing(Users(0).ClientName) Then Exit Sub
         StatusStrip1.Cursor = Cursors.WaitCursor
         If ContextMenuStrip3 IsNot Nothing Then ContextMenuStrip3.Dispose()
@@ -105,7 +105,7 @@ Partial Public Class MainFRM
 
     Private Sub Status2_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Status2_2.Click
         On Error Resume Next
-        If ConnectState < 2 Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
+        If ConnectState < ConnState.Ok Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
         StatusStrip1.Cursor = Cursors.WaitCursor
         If ContextMenuStrip3 IsNot Nothing Then ContextMenuStrip3.Dispose()
         ContextMenuStrip3 = New ContextMenuStrip
@@ -131,7 +131,7 @@ Partial Public Class MainFRM
 
     Private Sub Status3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Status3.Click
         On Error Resume Next
-        If ConnectState < 2 Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
+        If ConnectState < ConnState.Ok Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
 
         StatusStrip1.Cursor = Cursors.WaitCursor
         If ContextMenuStrip3 IsNot Nothing Then ContextMenuStrip3.Dispose()
@@ -153,7 +153,7 @@ Partial Public Class MainFRM
 
     Private Sub Status4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Status4.Click
         On Error Resume Next
-        If ConnectState < 2 Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
+        If ConnectState < ConnState.Ok Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
         If IsNothing(AllGroups) Then Exit Sub
         StatusStrip1.Cursor = Cursors.WaitCursor
         If ContextMenuStrip3 IsNot Nothing Then ContextMenuStrip3.Dispose()

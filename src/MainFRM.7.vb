@@ -211,7 +211,7 @@ Partial Public Class MainFRM
         ' управление доступностью пунктов меню в зависимости от выделенных объектов и настроек
         On Error Resume Next
         ' Below connection state 2 the whole menu is disabled and no item state is touched.
-        If ConnectState < 2 Then Me.ContextMenuStrip1.Enabled = False : Exit Sub
+        If ConnectState < ConnState.Ok Then Me.ContextMenuStrip1.Enabled = False : Exit Sub
         Me.ContextMenuStrip1.Enabled = True
         ' With no selection, items not listed here keep whatever state they had before.
         If UsrList.SelectedItems.Count = 0 Then

@@ -34,7 +34,7 @@ Partial Public Class MainFRM
     Private Sub AutorizedStatus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutorizedStatus.Click
         On Error Resume Next
         ' Values below 2 mean the console is not connected to the server.
-        If ConnectState < 2 Then
+        If ConnectState < ConnState.Ok Then
             MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information)
             Exit Sub
         End If
@@ -154,7 +154,7 @@ Partial Public Class MainFRM
             NewUsersButton.BackColor = ToolStrip1.BackColor
             NewUsersButton.ToolTipText = "Добавить клиента"
         End If
-        If ConnectState = 2 Then NewUsersButton.Enabled = True Else NewUsersButton.Enabled = False
+        If ConnectState = ConnState.Ok Then NewUsersButton.Enabled = True Else NewUsersButton.Enabled = False
         If WarningButton.Visible Then
             If WarningButton.BackColor = Color.Yellow Then
                 WarningButton.BackColor = ToolStrip1.BackColor
@@ -182,7 +182,7 @@ Partial Public Class MainFRM
                     str = str & ToolStrip1.Items(12 + i).Text & vbNewLine & vbNewLine
                 Next
                 ' When not connected, this replaces the whole load text.
-                If ConnectState <> 2 Then str = "Не подключено!"
+                If ConnectState <> ConnState.Ok Then str = "Не подключено!"
                 NotifyIcon1.BalloonTipText = str
                 ShowBallon = False
                 NotifyIcon1.BalloonTipIcon = ToolTipIcon.Info
@@ -419,7 +419,7 @@ Partial Public Class MainFRM
 
     Private Sub СообщениеВсемToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles СообщениеВсемToolStripMenuItem.Click
         On Error Resume Next
-        If ConnectState <> 2 Then MsgBox("Вначале следует подключиться к серверу!", MsgBoxStyle.Information) : Exit Sub
+        If ConnectState <> ConnState.Ok Then MsgBox("Вначале следует подключиться к серверу!", MsgBoxStyle.Information) : Exit Sub
         If MessageFRM.ShowDialog = DialogResult.OK Then
             Dim NUM As Integer
             For Each user In Users
@@ -432,7 +432,7 @@ Partial Public Class MainFRM
 
     Private Sub ДобавитьДниВсемToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ДобавитьДниВсемToolStripMenuItem.Click
         On Error Resume Next
-        If ConnectState <> 2 Then MsgBox("Вначале следует подключиться к серверу!", MsgBoxStyle.Information) : Exit Sub
+        If ConnectState <> ConnState.Ok Then MsgBox("Вначале следует подключиться к серверу!", MsgBoxStyle.Information) : Exit Sub
         Dim StrDays As String = ""
         StrDays = InputBox("Какое количество дней вы хотите добавить?", "Добавить время", "1")
         If StrDays = "" Then Exit Sub
@@ -447,7 +447,7 @@ Partial Public Class MainFRM
 
     Private Sub ДобавитьМесяцВсемToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ДобавитьМесяцВсемToolStripMenuItem.Click
         On Error Resume Next
-        If ConnectState <> 2 Then MsgBox("Вначале следует подключиться к серверу!", MsgBoxStyle.Information) : Exit Sub
+        If ConnectState <> ConnState.Ok Then MsgBox("Вначале следует подключиться к серверу!", MsgBoxStyle.Information) : Exit Sub
         If MsgBox("Добавить всем пользователям месяц работы?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             Dim UsersArr(Users.Length - 1) As String
             For n = 0 To Users.Length - 1
@@ -466,20 +466,20 @@ Partial Public Class MainFRM
         Dim AppWnd As IntPtr = GetForegroundWindow()
         ' Line load is written while connected even when the window is hidden or minimized,
         ' because this runs before the early exit below.
-        If ConnectState = 2 Then WriteLineLoad()
+        If ConnectState = ConnState.Ok Then WriteLineLoad()
         If AppWnd <> Me.Handle Then
             CurWNDState = 1
             ' CurWNDState is 0 for hidden or minimized, 1 for visible but not in front, and 2 for
             ' the foreground window.
             If Me.Visible = False Or Me.WindowState = FormWindowState.Minimized Then CurWNDState = 0 : Exit Sub
-            If ConnectState >= 2 Then
+            If ConnectState >= ConnState.Ok Then
                 ' FillList runs on every second tick. RefTick goes 0, then 1, then fills and
                 ' resets, so a 2000 ms interval refreshes the list every 4 seconds.
                 If RefTick >= 1 Then RefTick = 0 : FillList(False) Else RefTick = RefTick + 1
             End If
         Else
             CurWNDState = 2
-            If ConnectState >= 2 Then
+            If ConnectState >= ConnState.Ok Then
                 ' In the foreground, the line load is written a second time right after the list
                 ' refill.
                 If RefTick >= 1 Then RefTick = 0 : FillList(False) : WriteLineLoad() Else RefTick = RefTick + 1

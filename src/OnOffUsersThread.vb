@@ -2,7 +2,7 @@ Public Class OnOffUsersThread
     Public Sub OnOffUsers()
         On Error Resume Next
         If Затык Then Exit Sub
-        If ConnectState <> 2 Then Exit Sub
+        If ConnectState <> ConnState.Ok Then Exit Sub
         If SyncRASandTI = False Then Exit Sub
         If IsNothing(Users) Then Exit Sub
         For i As Integer = 0 To Users.Length - 1

@@ -204,7 +204,7 @@ Public Class TCP_Thread
         SyncLock CardLock
             Try
                 If Ind < 0 Then Return "ERR|Клиент с вашим IP-адресом не найден!"
-                If ConnectState <> 2 Then Return "ERR|Нет подключения к серверу. Попробуйте позже!"
+                If ConnectState <> ConnState.Ok Then Return "ERR|Нет подключения к серверу. Попробуйте позже!"
                 Dim Name As String = Users(Ind).ClientName
                 Dim C(,) As String = SQL.ReadSQL("SELECT CardPar2, MoneyType, ActivateDate, LinkedTo, ClientName FROM Cards WHERE CardLogin=? AND CardPassword=?", Card, Pass)
                 If IsNothing(C) Then Return "ERR|Неверный номер или пароль карты!"

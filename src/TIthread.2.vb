@@ -196,7 +196,7 @@ Proceed4:
         Next
         Srv.APISaveUserConfig()
         ' The warning appears only while connected, and the connection state is then reset.
-        If AllGroups.Length = 0 And ConnectState = 2 Then
+        If AllGroups.Length = 0 And ConnectState = ConnState.Ok Then
             MsgBox("Ни одной группы не найдено!" + vbNewLine _
             + "TI speed director работает только с клиентами" + vbNewLine _
             + "помещёнными в какую-либо группу. Создайте хотя бы" + vbNewLine _

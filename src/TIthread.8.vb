@@ -186,7 +186,7 @@ Partial Public Class TIthread
         If IsNothing(CurLoadedMess) Then Return False
         ' At least the state line and one client line are needed, along with ConnectState 2 and a
         ' loaded client list.
-        If CurLoadedMess.Length < 2 Or ConnectState <> 2 Or IsNothing(Users) Then Return False
+        If CurLoadedMess.Length < 2 Or ConnectState <> ConnState.Ok Or IsNothing(Users) Then Return False
         If CurLoadedMess.Length > 0 Then SVCconnState = CInt((CStr(CInt(CurLoadedMess(0)))))
         If CurLoadedMess.Length < 1 Then Return False
         For CurInd As Integer = 1 To CurLoadedMess.Length - 1
@@ -205,7 +205,7 @@ Partial Public Class TIthread
                     Users(CurUsrInd).PublicSetTx = Users(CurUsrInd).SetTx
                     Users(CurUsrInd).SetRx = CInt(CurL(3))
                     Users(CurUsrInd).SetTx = CInt(CurL(4))
-                    If ConnectState = 2 Then
+                    If ConnectState = ConnState.Ok Then
                         Users(CurUsrInd).CurRx = CInt(CurL(5))
                         Users(CurUsrInd).CurTx = CInt(CurL(6))
                     Else
@@ -238,7 +238,7 @@ Partial Public Class TIthread
             If Not IsNothing(Users) Then
                 For Each Usr As ClientInfo In Users
                     If Not IsNothing(Usr.ClientName) Then
-                        If ConnectState <> 2 Then
+                        If ConnectState <> ConnState.Ok Then
                             Usr.SpeedWhenSetRx = 0 : Usr.SpeedWhenSetTx = 0
                         End If
 
@@ -255,7 +255,7 @@ Partial Public Class TIthread
             If ErrWhenConnect Then
                 SVCconnState = "0"
             Else
-                If ConnectState = 2 Then SVCconnState = 2 Else SVCconnState = 1
+                If ConnectState = ConnState.Ok Then SVCconnState = 2 Else SVCconnState = 1
             End If
             ' Shared mode lets the other process open the file while it is being written.
             FileOpen(7, ConfPath & "\SVClayout.log", OpenMode.Output, OpenAccess.Write, OpenShare.Shared)
@@ -281,7 +281,7 @@ Partial Public Class TIthread
     ''' </summary>
     Public Sub RefreshCycle()
         On Error Resume Next
-        If ConnectState = 2 Then
+        If ConnectState = ConnState.Ok Then
             RefreshCount += 1
             If RefreshCount >= 30 Then
                 RefreshCount = 0

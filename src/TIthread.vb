@@ -119,7 +119,7 @@ Partial Public Class TIthread
         Next
         ' Monitoring works only on grouped clients, so an empty group list during an active
         ' connection drops ConnectState to 0; the function still returns True.
-        If AllGroups.Length = 0 And ConnectState = 2 Then
+        If AllGroups.Length = 0 And ConnectState = ConnState.Ok Then
             MsgBox("Ни одной группы не найдено!" & vbNewLine & "TI speed director работает только с клиентами" & vbNewLine & "помещёнными в какую-либо группу. Создайте хотя бы" & vbNewLine & "одну группу и поместите туда всех пользователей.", MsgBoxStyle.Exclamation)
             ConnectState = 0
             Exit Function
@@ -325,7 +325,7 @@ NextNode:
             TI2 = Login.Length > 0
             Srv.Logon(Login, APIPass)
             If Not GetUsers() Then Throw New Exception("Не удалось получить список клиентов.")
-            ConnectState = 2
+            ConnectState = ConnState.Ok
         Catch ex As Exception
             ConnectState = 0
             ErrWhenConnect = True
@@ -340,7 +340,7 @@ NextNode:
     ''' </summary>
     Public Sub SetTILimits()
         On Error Resume Next
-        If ConnectState <> 2 Then Exit Sub
+        If ConnectState <> ConnState.Ok Then Exit Sub
         For Each L As KeyValuePair(Of String, Integer()) In ServerLimits
             If TI2 Then
                 Srv.UpdateList(3, LimitsXML(L.Key, L.Value(0), L.Value(1)))
@@ -374,7 +374,7 @@ NextNode:
     ''' sets CantWrite and BadUser, which the warning button reads.
     ''' </summary>
     Private Sub WriteLimits(ByVal i As Integer, ByVal Force As Boolean, ByVal ByLine As Boolean, ByVal AsList As Boolean)
-        If ConnectState <> 2 Or IsNothing(Users) Then Exit Sub
+        If ConnectState <> ConnState.Ok Or IsNothing(Users) Then Exit Sub
         If i < 0 Or i > USR_LIM Or i >= Users.Length Then Exit Sub
         Dim Rx As Integer = Users(i).SetRx
         Dim Tx As Integer = Users(i).SetTx

@@ -506,7 +506,7 @@ Step3:
     Public Sub ShowUsrStat()
         On Error Resume Next
         ' Details are shown only while ConnectState is 2.
-        If ConnectState <> 2 Then
+        If ConnectState <> ConnState.Ok Then
             MsgBox("Вначале следует подключиться к серверу!", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
