@@ -326,7 +326,7 @@ Public Class Prim
         PeriodInd2 = TabControl1.SelectedIndex
     End Sub
 
-    Private Sub TabControl1_TabIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         On Error Resume Next
         If TabControl1.SelectedIndex = 0 Then
             Log1.Select() : Exit Sub

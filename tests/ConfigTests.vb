@@ -1,4 +1,4 @@
-' The settings window (issue 13) opened as the main window's menu opens it, in a temporary
+' The settings window opened as the main window's menu opens it, in a temporary
 ' ConfPath with one group and one channel; message boxes are answered with TestEnv.Answer.
 Public Class ConfigTests
 

@@ -1,6 +1,6 @@
 Imports System.Drawing
 
-' The windows of issue 5, driven through their own code (run under xvfb).
+' The windows, driven through their own code (run under xvfb).
 Public Class WindowsTests
 
     Public Sub New()
