@@ -4,7 +4,7 @@ Imports System.Threading
 
 ''' <summary>
 ''' An agent connected to the agent server. UserIndex is its client in Users (-1 = not matched);
-''' NeedReIndex asks for a new match after the user list changed (TIthread.5.vb).
+''' NeedReIndex asks for a new match after the user list changed (TIthread.GetUsers2.vb).
 ''' </summary>
 Public Class TCP_Client
     Public Client As TcpClient

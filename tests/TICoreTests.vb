@@ -16,7 +16,7 @@ Public Class TICoreTests
         ConstMod.Users = {Client("Ivanov", "Office", 10.5, 1), New ConstMod.ClientInfo, Client("Petrov", "Home", 2, 3)}
         ConstMod.LinesName(0) = "Main" : ConstMod.LinesName(1) = "Backup"
         ConstMod.AllGroups = {"Office", "Home"}
-        ' As Config.3.vb fills it: row 0 the group, row 1 its line.
+        ' As Config.Save.vb fills it: row 0 the group, row 1 its line.
         ConstMod.MGroupsToLines = New String(,) {{"Office", "Home"}, {"Main", "Backup"}}
     End Sub
 

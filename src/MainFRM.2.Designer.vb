@@ -1,4 +1,0 @@
-Partial Class MainFRM
-    Inherits System.Windows.Forms.Form
-
-End Class
