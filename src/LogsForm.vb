@@ -1,11 +1,6 @@
 Public Class LogsForm
 
     ''' <summary>
-    ''' The channel-speed measurements log (first tab) in ConfPath; the measurer appends to it.
-    ''' </summary>
-    Public Const SpdLogName As String = "\SpdLine.log"
-
-    ''' <summary>
     ''' Each showing rereads the four files, so a log written since the last look is shown whole.
     ''' </summary>
     Private Sub LogsForm_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
@@ -21,7 +16,7 @@ Public Class LogsForm
         On Error Resume Next
         SpdList.BeginUpdate()
         SpdList.Items.Clear()
-        SpdList.Items.AddRange(ReadLog(ConfPath & SpdLogName))
+        SpdList.Items.AddRange(ReadLog(ConfPath & ThreadSpeed.SpeedLog))
         SpdList.EndUpdate()
         Log1.Lines = ReadLog(ConfPath & "\Debug.log")
         Log2.Lines = ReadLog(ConfPath & LogSuffix)

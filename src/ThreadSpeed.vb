@@ -8,7 +8,7 @@ Imports System.Threading
 ''' - MonitorSpeed: каждые MonitorSpeedPeriod минут скачивает MonitorSpeedRequest;
 ''' - InetCheck: раз в минуту проверяет, что Интернет отвечает, и пишет в лог смену состояния.
 ''' Каждый замер пишется строкой "дата || канал || N Кбит/сек." в ConfPath &amp; SpeedLog
-''' (= LogsForm.SpdLogName, первая вкладка LogsForm).
+''' (первая вкладка LogsForm).
 ''' </summary>
 Public Class ThreadSpeed
     Public Const SpeedLog As String = "\SpdLine.log"
