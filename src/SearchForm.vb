@@ -90,6 +90,7 @@ Public Class SearchForm
     End Sub
     Private Sub УчётныеДанныеToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles УчётныеДанныеToolStripMenuItem.Click
         On Error Resume Next
+        If UsrList.SelectedItems.Count = 0 Then Exit Sub
         ' Only the first selected user is used, even when several are selected.
         AutorizeSettings.Tag = UsrList.SelectedItems(0).Text
         AutorizeSettings.Text = "Авторизация - " & UsrList.SelectedItems(0).Text
@@ -134,14 +135,16 @@ Public Class SearchForm
                 If IsNothing(Users(i).ClientName) Then Continue For
 
                 ' Wrapping the text in "*" makes this a substring match. Characters such as ?, #
-                ' and [ in the search text keep their Like meaning. Name and group are matched
-                ' untrimmed, while IP, FIO and note are matched trimmed. The IP is not
-                ' upper-cased.
-                If Users(i).ClientName.ToUpper Like "*" & SearchText.Text.ToUpper & "*" _
-                        Or Users(i).ClientGroup.ToUpper Like "*" & SearchText.Text.ToUpper & "*" _
+                ' and [ in the search text keep their Like meaning; a text that is no valid pattern
+                ' matches nothing. Name and group are matched untrimmed, while IP, FIO and note are
+                ' matched trimmed. The IP is not upper-cased.
+                Dim Found As Boolean = False
+                Found = UCase(Users(i).ClientName) Like "*" & SearchText.Text.ToUpper & "*" _
+                        Or UCase(Users(i).ClientGroup) Like "*" & SearchText.Text.ToUpper & "*" _
                         Or Users(i).HardIP Like "*" & SearchText.Text.Trim(" "c) & "*" _
-                        Or Users(i).FIO.ToUpper Like "*" & SearchText.Text.ToUpper.Trim(" "c) & "*" _
-                        Or Users(i).Prim.ToUpper Like "*" & SearchText.Text.ToUpper.Trim(" "c) & "*" Then
+                        Or UCase(Users(i).FIO) Like "*" & SearchText.Text.ToUpper.Trim(" "c) & "*" _
+                        Or UCase(Users(i).Prim) Like "*" & SearchText.Text.ToUpper.Trim(" "c) & "*"
+                If Found Then
                     AddItm(i)
                 End If
             Next
@@ -290,6 +293,7 @@ Public Class SearchForm
             КопироватьДанныеToolStripMenuItem.Enabled = True
             СброситьПарольToolStripMenuItem.Enabled = True
             ДополнительноToolStripMenuItem.Enabled = True
+            ПользовательToolStripMenuItem.Enabled = True
             БалансToolStripMenuItem.Enabled = True
             ПримечаниеToolStripMenuItem.Enabled = True
         End If
@@ -309,7 +313,7 @@ Public Class SearchForm
 
         ' Up on the first row hands focus back to the search box with the caret at the end. Down
         ' there (SearchText_KeyDown) selects the first row.
-        If e.KeyCode = Keys.Up AndAlso UsrList.Items.Count > 0 AndAlso UsrList.FocusedItem.Index = 0 Then
+        If e.KeyCode = Keys.Up AndAlso UsrList.Items.Count > 0 AndAlso UsrList.FocusedItem IsNot Nothing AndAlso UsrList.FocusedItem.Index = 0 Then
             SearchText.Focus()
             SearchText.Select(SearchText.Text.Length, 0)
         End If

@@ -4,7 +4,7 @@ Imports System.Threading
 
 ''' <summary>
 ''' An agent connected to the agent server. UserIndex is its client in Users (-1 = not matched);
-''' NeedReIndex asks for a new match after the user list changed (TIthread.5.vb).
+''' NeedReIndex asks for a new match after the user list changed (TIthread.GetUsers2.vb).
 ''' </summary>
 Public Class TCP_Client
     Public Client As TcpClient
@@ -204,7 +204,7 @@ Public Class TCP_Thread
         SyncLock CardLock
             Try
                 If Ind < 0 Then Return "ERR|Клиент с вашим IP-адресом не найден!"
-                If ConnectState <> 2 Then Return "ERR|Нет подключения к серверу. Попробуйте позже!"
+                If ConnectState <> ConnState.Ok Then Return "ERR|Нет подключения к серверу. Попробуйте позже!"
                 Dim Name As String = Users(Ind).ClientName
                 Dim C(,) As String = SQL.ReadSQL("SELECT CardPar2, MoneyType, ActivateDate, LinkedTo, ClientName FROM Cards WHERE CardLogin=? AND CardPassword=?", Card, Pass)
                 If IsNothing(C) Then Return "ERR|Неверный номер или пароль карты!"

@@ -89,7 +89,7 @@ Partial Public Class TIthread
         ' On Error Resume Next.
         Err.Description = ""
         Dim tmp As Boolean
-        Dim ulXMLria As String = Srv.GetList(3, Nothing, Nothing, 5)
+        Dim UserListXml As String = Srv.GetList(3, Nothing, Nothing, 5)
         If Err.Description <> "" Then
             ReConnectStatus = True
             ConnectState = 0
@@ -99,7 +99,7 @@ Partial Public Class TIthread
         End If
         GetUsersTI2 = True
         Dim XML As New System.Xml.XmlDocument
-        XML.LoadXml(ulXMLria)
+        XML.LoadXml(UserListXml)
         Dim oldlen As Integer = 0
         If IsNothing(Users) = False Then oldlen = Users.Length
         Dim m_nodesF As System.Xml.XmlNodeList
@@ -119,7 +119,7 @@ Partial Public Class TIthread
         Next
         ' Monitoring works only on grouped clients, so an empty group list during an active
         ' connection drops ConnectState to 0; the function still returns True.
-        If AllGroups.Length = 0 And ConnectState = 2 Then
+        If AllGroups.Length = 0 And ConnectState = ConnState.Ok Then
             MsgBox("Ни одной группы не найдено!" & vbNewLine & "TI speed director работает только с клиентами" & vbNewLine & "помещёнными в какую-либо группу. Создайте хотя бы" & vbNewLine & "одну группу и поместите туда всех пользователей.", MsgBoxStyle.Exclamation)
             ConnectState = 0
             Exit Function
@@ -197,23 +197,23 @@ NextNode:
         Next
         'пропавшие пользователи
         Dim found As Boolean
-        Dim YG As Boolean
+        Dim NotMonitored As Boolean
         Dim _gn As String
         ' Walk backwards because each removal shrinks the array by one from the end after
         ' CopyUSRData(i), so the indices still to visit below i stay valid.
         For i = Users.Length - 1 To 0 Step -1
             ' A user whose group is no longer monitored keeps found at False and is removed the
             ' same way as a user absent from the server list.
-            YG = True
+            NotMonitored = True
             found = False
             _gn = Users(i).ClientGroup.ToUpper
             For Each mg In MonitorGroups
                 If mg.ToUpper = _gn Then
-                    YG = False
+                    NotMonitored = False
                     Exit For
                 End If
             Next
-            If YG = False Then
+            If NotMonitored = False Then
                 For z = m_nodesF.Count - 1 To 0 Step -1
                     Dim uname = m_nodesF(z).Attributes.GetNamedItem("DisplayName").Value
                     If uname.ToUpper = Users(i).ClientName.ToUpper Then
@@ -248,18 +248,19 @@ NextNode:
         LastTrafficActiveValue = USR_Node.Attributes.GetNamedItem("LastTrafficActive").Value
         ' The user counts as connected if traffic was seen within the last 120 seconds; traffic 90
         ' seconds ago gives True, 150 seconds ago gives False.
-        diff = CInt((Date.Now - LastTrafficActiveValue).TotalSeconds)
+        diff = CInt(Math.Min((Date.Now - LastTrafficActiveValue).TotalSeconds, Integer.MaxValue))
         If diff < 120 Then Users(j).isConnected = True Else Users(j).isConnected = False
         Dim txt = USR_Node.Attributes.GetNamedItem("Balance").Value
         ' The decimal separator is detected once, from the first balance parsed, and reused for
-        ' every later balance and traffic value. Scanning from the end takes the last non-digit,
-        ' so "12,50" yields ",".
+        ' every later balance and traffic value. Scanning from the end takes the last non-digit
+        ' other than a minus sign, so "12,50" yields ",".
         If BadDecimalSeparator = "" Then
             For i = txt.Length - 1 To 0 Step -1
-                If IsNumeric(txt.Chars(i)) = False Then BadDecimalSeparator = txt.Chars(i) : Exit For
+                If IsNumeric(txt.Chars(i)) = False AndAlso txt.Chars(i) <> "-"c Then BadDecimalSeparator = txt.Chars(i) : Exit For
             Next
         End If
-        Users(j).Cash = CDbl(txt.Replace(BadDecimalSeparator, GoodDecimalSeparator))
+        If BadDecimalSeparator <> "" Then txt = txt.Replace(BadDecimalSeparator, GoodDecimalSeparator)
+        Users(j).Cash = CDbl(txt)
         Users(j).CashName = USR_Node.Attributes.GetNamedItem("Currency").Value
         Dim sGroupDisplayName As String = ""
         sGroupDisplayName = USR_Node.Attributes.GetNamedItem("GroupDisplayName").Value
@@ -273,7 +274,9 @@ NextNode:
             End If
             Users(j).ClientGroup = sGroupDisplayName
         End If
-        Users(j).Traffic = CDbl(m_node.Attributes.GetNamedItem("BillTraffic").Value.Replace(BadDecimalSeparator, GoodDecimalSeparator))
+        Dim traf As String = m_node.Attributes.GetNamedItem("BillTraffic").Value
+        If BadDecimalSeparator <> "" Then traf = traf.Replace(BadDecimalSeparator, GoodDecimalSeparator)
+        Users(j).Traffic = CDbl(traf)
         ' Byte counters become megabytes (divided by 1048576) rounded to two places; 5242880 gives
         ' 5.00.
         Users(j).BytesIN = Convert.ToDouble(Math.Round(CLng(m_node.Attributes.GetNamedItem("RxBytes").Value) / 1048576, 2))
@@ -322,7 +325,7 @@ NextNode:
             TI2 = Login.Length > 0
             Srv.Logon(Login, APIPass)
             If Not GetUsers() Then Throw New Exception("Не удалось получить список клиентов.")
-            ConnectState = 2
+            ConnectState = ConnState.Ok
         Catch ex As Exception
             ConnectState = 0
             ErrWhenConnect = True
@@ -337,7 +340,7 @@ NextNode:
     ''' </summary>
     Public Sub SetTILimits()
         On Error Resume Next
-        If ConnectState <> 2 Then Exit Sub
+        If ConnectState <> ConnState.Ok Then Exit Sub
         For Each L As KeyValuePair(Of String, Integer()) In ServerLimits
             If TI2 Then
                 Srv.UpdateList(3, LimitsXML(L.Key, L.Value(0), L.Value(1)))
@@ -371,7 +374,7 @@ NextNode:
     ''' sets CantWrite and BadUser, which the warning button reads.
     ''' </summary>
     Private Sub WriteLimits(ByVal i As Integer, ByVal Force As Boolean, ByVal ByLine As Boolean, ByVal AsList As Boolean)
-        If ConnectState <> 2 Or IsNothing(Users) Then Exit Sub
+        If ConnectState <> ConnState.Ok Or IsNothing(Users) Then Exit Sub
         If i < 0 Or i > USR_LIM Or i >= Users.Length Then Exit Sub
         Dim Rx As Integer = Users(i).SetRx
         Dim Tx As Integer = Users(i).SetTx

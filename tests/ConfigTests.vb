@@ -1,4 +1,4 @@
-' The settings window (issue 13) opened as the main window's menu opens it, in a temporary
+' The settings window opened as the main window's menu opens it, in a temporary
 ' ConfPath with one group and one channel; message boxes are answered with TestEnv.Answer.
 Public Class ConfigTests
 
@@ -96,6 +96,20 @@ Public Class ConfigTests
         LineRx(1) = 0 : Sys.ReadCFG()
         Assert.Equal({"Основной", "Запас", ""}, LinesName.Take(3).ToArray)
         Assert.Equal({5000, 777}, LineRx.Take(2).ToArray)
+    End Sub
+
+    ' With no group ticked every group is monitored, each on the channel chosen for it.
+    <Fact>
+    Public Sub UntickedGroupsKeepTheirChannels()
+        AllGroups = {"Офис", "Гости"} : MonitorGroups = {"Офис", "Гости"} : LinesName(1) = "Резерв" : LinesNum = 2
+        MGroupsToLines = {{"Офис", "Гости"}, {"Основной", "Резерв"}}
+        Dim F As Config = Open()
+        For Each Item As ListViewItem In F.GroupsList.Items
+            Item.Checked = False
+        Next
+        F.Button1.PerformClick()
+        Assert.Equal({"Офис", "Гости"}, MonitorGroups)
+        Assert.Equal(1, TICore.FindLineIndexFromGroup("Гости"))
     End Sub
 
     ' The monitoring address and period are stored on OK and read back; a pass of the monitor

@@ -38,9 +38,10 @@ Partial Public Class MainFRM
         ' On Error Resume Next lets a failing step continue, so the cursor reset at the end of the
         ' handler still runs.
         On Error Resume Next
-        If ConnectState < 2 Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
+        If ConnectState < ConnState.Ok Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
 
         StatusStrip1.Cursor = Cursors.WaitCursor
+        If ContextMenuStrip3 IsNot Nothing Then ContextMenuStrip3.Dispose()
         ContextMenuStrip3 = New ContextMenuStrip
         With ContextMenuStrip3
             .Items.Clear()
@@ -77,9 +78,10 @@ Partial Public Class MainFRM
 
     Private Sub Status2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Status2.Click
         On Error Resume Next
-        If ConnectState < 2 Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
+        If ConnectState < ConnState.Ok Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
         If IsNothing(Users) Or IsNothing(Users(0).ClientName) Then Exit Sub
         StatusStrip1.Cursor = Cursors.WaitCursor
+        If ContextMenuStrip3 IsNot Nothing Then ContextMenuStrip3.Dispose()
         ContextMenuStrip3 = New ContextMenuStrip
         With ContextMenuStrip3
             .Items.Clear()
@@ -103,8 +105,9 @@ Partial Public Class MainFRM
 
     Private Sub Status2_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Status2_2.Click
         On Error Resume Next
-        If ConnectState < 2 Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
+        If ConnectState < ConnState.Ok Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
         StatusStrip1.Cursor = Cursors.WaitCursor
+        If ContextMenuStrip3 IsNot Nothing Then ContextMenuStrip3.Dispose()
         ContextMenuStrip3 = New ContextMenuStrip
         With ContextMenuStrip3
             .Items.Clear()
@@ -128,9 +131,10 @@ Partial Public Class MainFRM
 
     Private Sub Status3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Status3.Click
         On Error Resume Next
-        If ConnectState < 2 Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
+        If ConnectState < ConnState.Ok Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
 
         StatusStrip1.Cursor = Cursors.WaitCursor
+        If ContextMenuStrip3 IsNot Nothing Then ContextMenuStrip3.Dispose()
         ContextMenuStrip3 = New ContextMenuStrip
         With ContextMenuStrip3
             .Items.Clear()
@@ -149,9 +153,10 @@ Partial Public Class MainFRM
 
     Private Sub Status4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Status4.Click
         On Error Resume Next
-        If ConnectState < 2 Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
+        If ConnectState < ConnState.Ok Then MsgBox("Вначале подключитесь к серверу", MsgBoxStyle.Information) : Exit Sub
         If IsNothing(AllGroups) Then Exit Sub
         StatusStrip1.Cursor = Cursors.WaitCursor
+        If ContextMenuStrip3 IsNot Nothing Then ContextMenuStrip3.Dispose()
         ContextMenuStrip3 = New ContextMenuStrip
         With ContextMenuStrip3
             .Items.Clear()
@@ -221,7 +226,7 @@ Partial Public Class MainFRM
                         If Users.Length < 25 Then
                             stL.Image = My.Resources.network_local
                             stj.Image = My.Resources.old_go_top
-                            stj.Image = My.Resources.show
+                            stW.Image = My.Resources.show
                             stk.Image = My.Resources.gnome_settings_default_applications
                             stg.Image = My.Resources.gnome_status
                             Msgx.Image = My.Resources.messageBW
@@ -241,7 +246,7 @@ Partial Public Class MainFRM
                         stj.ShortcutKeys = Keys.Control Or Keys.Q
                         stW.ShortcutKeys = Keys.Control Or Keys.V
                         stk.ShortcutKeys = Keys.Control Or Keys.W
-                        stg.ShortcutKeys = Keys.Control Or Keys.R
+                        stg.ShortcutKeys = Keys.Control Or Keys.I
                         Msgx.ShortcutKeys = Keys.Control Or Keys.T
                         stH.ShortcutKeys = Keys.Control Or Keys.G
                         Authx.ShortcutKeys = Keys.Control Or Keys.L
@@ -324,9 +329,9 @@ Partial Public Class MainFRM
                 End If
             End If
         Next
-        ' This drops the two initial spare slots, leaving one slot per non-empty group name. For
-        ' example, 3 names give length 5, trimmed to 3.
-        ReDim Preserve sm(sm.Length - 3)
+        ' This keeps only the slots filled for groups that got at least one client. For
+        ' example, 3 such groups give sj = 3, trimmed to length 3.
+        ReDim Preserve sm(sj - 1)
         ' The group items follow the search item and separator added at the top.
         ContextMenuStrip3.Items.AddRange(sm)
 

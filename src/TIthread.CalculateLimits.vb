@@ -61,14 +61,15 @@ Partial Public Class TIthread
             Users(i).CurTx = 0
         Next
 
-        ' A user whose line is unknown is looked up by group. If that fails and the map does not
-        ' match the monitor groups, every group is mapped to the first line, all users are
-        ' resolved again, and this call ends without setting limits.
+        ' A user whose line is unknown is looked up by group. If that fails for a user of a
+        ' monitored group, the map does not match the monitor groups: every group is mapped to the
+        ' first line, all users are resolved again, and this call ends without setting limits. A
+        ' user outside the monitored groups keeps no line and holds back no one.
         For i = 0 To Users.Length - 1
             If Users(i).LineInd = -1 Then
                 Users(i).LineInd = FindLineIndexFromGroup(Users(i).ClientGroup)
                 If Users(i).LineInd = -1 Then
-                    If MonitorGroups.Length > 0 And Not MGroupsToLines.Length = MonitorGroups.Length - 1 Then
+                    If MonitorGroups.Length > 0 And MonitorGroups.Contains(Users(i).ClientGroup, StringComparer.OrdinalIgnoreCase) Then
                         ReDim MGroupsToLines(1, MonitorGroups.Length)
 
                         For k = 0 To MGroupsToLines.Length \ 2 - 1
@@ -86,8 +87,8 @@ Partial Public Class TIthread
 
         Dim RxLimLow As Integer = LineRx(LineIndex)
         Dim txLimLow As Integer = LineTx(LineIndex)
-        Dim uOCemblemi As Integer = 0
-        Dim Wemblemi As Integer = 0
+        Dim SleepReserveRx As Integer = 0
+        Dim SleepReserveTx As Integer = 0
 
         ' Each connected user on this line with a small but nonzero rate reserves SleepGane out of
         ' the line capacity. The totals are taken off the bonus line at 577.
@@ -96,10 +97,10 @@ Partial Public Class TIthread
                 If c.isConnected Then
                     If c.LineInd = LineIndex Then
                         If c.CurRx < RemoveLimMinTrafic And c.CurRx > 2 Then
-                            RxLimLow -= SleepGane : uOCemblemi += SleepGane
+                            RxLimLow -= SleepGane : SleepReserveRx += SleepGane
                         End If
                         If c.CurTx < RemoveLimMinTrafic And c.CurTx > 2 Then
-                            txLimLow -= SleepGane : Wemblemi += SleepGane
+                            txLimLow -= SleepGane : SleepReserveTx += SleepGane
                         End If
                     End If
                 End If
@@ -158,17 +159,16 @@ Partial Public Class TIthread
 
 
                 If IsNothing(Users(i).ResetPriorityTime) Then Users(i).ResetPriorityTime = ""
-                Dim NextPriorEndStrQW As Date = Today
                 ' The reset time is appended to tomorrow's date and the string is converted back
                 ' to a Date. Both the format of ResetPriorityTime and this conversion follow the
                 ' current culture.
-                Dim NextpriorEndqq As Date = NextPriorEndStrQW.AddDays(1) & " " & Users(i).ResetPriorityTime
+                Dim NextPriorEnd As Date = Today.AddDays(1) & " " & Users(i).ResetPriorityTime
                 If Users(i).UseOneDayPriority Then
 
                     ' Once the daily deadline has passed, the next one is set and traffic is
                     ' snapshotted, so the cut restarts from zero.
                     If (Users(i).TodayPriorEnd - Now).TotalSeconds < 0 Then
-                        Users(i).TodayPriorEnd = NextpriorEndqq
+                        Users(i).TodayPriorEnd = NextPriorEnd
                         Users(i).TodayTraffic = Users(i).Traffic
                         OneDayPriorityPresent = True
                     Else
@@ -202,7 +202,7 @@ Partial Public Class TIthread
                 Else
                     ' The snapshot is kept current while the feature is off, so enabling it later
                     ' counts only traffic from that point on.
-                    Users(i).TodayPriorEnd = NextpriorEndqq
+                    Users(i).TodayPriorEnd = NextPriorEnd
                     Users(i).TodayTraffic = Users(i).Traffic
                 End If
 
@@ -445,12 +445,12 @@ Partial Public Class TIthread
         Next
 
         Dim NumTract As Integer = 0
+        ' Before the loop LivesRx holds the sum of the virtual limits, so the difference is the
+        ' spare capacity to hand out.
+        LivesRx = RxLimLow - LivesRx
+        LivesTx = txLimLow - LivesTx
         Do
-            ' On entry LivesRx holds the sum of the virtual limits, so the difference is the spare
-            ' capacity to hand out. It is floored at 0 when users already take more than the line.
-            LivesRx = RxLimLow - LivesRx
-            LivesTx = txLimLow - LivesTx
-
+            ' It is floored at 0 when users already take more than the line.
             If LivesRx < 0 Then LivesRx = 0
             If LivesTx < 0 Then LivesTx = 0
 
@@ -658,8 +658,8 @@ Partial Public Class TIthread
 
         ' This is the bonus capacity for VIP users, less what was reserved for sleeping users.
         Dim CheckedBLine As UserLine = BG_Worker.CheckBonus(LineIndex)
-        CheckedBLine.RxLine -= uOCemblemi
-        CheckedBLine.TxLine -= Wemblemi
+        CheckedBLine.RxLine -= SleepReserveRx
+        CheckedBLine.TxLine -= SleepReserveTx
 
         For i = 0 To Users.Length - 1 'set
 
@@ -668,11 +668,11 @@ Partial Public Class TIthread
                 If Users(i).CurVIP Then
 
                     If Users(i).CurTopRx <> 0 Then
-                        ' Assigning the share fraction, which lies between 0 and 1, to an Integer
-                        ' rounds it to 0 or 1. A 0 is then raised to 1, so each VIP adds the whole
-                        ' bonus line on top of its own top.
-                        Dim tmpRxCoef As Integer = NumRealUsersConnectedVIP(0, i)
-                        Dim tmpTxCOef As Integer = NumRealUsersConnectedVIP(1, i)
+                        ' The share fraction, which lies between 0 and 1, scales the bonus line.
+                        ' A 0 is raised to 1, so a VIP without a share adds the whole bonus line
+                        ' on top of its own top.
+                        Dim tmpRxCoef As Single = NumRealUsersConnectedVIP(0, i)
+                        Dim tmpTxCOef As Single = NumRealUsersConnectedVIP(1, i)
                         If tmpRxCoef = 0 Then tmpRxCoef = 1
                         If tmpTxCOef = 0 Then tmpTxCOef = 1
                         ' For VIP users this replaces the shared limit computed above. Only the

@@ -118,11 +118,10 @@ Partial Public Class TIthread
                             Users(j).PrevSetRx = itemp1(11)
                             Users(j).PrevSetTx = itemp1(12)
                             Users(j).Traffic = itemp1(3)
-                            ' \ divides as whole numbers, so these are whole megabytes: 1,572,864
-                            ' bytes gives 1, not 1.5.
-                            Users(j).BytesIN = Math.Round(e(20) \ (1024 * 1024), 2)
-                            Users(j).BytesOUT = Math.Round(e(21) \ (1024 * 1024), 2)
-                            Users(j).BytesFromCash = Math.Round(e(22) \ (1024 * 1024), 2)
+                            ' Megabytes rounded to two decimals: 1,572,864 bytes gives 1.5.
+                            Users(j).BytesIN = Math.Round(e(20) / (1024 * 1024), 2)
+                            Users(j).BytesOUT = Math.Round(e(21) / (1024 * 1024), 2)
+                            Users(j).BytesFromCash = Math.Round(e(22) / (1024 * 1024), 2)
 
                             If Users(j).Priority = 0 Then Users(j).Priority = 1
 
@@ -222,8 +221,8 @@ Partial Public Class TIthread
                 Next
                 ' Reached only when the name is not in the previous snapshot, so the client is
                 ' new.
-                For Each qxz0 As String In MonitorGroups
-                    If qxz0 = Users(j).ClientGroup Then
+                For Each MonitoredGroup As String In MonitorGroups
+                    If MonitoredGroup = Users(j).ClientGroup Then
                         BG_Worker.CleanUser(j)
                         IUsersInit = True
                     End If
@@ -248,10 +247,10 @@ e_check:
         ' The snapshot is rebuilt on every call, so the next call finds new and moved clients
         ' against this list.
         ReDim AllUsers(1, Users.Length - 1)
-        Dim ktmp7 As Integer
-        For ktmp7 = 0 To Users.Length - 1
-            AllUsers(0, ktmp7) = Users(ktmp7).ClientName
-            AllUsers(1, ktmp7) = Users(ktmp7).ClientGroup
+        Dim UserIndex As Integer
+        For UserIndex = 0 To Users.Length - 1
+            AllUsers(0, UserIndex) = Users(UserIndex).ClientName
+            AllUsers(1, UserIndex) = Users(UserIndex).ClientGroup
         Next
 
         ReConnectStatus = False
