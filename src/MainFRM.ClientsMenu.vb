@@ -342,7 +342,7 @@ Partial Public Class MainFRM
 
         ' This runs only on the tick where the state drops from 2 to below 2. Only rows whose Y
         ' position lies inside the list's height are greyed.
-        If ConstMod.ConnectState < ConnState.Ok And ConstMod.PrevConnectState = 2 Then
+        If ConstMod.ConnectState < ConnState.Ok And ConstMod.PrevConnectState = ConnState.Ok Then
             For UsrL As Integer = 0 To UsrList.Items.Count - 1
                 Dim WinPosX As Point = UsrList.Items(UsrL).Position
 

@@ -44,7 +44,7 @@ Partial Public Class MainFRM
             Затычка(, False)
         End If
 
-        If (Now - TI2DEMOStart).TotalMinutes > 60 And ConnectState = ConnState.Ok And TI2 = True And Users.Length > 3 Then
+        If (Now - TI2DEMOStart).TotalMinutes > 60 And ConnectState = 2 And TI2 = True And Users.Length > 3 Then
             If TI2DEMOStart = Nothing Then
                 TI2DEMOStart = Now
             Else
