@@ -1,11 +1,12 @@
 Public Class AgentConf
 
     ''' <summary>
-    ''' Runs on every layout pass, so both boxes are reset to the stored defaults each time, and
-    ''' setting Text also triggers CheckIP.
+    ''' Runs each time the window is shown, so both boxes start from the stored defaults and a
+    ''' resize keeps what was typed. Setting Text also triggers CheckIP.
     ''' </summary>
-    Private Sub AgentConf_Layout(ByVal sender As Object, ByVal e As System.Windows.Forms.LayoutEventArgs) Handles Me.Layout
+    Private Sub AgentConf_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         On Error Resume Next
+        If Not Me.Visible Then Exit Sub
         IP_TI.Text = DefAgentSrvIP
         IP_SPD.Text = DefAgentTIsDIP
         DisableUSRConf.Checked = DisableAgentUSRConf

@@ -36,7 +36,7 @@ Public Class AutorizeSettings
                         Next
                     End If
                 End If
-                Dim PosIndex As Integer = Me.GroupsBox.FindString(Me.GroupsBox.Text)
+                Dim PosIndex As Integer = Me.GroupsBox.FindStringExact(Me.GroupsBox.Text)
                 Dim GrGUID As String = Me.GroupsGUID(PosIndex)
                 Dim GrName As String = Me.GroupsBox.Text
                 If TI2 = False Then
@@ -139,7 +139,7 @@ Public Class AutorizeSettings
                     Me.IP2Text.Text = "0.0.0.0"
                 End If
 
-                Dim PosIndex As Integer = Me.GroupsBox.FindString(Me.GroupsBox.Text)
+                Dim PosIndex As Integer = Me.GroupsBox.FindStringExact(Me.GroupsBox.Text)
                 Dim GrGUID As String = Me.GroupsGUID(PosIndex)
                 Dim GrName As String = Me.GroupsBox.Text
 
@@ -193,7 +193,7 @@ Public Class AutorizeSettings
             Dim ui As Integer = FindUserIndex(Me.Tag)
             If ui > -1 Then
                 If Users(ui).ClientGroup <> Me.GroupsBox.Text Then
-                    Dim GroupGUID As String = GroupsGUID(Me.GroupsBox.FindString(Me.GroupsBox.Text))
+                    Dim GroupGUID As String = GroupsGUID(Me.GroupsBox.FindStringExact(Me.GroupsBox.Text))
 
                     Srv.APISetAttr(3, Users(ui).ClientName, 7, GroupGUID, True)
                 End If
@@ -265,8 +265,10 @@ Public Class AutorizeSettings
         Me.Tag = ""
     End Sub
 
-    Private Sub AutorizeSettings_Layout(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LayoutEventArgs) Handles Me.Layout
+    Private Sub AutorizeSettings_VisibleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         On Error Resume Next
+        ' Filled once each time the window is shown; a resize keeps what was entered.
+        If Not Me.Visible Then Exit Sub
         If Sys.IsWindowsAeroEnabled And Sys.NoDWM = False Then
             Dim c As Color = MainFRM.BackColor
             Me.BackColor = Color.Black
@@ -327,7 +329,7 @@ Public Class AutorizeSettings
             Dim i2 As Integer = FindUserIndex(Me.Tag)
             If i2 > -1 Then
                 If IsNothing(Users(i2).ClientGroup) = False Then
-                    Me.GroupsBox.Text = Me.GroupsBox.Items(Me.GroupsBox.FindString(Users(i2).ClientGroup)).ToString
+                    Me.GroupsBox.Text = Me.GroupsBox.Items(Me.GroupsBox.FindStringExact(Users(i2).ClientGroup)).ToString
                 End If
             End If
         End If

@@ -182,7 +182,7 @@ Partial Public Class Config
             End If
             ComboBox1.Items.Add(ComboBox1.Text)
             MsgBox("Канал """ & ComboBox1.Text & """ успешно добалвен", MsgBoxStyle.Information)
-            CurLine = ComboBox1.FindString(ComboBox1.Text)
+            CurLine = ComboBox1.FindStringExact(ComboBox1.Text)
             UseAdaptiveLineBandwidth(CurLine) = 1
             UseTimeRules(CurLine) = False
             RxText.Text = LineRx(0)
@@ -241,6 +241,10 @@ Partial Public Class Config
                         For h = 0 To 23 : Line24h(j, 0, h) = Line24h(j + 1, 0, h) : Line24h(j, 1, h) = Line24h(j + 1, 1, h) : Next
                     Next
                     ComboBox1.Items.Remove(ComboBox1.Items(i))
+                    For rt As Integer = 0 To LinesName.Length - 1
+                        If rt < ComboBox1.Items.Count Then LinesName(rt) = ComboBox1.Items(rt).ToString() Else LinesName(rt) = ""
+                    Next
+                    LinesNum = ComboBox1.Items.Count
                     ComboBox1.Text = ""
                     If i > ComboBox1.Items.Count - 1 Then
                         ComboBox1.SelectedIndex = ComboBox1.Items.Count - 1

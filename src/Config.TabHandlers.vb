@@ -54,6 +54,8 @@ Partial Public Class Config
                                     BalanceFRM.GroupsList.Groups.Add(New ListViewGroup("Основная группа", "Основная группа"))
                                     lvitm.Group = BalanceFRM.GroupsList.Groups("Основная группа")
                                     Exit For
+                                Else
+                                    lvitm.Group = BalanceFRM.GroupsList.Groups("Основная группа")
                                 End If
                             ElseIf IsNothing(BalanceFRM.GroupsList.Groups(temp(1))) = False Then
                                 lvitm.Group = BalanceFRM.GroupsList.Groups(temp(1))
@@ -162,6 +164,7 @@ Partial Public Class Config
 
     Private Sub АбонПлатаToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles АбонПлатаToolStripMenuItem.Click
         On Error Resume Next
+        If GroupsList.SelectedItems.Count = 0 Then Exit Sub
         Dim LastCost As String = 0
         Dim INDX As Integer = Sys.FindGroupINDinMoney(GroupsList.SelectedItems(0).Text)
         If INDX < 0 Then

@@ -228,9 +228,9 @@ TryDissConnect:
 
                 If ConstMod.HideStopedUsers _
                     And (ConstMod.Users(i).State <> 2 _
-                    Or (ConstMod.Users(i).StopDate - Today).TotalDays < 1) _
+                    Or (ConstMod.Users(i).StopDate - Today).TotalDays < 1 _
                     Or (ConstMod.Users(i).StartDate - Today).TotalDays > 0 _
-                    Or (ConstMod.Users(i).Blocked = True) _
+                    Or (ConstMod.Users(i).Blocked = True)) _
                     Then GoTo EndFor
 
                 If ConstMod.HideNoAutorized And ConstMod.Users(i).isConnected = False Then GoTo EndFor

@@ -219,6 +219,7 @@ Reread:
             Me.Musr(n).Priority = Me.Musr(n + 1).Priority
             Me.Musr(n).SetRx = Me.Musr(n + 1).SetRx
             Me.Musr(n).SetTx = Me.Musr(n + 1).SetTx
+            Me.Musr(n).Comment = Me.Musr(n + 1).Comment
         Next
         ' Shrinks by one. Removing the only entry leaves an empty array.
         ReDim Preserve Me.Musr(Me.Musr.Length - 2)
@@ -228,19 +229,18 @@ Reread:
     Public Sub ReadPPPACTIVE()
         On Error Resume Next
         Dim MTanswersList As List(Of String)
-        Dim CurUSRs As List(Of String)
+        Dim CurUSRs As New List(Of String)
         Dim USRLine() As String
 Reread:
         While True
             If MT_Connected = False Then Exit Sub
             MTanswersList = MT_Worker.Read
-            CurUSRs = New List(Of String)
             For Each tmpStr As String In MTanswersList
                 CurUSRs.Add(tmpStr)
             Next
-            ' Keeps reading until the router returns at least one line. A reply that does not end
-            ' in "!done" gets one short sleep and no further read.
-            If CurUSRs.Count < 1 Then
+            ' Replies may come in several chunks, so they are accumulated until the last line
+            ' starts with "!done". A lost connection ends the wait.
+            If CurUSRs.Count < 1 OrElse Mid(CurUSRs(CurUSRs.Count - 1), 1, 5) <> "!done" Then
                 If MT_Connected = False Then Exit Sub
             Else
                 Exit While
@@ -635,11 +635,10 @@ Finished:
             FileClose(1)
         End If
         MT_Worker.Send("/queue/simple/print", True)
-        Dim MTanswersList As List(Of String)
+        Dim MTanswersList As New List(Of String)
         Dim MTanswerslist2 As List(Of String)
         While True
             MTanswerslist2 = MT_Worker.Read
-            MTanswersList = New List(Of String)
             For Each Str2 As String In MTanswerslist2
                 MTanswersList.Add(Str2)
             Next

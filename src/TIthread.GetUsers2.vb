@@ -64,7 +64,9 @@ Partial Public Class TIthread
             j = 0
             PROVERKA = False
             ' Preserve keeps fields this loop never sets (Priority, PrevState, the 24h arrays) in
-            ' each slot. They stay with position j, not with the client name.
+            ' each slot. A slot that now holds another client takes that client's own earlier record
+            ' from OldUsers, found by name, or starts empty for a new one.
+            Dim OldUsers() As ClientInfo = Users
             ReDim Preserve Users(itemp)
 
             For NowID = 0 To itemp
@@ -80,6 +82,14 @@ Partial Public Class TIthread
                     For Each ttemp As String In SearchParam
                         If ttemp = e(2) Then
                             z = 0
+                            If Users(j).ClientName <> e(0) Then
+                                Users(j) = New ClientInfo
+                                If Not IsNothing(OldUsers) Then
+                                    For Each Old As ClientInfo In OldUsers
+                                        If Old.ClientName = e(0) Then Users(j) = Old : Exit For
+                                    Next
+                                End If
+                            End If
                             Users(j).ClientName = e(0)
                             Users(j).GUID = e(1)
                             Users(j).GroupGUID = itemp1(14)

@@ -395,9 +395,9 @@ Step2:
                         For cl As Integer = 0 To 23
                             Users(I).TopRx2_24h(cl) = UsersLimits2(0, cl)
                             Users(I).TopTx2_24h(cl) = UsersLimits2(1, cl)
-                            Users(I).Priority2_24h(cl) = UsersLimits(2, cl)
+                            Users(I).Priority2_24h(cl) = UsersLimits2(2, cl)
                             Dim CVIP2 As Boolean
-                            If UsersLimits(3, cl).ToUpper = "ДА" Or UsersLimits(3, cl).ToUpper = "YES" Or UsersLimits(3, cl).ToUpper = "JA" Then
+                            If UsersLimits2(3, cl).ToUpper = "ДА" Or UsersLimits2(3, cl).ToUpper = "YES" Or UsersLimits2(3, cl).ToUpper = "JA" Then
                                 CVIP2 = True
                             Else
                                 CVIP2 = False

@@ -84,6 +84,15 @@ Public Class UsrLimits
             MonthLimText.SelectAll()
             Exit Sub
         End If
+        ' The caller converts these too; text that is no number would stop it midway.
+        For Each T As TextBox In New TextBox() {RxText2, TxText2, PriorityText2, TcpLimit}
+            If IsNumeric(T.Text) = False Then
+                MsgBox("Введите число!", MsgBoxStyle.Exclamation)
+                T.Select()
+                T.SelectAll()
+                Exit Sub
+            End If
+        Next
 
         If RxText.Focused = True And RxText.Text <> "0" And TxText.Text = "0" Then
             TxText.Select()
