@@ -149,6 +149,7 @@ Public Class ClientDialogsTests
     End Sub
 
     ' A client the refresh finds new on the server is queued; its row takes the limits set for it.
+    ' A TCP limit that is no number is refused first, with the dialog left open.
     <Fact>
     Public Sub QueuedClientRowShowsTheLimitsSet()
         Connect(True)
@@ -159,10 +160,16 @@ Public Class ClientDialogsTests
         Q.UsrList.Items(0).Selected = True
         Answer(Sub(f)
                    Dim d As UsrLimits = CType(f, UsrLimits)
-                   d.RxText.Text = "256" : d.TxText.Text = "128" : d.PriorityText.Text = "3"
+                   d.RxText.Text = "256" : d.TxText.Text = "128" : d.PriorityText.Text = "3" : d.TcpLimit.Text = "много"
                    d.Button1.PerformClick()
+               End Sub,
+               Sub(m) m.Close(),
+               Sub(f)
+                   CType(f, UsrLimits).TcpLimit.Text = "40"
+                   CType(f, UsrLimits).Button1.PerformClick()
                End Sub)
         Q.ЛимитыToolStripMenuItem.PerformClick()
+        Assert.Equal(40, Client("Sidorov").TCPLim)
         Assert.Equal({"Sidorov", "256 / 128", "3"}, Q.UsrList.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(i) i.Text).ToArray)
     End Sub
 

@@ -54,10 +54,13 @@ Public Class ConfigTests
         Dim F As Config = Open()
         Dim KeyDown = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Answer(Enumerable.Repeat(Of Action(Of Form))(Sub(m) m.DialogResult = DialogResult.Yes, 5).ToArray)
-        For Each Name As String In {"Резерв", "Запас"}
+        UseAdaptiveLineBandwidth(0) = 3
+        For Each Name As String In {"Основ", "Запас"}
             F.ComboBox1.Text = Name
             KeyDown.Invoke(F.ComboBox1, {New KeyEventArgs(Keys.Enter)})
         Next
+        ' "Основ" begins "Основной", whose mode stays its own.
+        Assert.Equal(3, UseAdaptiveLineBandwidth(0))
         F.ComboBox1.Text = "Запас"
         F.Button11.PerformClick()
         F.ComboBox1.SelectedIndex = 0
@@ -65,7 +68,7 @@ Public Class ConfigTests
         F.Button1.PerformClick()
         LinesName = New String(19) {} : LineRx(0) = 0 : LineRx(1) = 0
         Sys.ReadCFG()
-        Assert.Equal({"Основной", "Резерв", ""}, LinesName.Take(3).ToArray)
+        Assert.Equal({"Основной", "Основ", ""}, LinesName.Take(3).ToArray)
         Assert.Equal({1024, 0}, LineRx.Take(2).ToArray)
     End Sub
 
@@ -92,10 +95,32 @@ Public Class ConfigTests
         F.ComboBox1.SelectedIndex = 1
         Answer(Sub(m) m.DialogResult = DialogResult.Yes)
         F.Button11.PerformClick()
+        Assert.Equal({"Основной", "Запас", ""}, LinesName.Take(3).ToArray)
+        Assert.Equal(2, LinesNum)
         F.Button1.PerformClick()
         LineRx(1) = 0 : Sys.ReadCFG()
         Assert.Equal({"Основной", "Запас", ""}, LinesName.Take(3).ToArray)
         Assert.Equal({5000, 777}, LineRx.Take(2).ToArray)
+    End Sub
+
+    ' "Абон. плата" sets the fee of the selected group; with none selected it asks nothing.
+    <Fact>
+    Public Sub FeeIsSetForTheSelectedGroupOnly()
+        GroupsCash = New List(Of GroupsMoney) From {New GroupsMoney("Гости", "100")}
+        Dim F As Config = Open()
+        Dim Asked As Integer = 0
+        Dim Fee As Action(Of Form) = Sub(m)
+                                         Asked += 1
+                                         m.Controls.OfType(Of TextBox).Single.Text = "250"
+                                         m.AcceptButton.PerformClick()
+                                     End Sub
+        Answer(Fee, Fee)
+        F.АбонПлатаToolStripMenuItem.PerformClick()
+        F.TabControl1.SelectedTab = F.TabPage4
+        F.GroupsList.Items(0).Selected = True
+        F.АбонПлатаToolStripMenuItem.PerformClick()
+        Assert.Equal(1, Asked)
+        Assert.Equal({"100", "250"}, GroupsCash.Select(Function(g) g.Cost).ToArray)
     End Sub
 
     ' With no group ticked every group is monitored, each on the channel chosen for it.

@@ -164,6 +164,29 @@ Public Class MikroTikTests
         End Try
     End Sub
 
+    ' An account removed at the router takes its comment along; the account moved up into its
+    ' place keeps its own (none), so no note is given to its client.
+    <Fact>
+    Public Sub RemovedAccountTakesItsCommentAlong()
+        Dim router = StartRouter("<Item menu=""/ppp/secret"" name=""a"" password=""1"" remote-address=""192.168.88.101"" disabled=""false"" />" &
+                                 "<Item menu=""/ppp/secret"" name=""b"" password=""2"" remote-address=""192.168.88.102"" disabled=""false"" comment=""note-b"" />" &
+                                 "<Item menu=""/ppp/secret"" name=""c"" password=""3"" remote-address=""192.168.88.103"" disabled=""false"" />")
+        Try
+            ConstMod.Users = {Client("a", "192.168.88.101", 2), Client("c", "192.168.88.103", 2)}
+            ConnectState = 0
+            Dim c As New MT_Controller
+            c.CheckMTState()
+            c.CheckMTState()
+            MT_Worker.Send("/ppp/secret/remove", False) : MT_Worker.Send("=.id=*2", True) : MT_Worker.Read()
+            ConnectState = 2 : UseMikroTikSync = True
+            c.CheckMTState()
+            Assert.DoesNotContain("name=b", Print("/ppp/secret"))
+            Assert.NotEqual("note-b", ConstMod.Users(1).Prim)
+        Finally
+            StopRouter(router)
+        End Try
+    End Sub
+
     ' A failed login leaves the link down; the router tray icon's "Сообщение ошибки" shows why.
     <Fact>
     Public Sub WrongRouterPasswordLeavesMTDisconnectedAndTheErrorItemShowsWhy()

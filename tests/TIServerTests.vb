@@ -113,6 +113,7 @@ Public Class TIServerTests
         F.Show()
         F.GetInfo()
         F.GroupsBox.Text = "Гости"
+        F.PerformLayout() ' as a resize does; the choice stays
         F.Button1.PerformClick()
         Assert.Equal("Гости", State("Ivanov")(2))
         Assert.Equal("Гости", Users(TICore.FindUserIndex("Ivanov")).ClientGroup)
@@ -124,6 +125,7 @@ Public Class TIServerTests
         Dim F As New AutorizeSettings With {.Text = "Создание клиента"}
         F.Show()
         F.NameText.Text = "Sidorov" : F.LoginText.Text = "sid" : F.PassText.Text = "p1" : F.IP1Text.Text = "127.0.0.14"
+        F.PerformLayout() ' as a resize does; what was entered stays
         Answer(Sub(M) M.Close())
         F.Button1.PerformClick()
         Assert.Equal({"Офис", "2"}, {State("Sidorov")(2), CStr(State("Sidorov")(4))})
@@ -139,6 +141,18 @@ Public Class TIServerTests
         Assert.ThrowsAny(Of Exception)(Function() State("Petrov"))
         Assert.DoesNotContain("Petrov", File.ReadAllText(Data))
         Assert.Equal(-1, TICore.FindUserIndex("Petrov"))
+    End Sub
+
+    ' A client removed at the server shifts the later ones up; each keeps its own priority.
+    <Fact>
+    Public Sub ReReadUnderTI1KeepsEachClientsRecordWithItsName()
+        Connect(False)
+        Users(TICore.FindUserIndex("Guest")).Priority = 7
+        Dim X As XElement = XElement.Load(Data)
+        X.Element("UserList").Elements.First(Function(u) u.@DisplayName = "Petrov").Remove()
+        X.Save(Data) : File.SetLastWriteTime(Data, Now.AddSeconds(1))
+        BG_Worker.GetUsers2()
+        Assert.Equal(7.0F, Users(TICore.FindUserIndex("Guest")).Priority)
     End Sub
 
     ' A client added at the server's console (later than the stand-in last read or wrote the file)

@@ -53,6 +53,23 @@ Public Class WindowsTests
         Assert.Equal("secret", ConstMod.APIPass)
     End Sub
 
+    ' The agent's defaults ("Настройки агента" in the agent designer) keep what was typed through a
+    ' resize and are stored on OK.
+    <Fact>
+    Public Sub AgentDefaultsTypedAreStored()
+        Dim D As AgentDesigner = Global.IxsaVik.My.MyProject.Forms.AgentDesigner
+        D.Show()
+        Answer(Sub(f)
+                   Dim C As AgentConf = CType(f, AgentConf)
+                   C.IP_TI.Text = "10.0.0.5" : C.DisableUSRConf.Checked = True
+                   C.PerformLayout()
+                   C.Button1.PerformClick()
+               End Sub)
+        D.Button2.PerformClick()
+        Assert.Equal("10.0.0.5", ConstMod.DefAgentSrvIP)
+        Assert.True(ConstMod.DisableAgentUSRConf)
+    End Sub
+
     <Fact>
     Public Sub CheckImageLoadsAnExistingPictureAndLeavesTheBoxEmptyForAMissingFile()
         Dim P As String = ConfPath
